@@ -1,0 +1,349 @@
+Imports Velberex.Realestate.Win.Lib
+Imports System.ComponentModel
+
+''' <summary>
+''' Screen for the pictures of one property, given by mID. Users in group 3 can only browse the list
+''' and view pictures.
+''' </summary>
+Public Class Gambar
+
+    Private objGambarList As GambarList
+
+    Private objGambar As [Lib].Gambar
+
+    Private objCancel As New CancelEventArgs
+
+    Private objUser As User
+
+    Private mID As Long
+
+    Private Sub tipTambah_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTambah.Click
+        validasiGambarExtended()
+
+        ' Saving stops when either the name or the file is empty. Both fields are checked so both
+        ' error marks show at once.
+        If objCancel.Cancel Then
+            Exit Sub
+        Else
+            TambahGambar()
+            Reset()
+            TampilkanGambar()
+        End If
+    End Sub
+
+    Private Sub tipSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
+        validasiGambarExtended()
+
+        If objCancel.Cancel Then
+            Exit Sub
+        Else
+            SimpanGambar()
+            Reset()
+            TampilkanGambar()
+            DapatEditGambar(False)
+        End If
+    End Sub
+
+    Private Sub tipHapus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipHapus.Click
+        HapusGambar()
+        Reset()
+        DapatEditGambar(False)
+        TampilkanGambar()
+    End Sub
+
+    Private Sub tipReset_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipReset.Click
+        Reset()
+        DapatEditGambar(False)
+    End Sub
+
+    Private Sub tipTampilkanGambar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTampilkanGambar.Click
+        Dim frmtampilgambar As New FrmContainer()
+        Dim panelgambar As New Panel()
+        Dim pictampilgambar As New PictureBox()
+
+        pictampilgambar.Image = picGambar.Image
+        pictampilgambar.SizeMode = PictureBoxSizeMode.AutoSize
+
+        ' Place the image in the center of the form.
+        If (pictampilgambar.Height < frmtampilgambar.Height) And (pictampilgambar.Width < frmtampilgambar.Width) Then
+            pictampilgambar.Top = (frmtampilgambar.Height - pictampilgambar.Height) / 2
+            pictampilgambar.Left = (frmtampilgambar.Width - pictampilgambar.Width) / 2
+        End If
+
+        panelgambar.Controls.Add(pictampilgambar)
+        panelgambar.AutoScroll = True
+        frmtampilgambar.Controls.Add(panelgambar)
+        panelgambar.Dock = DockStyle.Fill
+
+        frmtampilgambar.ShowDialog()
+    End Sub
+
+    Private Sub Reset()
+        txtNama.Text = ""
+        txtPath.Text = ""
+        picGambar.Image = Nothing
+
+        objCancel.Cancel = False
+
+        DapatEditGambar(False)
+
+        TampilkanGambar()
+    End Sub
+
+    Private Sub TampilkanGambar()
+        Try
+            Dim objGambarListCriteria = GambarList.CriteriaInfo.NewCriteriaInfo
+
+            objGambarListCriteria.IdProperti = mID
+
+            objGambarList = GambarList.GetGambarList(objGambarListCriteria)
+
+            bsGambar.DataSource = objGambarList
+            grdGambar.DataSource = bsGambar
+
+        Catch Ex As Exception
+            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanGambar")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' True means a row is open, so Save and Delete are on and Add is off. False means no row is
+    ''' open, so only Add is on. The last check keeps Add off for group 3 either way, and group 3
+    ''' never gets Save or Delete.
+    ''' </summary>
+    Private Sub DapatEditGambar(ByVal objStatus As Boolean)
+        If objStatus = True Then
+            If objUser.IdKelompokUser <> 3 Then
+                tipGambar.Items("tipSimpan").Enabled = True
+                tipGambar.Items("tipHapus").Enabled = True
+                tipGambar.Items("tipTambah").Enabled = False
+            End If
+        Else
+            tipGambar.Items("tipSimpan").Enabled = False
+            tipGambar.Items("tipHapus").Enabled = False
+            tipGambar.Items("tipTambah").Enabled = True
+        End If
+
+        If objUser.IdKelompokUser = 3 Then
+            tipGambar.Items("tipTambah").Enabled = False
+        End If
+    End Sub
+
+    Private Sub TambahGambar()
+        Try
+            objGambar = [Lib].Gambar.NewGambar
+
+            With objGambar
+                .Nama = txtNama.Text
+                .Path = txtPath.Text
+                .IdProperti = mID
+                .Save()
+
+                AddImageExtended()
+
+                TampilkanGambar()
+
+                MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strGambar)
+            End With
+
+        Catch Ex As Exception
+            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error Method in TambahGambar")
+        End Try
+    End Sub
+
+    Private Sub SimpanGambar()
+        Try
+            With objGambar
+                .Nama = txtNama.Text
+                .Path = txtPath.Text
+            End With
+
+            ' The clone is saved and its result replaces objGambar, because CSLA's Save returns a
+            ' new object. If saving fails, objGambar keeps its edits and is not half-updated.
+            Dim objGambarClone = objGambar.Clone
+
+            objGambar = objGambarClone.Save(True)
+
+            AddImageExtended()
+
+            TampilkanGambar()
+
+            MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strGambar)
+        Catch Ex As Exception
+            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanGambar")
+        End Try
+    End Sub
+
+    Private Sub HapusGambar()
+        Try
+            Dim objResultGambarHapus As New MsgBoxResult
+
+            objResultGambarHapus = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strGambar)
+
+            If objResultGambarHapus = MsgBoxResult.Yes Then
+                [Lib].Gambar.DeleteGambar(grdGambar.SelectedRows(0).Cells("id").Value)
+
+                TampilkanGambar()
+
+                MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.msgboxDelete)
+            End If
+        Catch Ex As Exception
+            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method HapusGambar")
+        End Try
+    End Sub
+
+    Private Sub AddImageExtended()
+        If System.IO.Directory.Exists(Application.StartupPath & "\img\") = False Then
+            System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\img\")
+        End If
+
+        ' Double-clicking a row points FileName at the stored copy in the img folder. In that case
+        ' no new file was picked, and nothing is deleted or copied.
+        If opDlgGambar.FileName <> Application.StartupPath & "\img\" & opDlgGambar.SafeFileName Then
+            ' File.Copy without overwrite throws when the target exists, so any same-named file is
+            ' removed first. A new file with the same name therefore replaces the picture of every
+            ' record whose Path has that name.
+            If System.IO.File.Exists(Application.StartupPath & "\img\" & opDlgGambar.SafeFileName) = True Then
+                System.IO.File.Delete(Application.StartupPath & "\img\" & opDlgGambar.SafeFileName)
+            End If
+
+            System.IO.File.Copy(opDlgGambar.FileName, Application.StartupPath & "\img\" & opDlgGambar.SafeFileName)
+            tipTampilkanGambar.Enabled = True
+        Else
+            tipTampilkanGambar.Enabled = False
+        End If
+
+    End Sub
+
+
+    Public Sub New(ByVal id As Long, ByVal idUser As Long)
+        Dim objGambarNewcriteria As GambarList.CriteriaInfo
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        mID = id
+
+        objGambarNewcriteria = GambarList.CriteriaInfo.NewCriteriaInfo()
+        objGambarNewcriteria.IdProperti = mID
+
+        objGambarList = GambarList.GetGambarList(objGambarNewcriteria)
+
+        objUser = [Lib].User.GetUser(idUser)
+
+        'validasi user sebagai customer(3)
+        Select Case objUser.IdKelompokUser
+            Case 3
+                ' Group 3 starts with every editing button and the zoom button off, before the
+                ' first list load.
+                tipGambar.Items("tipTambah").Enabled = False
+                tipGambar.Items("tipSimpan").Enabled = False
+                tipGambar.Items("tipHapus").Enabled = False
+                tipTampilkanGambar.Enabled = False
+        End Select
+
+        TampilkanGambar()
+    End Sub
+
+    Private Sub grdGambar_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdGambar.DoubleClick
+        Try
+            If grdGambar.Rows.Count > 0 Then
+                objGambar = [Lib].Gambar. _
+                    GetGambar(grdGambar.SelectedRows(0).Cells("id").Value)
+
+                With objGambar
+                    ' With no Path, or no file in img, nothing is loaded and zoom is off. The name
+                    ' is still shown and editing is still enabled.
+                    If .Path <> String.Empty Then
+                        If System.IO.File.Exists(Application.StartupPath & "\img\" & .Path) Then
+                            picGambar.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\" & .Path)
+                            txtPath.Text = .Path
+                            ' Setting FileName to the img copy makes AddImageExtended treat a
+                            ' later save as "file unchanged".
+                            opDlgGambar.FileName = Application.StartupPath & "\img\" & .Path
+                            tipTampilkanGambar.Enabled = True
+                        Else
+                            tipTampilkanGambar.Enabled = False
+                        End If
+                    Else
+                        tipTampilkanGambar.Enabled = False
+                    End If
+
+                    txtNama.Text = .Nama
+                    DapatEditGambar(True)
+                End With
+            End If
+        Catch Ex As Exception
+            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method iggrdGambar_DoubleClickRow")
+        End Try
+    End Sub
+
+    Private Sub validasiGambarExtended()
+        ' The flag is cleared first because each check below only ever sets it to True.
+        objCancel.Cancel = False
+
+        validasiNamaGambarExtended()
+        validasiPathGambarExtended()
+    End Sub
+
+    Private Sub validasiNamaGambarExtended()
+        If txtNama.Text = "" Then
+            errGambar.SetError(txtNama, My.Resources.errKosong)
+            objCancel.Cancel = True
+        Else
+            errGambar.SetError(txtNama, "")
+        End If
+    End Sub
+
+    Private Sub validasiPathGambarExtended()
+        If txtPath.Text = "" Then
+            errGambar.SetError(btnGambar, My.Resources.errKosong)
+            objCancel.Cancel = True
+        Else
+            errGambar.SetError(btnGambar, "")
+        End If
+    End Sub
+
+    Private Sub btnGambar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGambar.Click
+        Try
+            opDlgGambar.ShowDialog()
+            If opDlgGambar.FileName <> String.Empty Then
+                If System.IO.File.Exists(opDlgGambar.FileName) Then
+                    ' Only the file name is stored in Path. For example, picking
+                    ' C:\Photos\front.jpg stores "front.jpg", and the copy becomes
+                    ' StartupPath\img\front.jpg.
+                    txtPath.Text = opDlgGambar.SafeFileName
+                    picGambar.Image = System.Drawing.Image.FromFile(opDlgGambar.FileName)
+                End If
+            End If
+        Catch Ex As Exception
+            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method igbtnGambarExtended_Click")
+        End Try
+    End Sub
+
+    Private Sub Gambar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        'menggantikan text tooltip
+        With tipGambar
+            .Items("tipTambah").Text = My.Resources.btnTambah
+            .Items("tipSimpan").Text = My.Resources.btnSimpan
+            .Items("tipHapus").Text = My.Resources.btnHapus
+            .Items("tipReset").Text = My.Resources.btnReset
+            .Items("tipTampilkanGambar").Text = My.Resources.btnTampilkanGambar
+        End With
+
+        'menggantikan text label
+        lblNama.Text = My.Resources.strNama
+        lblGambar.Text = My.Resources.strGambar
+
+        'menggantikan text header gird
+        grdGambar.Columns("Nama").HeaderText = My.Resources.strGambar
+        ' Hidden columns keep their values, and the id cell is still read on double-click and
+        ' delete.
+        grdGambar.Columns("id").Visible = False
+        grdGambar.Columns("Path").Visible = False
+        grdGambar.Columns("idProperti").Visible = False
+    End Sub
+
+
+End Class

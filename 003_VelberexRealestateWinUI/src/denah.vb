@@ -1,0 +1,309 @@
+Imports Velberex.Realestate.Win.Lib
+Imports System.IO
+Imports Csla
+Imports System.ComponentModel
+
+
+Public Class denah
+
+    Private objDenahList As DenahList
+    Private objDenah As Velberex.Realestate.Win.Lib.Denah
+    Private objCancel As CancelEventArgs
+    Private objUser As User
+
+    Private mID As Long
+
+    Private Sub tipTambah_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTambah.Click
+        validasiDenahExtended()
+        If Not objCancel.Cancel Then
+            TambahDenah()
+            ResetKomponenDenah()
+            TampilkanDenah()
+        End If
+    End Sub
+
+    Private Sub tipSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
+        validasiDenahExtended()
+        If Not objCancel.Cancel Then
+            SimpanDenah()
+            ResetKomponenDenah()
+            TampilkanDenah()
+            DapatEditDenah(False)
+        End If
+    End Sub
+
+    Private Sub tipHapus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipHapus.Click
+        HapusDenah()
+        ResetKomponenDenah()
+        DapatEditDenah(False)
+        TampilkanDenah()
+    End Sub
+
+    Private Sub tipReset_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipReset.Click
+        ResetKomponenDenah()
+        DapatEditDenah(False)
+    End Sub
+
+        Private Sub tipTampilkanGambar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTampilkanGambar.Click
+            Dim objContainer As FrmContainer = New FrmContainer
+            Dim pnl As Panel = New Panel
+            Dim pic As PictureBox = New PictureBox
+
+            ' The same Image object is shown in both boxes.
+            pic.Image = picDenah.Image
+            pic.SizeMode = PictureBoxSizeMode.AutoSize
+
+            ' The image is centred only if it is smaller than the form both ways. Otherwise it
+            ' stays at 0,0 so the scrolling panel can reach every edge. Example: form height 600
+            ' and image height 400 give Top 100.
+            If pic.Height < objContainer.Height And pic.Width < objContainer.Width Then
+                pic.Top = (objContainer.Height - pic.Height) / 2
+                pic.Left = (objContainer.Width - pic.Width) / 2
+            End If
+
+            pnl.Controls.Add(pic)
+            pnl.AutoScroll = True
+
+            objContainer.Controls.Add(pnl)
+            pnl.Dock = DockStyle.Fill
+            objContainer.ShowDialog()
+        End Sub
+
+    Private Sub denah_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+            With tipDenah
+                .Items("tipTambah").Text = My.Resources.btnTambah
+                .Items("tipSimpan").Text = My.Resources.btnSimpan
+                .Items("tipHapus").Text = My.Resources.btnHapus
+                .Items("tipReset").Text = My.Resources.btnReset
+                tipTampilkanGambar.Text = My.Resources.btnTampilkanGambar
+            End With
+
+            lblNama.Text = My.Resources.strNama
+            lblDenah.Text = My.Resources.strDenah
+
+            ' These columns are generated from the list bound in the constructor, which runs
+            ' before Load.
+            grdDenah.Columns("Nama").HeaderText = My.Resources.strDenah
+            grdDenah.Columns("id").Visible = False
+            grdDenah.Columns("Path").Visible = False
+            grdDenah.Columns("idProperti").Visible = False
+        End Sub
+
+    Public Sub New(ByVal id As Long, ByVal idUser As Long)
+        objCancel = New CancelEventArgs
+        objUser = User.NewUser()
+        InitializeComponent()
+        mID = id
+        objUser = User.GetUser(idUser)
+
+        ' User group 3 gets no add, save or delete. DapatEditDenah keeps this rule every time it
+        ' toggles the buttons.
+        If objUser.IdKelompokUser = 3 Then
+            tipDenah.Items("tipTambah").Enabled = False
+            tipDenah.Items("tipSimpan").Enabled = False
+            tipDenah.Items("tipHapus").Enabled = False
+        End If
+
+        TampilkanDenah()
+    End Sub
+
+    Private Sub ResetKomponenDenah()
+        txtDenah.Text = ""
+        txtPathDenah.Text = ""
+        picDenah.Image = Nothing
+
+        ' Clearing the flag lets the next click validate from scratch.
+        objCancel.Cancel = False
+        DapatEditDenah(False)
+    End Sub
+
+    Private Sub TampilkanDenah()
+        Try
+            Dim filter As DenahList.CriteriaInfo = DenahList.CriteriaInfo.NewCriteriaInfo
+            filter.IdProperti = CStr(mID)
+            objDenahList = DenahList.GetDenahList(filter)
+            bsDenah.DataSource = objDenahList
+            grdDenah.DataSource = bsDenah
+        Catch exp As Exception
+            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanDenah")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' True means a row is open for editing: save and delete on, add off. False leaves only add on.
+    ''' </summary>
+    Private Sub DapatEditDenah(ByVal objStatus As Boolean)
+        If objStatus Then
+            If objUser.IdKelompokUser <> 3 Then
+                tipDenah.Items("tipSimpan").Enabled = True
+                tipDenah.Items("tipHapus").Enabled = True
+                tipDenah.Items("tipTambah").Enabled = False
+            End If
+        Else
+            tipDenah.Items("tipSimpan").Enabled = False
+            tipDenah.Items("tipHapus").Enabled = False
+            tipDenah.Items("tipTambah").Enabled = True
+        End If
+
+        If objUser.IdKelompokUser = 3 Then
+            tipDenah.Items("tipTambah").Enabled = False
+        End If
+    End Sub
+
+    Private Sub TambahDenah()
+        Try
+            objDenah = Velberex.Realestate.Win.Lib.Denah.NewDenah
+            With objDenah
+                .Nama = txtDenah.Text
+                .Path = txtPathDenah.Text
+                ' mID must fit in an Integer or CInt throws OverflowException.
+                .IdProperti = CInt(mID)
+                ' The record is saved before the image is copied. If AddDenah then throws, the
+                ' record stays saved and only the message is shown.
+                .Save()
+
+                AddDenah()
+
+                TampilkanDenah()
+                MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strDenah)
+            End With
+
+        Catch exp As Exception
+            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error Method in TambahDenah")
+        End Try
+    End Sub
+
+    Private Sub SimpanDenah()
+        Try
+            With objDenah
+                .Nama = txtDenah.Text
+                .Path = txtPathDenah.Text
+            End With
+
+            ' Saving a clone leaves objDenah holding the edited values if Save throws. On success
+            ' objDenah becomes the object Save returns. Save(True) forces an update.
+            Dim clone As Velberex.Realestate.Win.Lib.Denah = objDenah.Clone
+            objDenah = clone.Save(True)
+
+            AddDenah()
+
+            TampilkanDenah()
+            MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strDenah)
+        Catch exp As Exception
+            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanDenah")
+        End Try
+    End Sub
+
+    Private Sub HapusDenah()
+        Try
+            Dim result As New MsgBoxResult
+            result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDenah)
+            If result = MsgBoxResult.Yes Then
+                ' A selected row is needed. Without one, SelectedRows(0) throws and the message is
+                ' shown.
+                Velberex.Realestate.Win.Lib.Denah.DeleteDenah(CInt(grdDenah.SelectedRows(0).Cells("id").Value))
+
+                TampilkanDenah()
+                MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.strDenah)
+            End If
+        Catch exp As Exception
+            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method HapusDenah")
+        End Try
+    End Sub
+
+    Private Sub AddDenah()
+        If Not Directory.Exists(Application.StartupPath + "\denah\") Then
+            Directory.CreateDirectory(My.Application.Info.DirectoryPath + "\denah\")
+        End If
+
+        ' The copy is skipped only when the dialog already points at the stored copy in the denah
+        ' folder, as set on double-click. File.Copy will not overwrite, so any same-named file is
+        ' deleted first.
+        If opDlgDenah.FileName <> Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName Then
+            If File.Exists(Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName) Then
+                File.Delete(Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName)
+            End If
+
+            File.Copy(opDlgDenah.FileName, Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName)
+            tipTampilkanGambar.Enabled = True
+        Else
+            tipTampilkanGambar.Enabled = False
+        End If
+    End Sub
+
+    Private Sub grdDenah_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdDenah.DoubleClick
+        Try
+            If grdDenah.Rows.Count > 0 Then
+                objDenah = Velberex.Realestate.Win.Lib.Denah.GetDenah(grdDenah.SelectedRows(0).Cells("id").Value)
+                With objDenah
+                    If .Path <> String.Empty Then
+                        If File.Exists(Application.StartupPath + "\denah\" + .Path) Then
+                            picDenah.Image = Image.FromFile(Application.StartupPath + "\denah\" + .Path)
+                            txtPathDenah.Text = .Path
+                            ' Pointing the dialog at the stored copy lets a later save skip
+                            ' copying it onto itself.
+                            opDlgDenah.FileName = Application.StartupPath + "\denah\" + .Path
+                            tipTampilkanGambar.Enabled = True
+                        Else
+                            tipTampilkanGambar.Enabled = False
+                        End If
+                    Else
+                        tipTampilkanGambar.Enabled = False
+                    End If
+
+                    txtDenah.Text = .Nama
+
+                    DapatEditDenah(True)
+                End With
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method iggrdDenah_DoubleClickRow")
+        End Try
+    End Sub
+
+    Private Sub validasiDenahExtended()
+        ' The flag is cleared first so both checks run and mark every empty field at once.
+        objCancel.Cancel = False
+
+        validasiNamaDenahExtended()
+        validasiPathDenahExtended()
+    End Sub
+
+    Private Sub validasiNamaDenahExtended()
+        If txtDenah.Text = "" Then
+            errDenah.SetError(txtDenah, My.Resources.errKosong)
+            objCancel.Cancel = True
+        Else
+            errDenah.SetError(txtDenah, "")
+        End If
+    End Sub
+
+    Private Sub validasiPathDenahExtended()
+        If txtPathDenah.Text = "" Then
+            ' The error icon sits on the button because the path comes from the dialog.
+            errDenah.SetError(btnDenah, My.Resources.errKosong)
+            objCancel.Cancel = True
+        Else
+            errDenah.SetError(btnDenah, "")
+        End If
+    End Sub
+
+        Private Sub btnDenah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDenah.Click
+            Try
+                opDlgDenah.ShowDialog()
+                ' FileName may still hold the designer default or an earlier pick, so only a file
+                ' that exists is taken.
+                If opDlgDenah.FileName <> String.Empty Then
+                    If File.Exists(opDlgDenah.FileName) Then
+                        ' Only the bare file name is stored. Images with the same name from
+                        ' different folders end up in one file in the denah folder.
+                        txtPathDenah.Text = opDlgDenah.SafeFileName
+                        picDenah.Image = Image.FromFile(opDlgDenah.FileName)
+                    End If
+                End If
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method igbtnGambarExtended_Click")
+            End Try
+        End Sub
+
+    End Class
