@@ -115,7 +115,7 @@ Public Class FrmMain
 
     Private Sub tipKontak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipKontak.Click
         pnlContent.Controls.Clear()
-        Dim flatKontak As New Kontak
+        Dim flatKontak As New Velberex.Realestate.Win.UI.Kontak
         pnlContent.Controls.Add(flatKontak)
         With flatKontak
             .Show()

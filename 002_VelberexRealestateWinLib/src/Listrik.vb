@@ -26,7 +26,7 @@ Public Class Listrik
         End Get
     End Property
 
-    Public Property d() As String
+    Public Property Listrik() As String
         Get
             CanReadProperty(True)
             Return mListrik

@@ -548,7 +548,7 @@ Imports Csla
 
                   Using cmd As SqlClient.SqlCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
                           If Not Criteria.CriteriaInfo Is Nothing Then
                               .Parameters.AddWithValue("@IdDaerah", Criteria.CriteriaInfo.IdDaerah)
@@ -623,7 +623,7 @@ Imports Csla
 
                   Using cmd As OleDb.OleDbCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
                           If Not Criteria.CriteriaInfo Is Nothing Then
                               .Parameters.AddWithValue("@IdDaerah", Criteria.CriteriaInfo.IdDaerah)
@@ -706,7 +706,7 @@ Imports Csla
 
                   Using cmd As SqlClient.SqlCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
 
                           .Parameters.AddWithValue("@Id", mId)
@@ -751,7 +751,7 @@ Imports Csla
 
                   Using cmd As OleDb.OleDbCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
 
                           ' Keep this order in step with the column list and the VALUES list in
@@ -801,7 +801,7 @@ Imports Csla
                   If MyBase.IsDirty Then
                       Using cmd As SqlClient.SqlCommand = conn.CreateCommand()
                           With cmd
-                              .CommandType = Data.CommandType.Text
+                              .CommandType = CommandType.Text
                               .CommandText = sqlstring
 
                               ' SqlClient binds by name here. The list still follows the order
@@ -844,7 +844,7 @@ Imports Csla
                   If MyBase.IsDirty Then
                       Using cmd As OleDb.OleDbCommand = conn.CreateCommand()
                           With cmd
-                              .CommandType = Data.CommandType.Text
+                              .CommandType = CommandType.Text
                               .CommandText = sqlstring
 
                               .Parameters.AddWithValue("@IdDaerah", mIdDaerah)
@@ -903,7 +903,7 @@ Imports Csla
 
                   Using cmd As SqlClient.SqlCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
 
                           If Not Criteria.CriteriaInfo Is Nothing Then
@@ -941,7 +941,7 @@ Imports Csla
 
                   Using cmd As OleDb.OleDbCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
 
                           If Not Criteria.CriteriaInfo Is Nothing Then
@@ -1298,7 +1298,7 @@ Imports Csla
 
                   Using cmd As SqlClient.SqlCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
 
                           Using r As New Csla.Data.SafeDataReader(.ExecuteReader)
@@ -1319,7 +1319,7 @@ Imports Csla
 
                   Using cmd As OleDb.OleDbCommand = conn.CreateCommand()
                       With cmd
-                          .CommandType = Data.CommandType.Text
+                          .CommandType = CommandType.Text
                           .CommandText = sqlstring
 
                           Using r As New Csla.Data.SafeDataReader(.ExecuteReader)

@@ -313,5 +313,42 @@ Public Class PropertiInfo
         Return CStr(mId)
     End Function
 
+    ''' <summary>
+    ''' Reads one row of MST_VIEW_PROPERTI; the caller has already advanced the reader with Read.
+    ''' </summary>
+    Friend Sub New(ByVal dr As Csla.Data.SafeDataReader)
+        With dr
+            mId = .GetInt32("Id")
+            mIdDaerah = .GetInt32("IdDaerah")
+            mIdTransaksi = .GetInt32("IdTransaksi")
+            mIdHadap = .GetInt32("IdHadap")
+            mIdSertifikat = .GetInt32("IdSertifikat")
+            mIdKontak = .GetInt32("IdKontak")
+            mIdStatus = .GetInt32("IdStatus")
+            mIdTipe = .GetInt32("IdTipe")
+            mIdListrik = .GetInt32("IdListrik")
+            mLokasi = .GetString("Lokasi")
+            mHarga = CLng(.Item("Harga"))
+            mLT = .GetInt32("LT")
+            mLB = .GetInt32("LB")
+            mTLP = .GetInt32("TLP")
+            mKT = .GetInt32("KT")
+            mKM = .GetInt32("KM")
+            mGambar = .GetString("Gambar")
+            mDeskripsi = .GetString("Deskripsi")
+            mCreatedOn = .GetSmartDate("CreatedOn")
+            mLastUpdate = .GetSmartDate("LastUpdate")
+            mDaerah = .GetString("Daerah")
+            mTipe = .GetString("Tipe")
+            mTransaksi = .GetString("Transaksi")
+            mHadap = .GetString("Hadap")
+            mSertifikat = .GetString("Sertifikat")
+            mKontak = .GetString("Kontak")
+            mStatus = .GetString("Status")
+            mListrik = .GetString("Listrik")
+            mSaleable = .GetBoolean("Saleable")
+        End With
+    End Sub
+
 #End Region
 End Class

@@ -31,7 +31,7 @@ Public Class Sertifikat
     ''' Property e holds the certificate name. String.Equals is case-sensitive, so changing
     ''' "abc" to "ABC" counts as a change and marks the object dirty.
     ''' </summary>
-    Public Property e() As String
+    Public Property Sertifikat() As String
         Get
             CanReadProperty(True)
             Return mSertifikat

@@ -28,7 +28,7 @@ Public Class Transaksi
         End Get
     End Property
 
-    Public Property NamaTransaksi() As String
+    Public Property Transaksi() As String
         Get
             CanReadProperty(True)
             Return mTransaksi

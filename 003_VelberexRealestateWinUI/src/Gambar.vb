@@ -13,7 +13,7 @@ Public Class Gambar
 
     Private objCancel As New CancelEventArgs
 
-    Private objUser As User
+    Private objUser As [Lib].User
 
     Private mID As Long
 

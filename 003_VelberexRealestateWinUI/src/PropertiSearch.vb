@@ -15,7 +15,7 @@ Public Class PropertiSearch
     Dim objProperti As Properti
     Dim objHargaPencarianList As HargaPencarianList
     Dim objCancel As New CancelEventArgs
-    Dim objUser As User
+    Dim objUser As [Lib].User
 
 #Region "Display Data"
 
@@ -302,12 +302,12 @@ Public Class PropertiSearch
     ''' has Tambah disabled. The NewUser object is replaced at once.
     ''' </summary>
     Sub New(ByVal idUser As Long)
-        objUser = User.NewUser()
+        objUser = [Lib].User.NewUser()
         ' This call is required by the designer.
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Me.objUser = User.GetUser(idUser)
+        Me.objUser = [Lib].User.GetUser(idUser)
         If Me.objUser.IdKelompokUser = 3 Then
             Me.tipProperti.Items("tipTambah").Enabled = False
         End If

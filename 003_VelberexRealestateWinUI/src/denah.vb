@@ -9,7 +9,7 @@ Public Class denah
     Private objDenahList As DenahList
     Private objDenah As Velberex.Realestate.Win.Lib.Denah
     Private objCancel As CancelEventArgs
-    Private objUser As User
+    Private objUser As [Lib].User
 
     Private mID As Long
 
@@ -91,10 +91,10 @@ Public Class denah
 
     Public Sub New(ByVal id As Long, ByVal idUser As Long)
         objCancel = New CancelEventArgs
-        objUser = User.NewUser()
+        objUser = [Lib].User.NewUser()
         InitializeComponent()
         mID = id
-        objUser = User.GetUser(idUser)
+        objUser = [Lib].User.GetUser(idUser)
 
         ' User group 3 gets no add, save or delete. DapatEditDenah keeps this rule every time it
         ' toggles the buttons.

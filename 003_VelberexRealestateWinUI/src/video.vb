@@ -6,7 +6,7 @@ Public Class video
     Private objVideoList As videoList
     Private objVideo As Velberex.Realestate.Win.Lib.Video
     Private objCancel As New ComponentModel.CancelEventArgs
-    Private objUser As User = User.NewUser
+    Private objUser As [Lib].User = [Lib].User.NewUser
     Private mID As Long
 
 #Region "Event"
@@ -53,7 +53,7 @@ Public Class video
         ' Add any initialization after the InitializeComponent() call.
         mID = id
 
-        objUser = User.GetUser(idUser)
+        objUser = [Lib].User.GetUser(idUser)
 
         ' Group 3 gets no add, save or delete actions from the start.
         Select Case objUser.IdKelompokUser
