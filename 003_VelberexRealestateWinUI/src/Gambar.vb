@@ -257,7 +257,7 @@ Public Class Gambar
                     ' is still shown and editing is still enabled.
                     If .Path <> String.Empty Then
                         If System.IO.File.Exists(Application.StartupPath & "\img\" & .Path) Then
-                            picGambar.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\" & .Path)
+                            picGambar.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/" & .Path)
                             txtPath.Text = .Path
                             ' Setting FileName to the img copy makes AddImageExtended treat a
                             ' later save as "file unchanged".

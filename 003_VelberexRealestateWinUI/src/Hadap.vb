@@ -8,7 +8,7 @@ Public Class Hadap
     Dim objCancel As New CancelEventArgs()
 #Region "Tip Method"
 
-    Private Sub tipTampilkanData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tipTampilkanData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTampilkanData.Click
         TampilkanData()
     End Sub
 

@@ -366,7 +366,7 @@ Public Class Kontak
     ''' This loads the first selected row's contact into the fields by its hidden id column and
     ''' switches to edit mode. The fields are reset first so stale error icons are removed.
     ''' </summary>
-    Private Sub grdKontak_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub grdKontak_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdKontak.DoubleClick
         If grdKontak.Rows.Count > 0 Then
             ResetKomponen()
             objKontak = [Lib].Kontak.GetKontak( _

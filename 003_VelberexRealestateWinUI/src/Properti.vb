@@ -155,20 +155,20 @@ Public Class Properti
             If Not objProperti Is Nothing Then
                 With objProperti
                     txtLokasi.Text = .Lokasi
-                    cboDaerah.SelectedItem = .IdDaerah
-                    cboTipe.SelectedItem = .IdTipe
-                    cboTransaksi.SelectedItem = .IdTransaksi
+                    cboDaerah.SelectedValue = CLng(.IdDaerah)
+                    cboTipe.SelectedValue = CLng(.IdTipe)
+                    cboTransaksi.SelectedValue = CLng(.IdTransaksi)
                     txtHarga.Text = .Harga
-                    cboSertifikat.SelectedItem = .IdSertifikat
+                    cboSertifikat.SelectedValue = CLng(.IdSertifikat)
                     txtLuasBangunan.Text = .LB
                     txtLuasTanah.Text = .LT
                     txtTelepon.Text = .TLP
                     txtKamarTidur.Text = .KT
                     txtKamarMandi.Text = .KM
-                    cboListrik.SelectedItem = .IdListrik
-                    cboStatus.SelectedItem = .IdStatus
-                    cboKontak.SelectedItem = .IdKontak
-                    cboHadap.SelectedItem = .IdHadap
+                    cboListrik.SelectedValue = CLng(.IdListrik)
+                    cboStatus.SelectedValue = CLng(.IdStatus)
+                    cboKontak.SelectedValue = CLng(.IdKontak)
+                    cboHadap.SelectedValue = CLng(.IdHadap)
                     txtDeskripsi.Text = .Deskripsi
                     chkSaleable.Checked = .Saleable
 
@@ -179,7 +179,7 @@ Public Class Properti
                             txtGambar.Text = .Gambar
                             ' Image.FromFile keeps the file open for as long as the image lives.
                             ' This file under img therefore stays locked while it is shown.
-                            picProperti.Image = System.Drawing.Image.FromFile(Application.StartupPath & "\img\" & .Gambar)
+                            picProperti.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/" & .Gambar)
                             ' Pointing the dialog at the copy already in img makes AddImage skip
                             ' the copy when the record is saved without picking a new image.
                             opDlgGambar.FileName = Application.StartupPath + "\img\" + .Gambar

@@ -481,18 +481,18 @@ Public Class PropertiSearch
 
 #Region "Harga"
 
-    Private Sub cboHargaPencarian_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboHargaPencarian_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboHargaPencarian.SelectionChangeCommitted
         Me.txtHarga.Text = String.Empty
         Me.txtHargaAntara.Text = String.Empty
     End Sub
 
-    Private Sub txtHarga_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHarga_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
         If Me.txtHarga.Text <> String.Empty Then
             Me.cboHargaPencarian.Text = ""
         End If
     End Sub
 
-    Private Sub txtHargaAntara_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHargaAntara_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHargaAntara.TextChanged
         If Me.txtHargaAntara.Text <> String.Empty Then
             Me.cboHargaPencarian.Text = ""
         End If

@@ -238,7 +238,7 @@ Public Class denah
                 With objDenah
                     If .Path <> String.Empty Then
                         If File.Exists(Application.StartupPath + "\denah\" + .Path) Then
-                            picDenah.Image = Image.FromFile(Application.StartupPath + "\denah\" + .Path)
+                            picDenah.Image = Image.FromFile(Application.StartupPath + "/denah/" + .Path)
                             txtPathDenah.Text = .Path
                             ' Pointing the dialog at the stored copy lets a later save skip
                             ' copying it onto itself.
