@@ -84,16 +84,19 @@ Public Class Database
                     Dim cnn As New OleDb.OleDbConnection
                     cnn.ConnectionString = connAccess(Me.Data)
                     cnn.Open()
+                    cnn.Close()
                 Case DatabaseMode.sqlserver
                     Dim cnn As New SqlClient.SqlConnection
                     cnn.ConnectionString = connSqlServer(Me.Data)
                     cnn.Open()
+                    cnn.Close()
                 ' Any mode other than access or sqlserver uses the bundled db\realestate6.0.mdb
                 ' under the application folder.
                 Case Else
                     Dim cnn As New OleDb.OleDbConnection
                     cnn.ConnectionString = connAccess(My.Application.Info.DirectoryPath & "\db\realestate6.0.mdb")
                     cnn.Open()
+                    cnn.Close()
             End Select
         Catch ex As Exception
             MsgBox(My.Resources.errDatabase, vbExclamation, My.Resources.NamaProduk)

@@ -91,7 +91,10 @@ Public Class DataPortal
         Dim args As Object() = If(criteria Is Nothing, New Object() {}, New Object() {criteria})
         Dim attr As TransactionalAttribute = CType(Attribute.GetCustomAttribute(method, GetType(TransactionalAttribute)), TransactionalAttribute)
         Try
-            If attr IsNot Nothing AndAlso attr.TransactionType <> TransactionalTypes.Manual Then
+            ' Mono's System.Transactions throws once SqlClient has committed or rolled back an
+            ' enlisted connection (the work is done, the scope fails), so under Mono the method
+            ' runs without an ambient transaction.
+            If attr IsNot Nothing AndAlso attr.TransactionType <> TransactionalTypes.Manual AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                 Using scope As New TransactionScope
                     method.Invoke(obj, args)
                     scope.Complete()
@@ -101,8 +104,6 @@ Public Class DataPortal
             End If
         Catch ex As TargetInvocationException
             Throw New DataPortalException("DataPortal." & operation & " failed (" & ex.InnerException.Message & ")", ex.InnerException)
-        Catch ex As TransactionException
-            Throw New DataPortalException("DataPortal." & operation & " failed (" & ex.Message & ")", ex)
         End Try
     End Sub
 
