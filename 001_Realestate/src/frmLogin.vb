@@ -97,11 +97,12 @@ Public Class frmLogin
                     End With
 
                     objUser = ML.User.GetUser(objCriteriaInfo)
-                    ' The form is only hidden, not closed, so the caller can still read
+                    ' Setting DialogResult ends the dialog and only hides the form (a plain Hide
+                    ' leaves the main window disabled under Mono), so the caller can still read
                     ' GLOBAL_USERID afterwards.
                     GLOBAL_USERID = CInt(objUser.Id)
 
-                    Me.Hide()
+                    Me.DialogResult = DialogResult.OK
                 Else
                     errLogin.SetError(txtUsername, My.Resources.errLogin)
                 End If
