@@ -97,11 +97,11 @@ Public Class frmLogin
                     End With
 
                     objUser = ML.User.GetUser(objCriteriaInfo)
-                    ' The form is only hidden, not closed, so the caller can still read
-                    ' GLOBAL_USERID afterwards.
+                    ' DialogResult ends ShowDialog (Mono re-enables the main window only then, not on
+                    ' Hide); the form is not disposed, so the caller can still read GLOBAL_USERID.
                     GLOBAL_USERID = CInt(objUser.Id)
 
-                    Me.Hide()
+                    Me.DialogResult = DialogResult.OK
                 Else
                     errLogin.SetError(txtUsername, My.Resources.errLogin)
                 End If
