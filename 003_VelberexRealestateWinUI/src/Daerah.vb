@@ -81,7 +81,7 @@ Public Class Daerah
             grdDaerah.DataSource = bsDaerah
 
             'Hidden Field Kode
-            grdDaerah.Columns("id").Visible = False
+            grdDaerah.Columns("Id").Visible = False
         Catch ex As Csla.DataPortalException
             MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Catch ex As Exception

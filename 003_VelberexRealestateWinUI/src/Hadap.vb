@@ -52,7 +52,7 @@ Public Class Hadap
 
         lblHadap.Text = My.Resources.strHadap
         grdHadap.Columns.Item("Hadap").HeaderText = My.Resources.strHadap
-        grdHadap.Columns.Item("id").Visible = False
+        grdHadap.Columns.Item("Id").Visible = False
     End Sub
 
     Private Sub ResetKomponen()

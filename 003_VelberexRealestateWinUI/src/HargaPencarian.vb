@@ -76,7 +76,7 @@ Public Class HargaPencarian
                 .Columns("Keterangan").HeaderText = My.Resources.strHargaPencarian
                 .Columns("HargaMin").HeaderText = My.Resources.strHargaMin
                 .Columns("HargaMax").HeaderText = My.Resources.strHargaMax
-                .Columns("id").Visible = False
+                .Columns("Id").Visible = False
             End With
 
             With grdHargaPencarian

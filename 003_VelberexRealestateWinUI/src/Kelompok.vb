@@ -58,7 +58,7 @@ Public Class Kelompok
         ' The grid columns come from the binding made by TampilkanData above, so this must run
         ' after that call.
         Me.grdKelompok.Columns("Kelompok").HeaderText = My.Resources.strKelompok
-        Me.grdKelompok.Columns("id").Visible = False
+        Me.grdKelompok.Columns("Id").Visible = False
     End Sub
 #End Region
 #End Region

@@ -182,6 +182,6 @@ Public Class Listrik
         lblListrik.Text = My.Resources.strListrik
 
         grdListrik.Columns("Listrik").HeaderText = My.Resources.strListrik
-        grdListrik.Columns("id").Visible = False
+        grdListrik.Columns("Id").Visible = False
     End Sub
 End Class

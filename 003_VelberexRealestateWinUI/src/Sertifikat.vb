@@ -46,7 +46,7 @@ Public Class Sertifikat
         End With
         lblSertifikat.Text = My.Resources.strSertifikat
         grdSertifikat.Columns("Sertifikat").HeaderText = My.Resources.strSertifikat
-        grdSertifikat.Columns("id").Visible = False
+        grdSertifikat.Columns("Id").Visible = False
     End Sub
 
 #Region " Method once call "

@@ -45,9 +45,9 @@ Public Class Status
         End With
         lblStatus.Text = My.Resources.strStatus
         grdStatus.Columns("Status").HeaderText = My.Resources.strStatus
-        ' Column lookup by name ignores case, so this hides the same column the double-click
-        ' handler reads as "Id".
-        grdStatus.Columns("id").Visible = False
+        ' Mono's column lookup by name minds case, so this is spelled "Id" as the double-click
+        ' handler reads it.
+        grdStatus.Columns("Id").Visible = False
     End Sub
 #End Region
 #Region "Business Methods"

@@ -66,7 +66,7 @@ Public Class Tipe
         Me.lblTipe.Text = My.Resources.strTipe
         ' Column names must match the property names of the list items.
         Me.grdTipe.Columns.Item("Tipe").HeaderText = My.Resources.strTipe
-        Me.grdTipe.Columns.Item("id").Visible = False
+        Me.grdTipe.Columns.Item("Id").Visible = False
     End Sub
     '' 
     '' Method untuk mengembalikan kondisi komponen-komponen yang ada pada form

@@ -65,7 +65,7 @@ Public Class Transaksi
         ' after that call.
         grdTransaksi.Columns("Transaksi").HeaderText = My.Resources.strTransaksi
 
-        grdTransaksi.Columns("id").Visible = False
+        grdTransaksi.Columns("Id").Visible = False
 
     End Sub
 
