@@ -1,20 +1,236 @@
-' The configuration lookups through the Lib, as their screens call it.
+Imports System.Windows.Forms
+Imports Screens = Velberex.Realestate.Win.UI
+
+' The configuration lookups: each screen as the Konfigurasi toolbar opens it (its Load lists the
+' table), then the Lib calls its Tambah, double-click, Simpan and Hapus make (they end in a MsgBox).
 Public Class LookupTests
 
+    Private Shared Function Unique(ByVal prefix As String) As String
+        Return prefix & " " & Guid.NewGuid.ToString("N").Substring(0, 8)
+    End Function
+
+    Private Shared Function Res(ByVal name As String) As String
+        Return New Resources.ResourceManager("Velberex.Realestate.Win.UI.Resources", GetType(Screens.Konfigurasi).Assembly).GetString(name)
+    End Function
+
+    ''' <summary>Shows Konfigurasi in a form and clicks one of its toolbar buttons.</summary>
+    Private Shared Function Open(ByVal button As String) As Control
+        Dim form As New Form
+        Dim konfigurasi As New Screens.Konfigurasi
+        form.Controls.Add(konfigurasi)
+        form.Show()
+        Ui.Invoke(konfigurasi, button & "_Click", Nothing, EventArgs.Empty)
+        Return Ui.Control(konfigurasi, "pnlContent").Controls(0)
+    End Function
+
+    ''' <summary>The Id the screen's grid lists for a name (read as its double-click reads it).</summary>
+    Private Shared Function ListedId(ByVal screen As String, ByVal column As String, ByVal name As String) As Object
+        Dim grid As DataGridView = Ui.Control(Open("tip" & screen), "grd" & screen)
+        Dim id As Object = Nothing
+        Assert.False(grid.Columns("Id").Visible)
+        For Each row As DataGridViewRow In grid.Rows
+            If row.Cells(column).Value = name Then id = row.Cells("Id").Value
+        Next
+        grid.FindForm.Dispose()
+        Assert.NotNull(id)
+        Return id
+    End Function
+
     <Fact>
-    Public Sub TipeIsAddedFetchedEditedListedAndDeleted()
+    Public Sub DaerahIsListedEditedAndDeleted()
+        Dim added As Daerah = Daerah.NewDaerah()
+        added.Daerah = Unique("Daerah")
+        added.Save()
+        Dim id As Long = ListedId("Daerah", "Daerah", added.Daerah)
+        Dim edited As Daerah = Daerah.GetDaerah(id)
+        edited.Daerah &= " baru"
+        edited.Clone.Save()
+        Assert.Equal(edited.Daerah, Daerah.GetDaerah(id).Daerah)
+        Assert.False(Daerah.UseOnProperty(id))
+        Daerah.DeleteDaerah(id)
+        Assert.False(Daerah.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub TipeIsListedEditedAndDeleted()
         Dim added As Tipe = Tipe.NewTipe()
-        added.Tipe = "Ruko " & Guid.NewGuid.ToString("N")
-        added = added.Save()
-        Assert.True(added.Id > 0)
-        Dim fetched As Tipe = Tipe.GetTipe(added.Id)
-        Assert.Equal(added.Tipe, fetched.Tipe)
-        fetched.Tipe &= " baru"
-        fetched.Save()
-        Assert.True(TipeList.GetTipeList().Contains(Tipe.GetTipe(added.Id).Tipe))
-        Assert.False(Tipe.UseOnProperty(CInt(added.Id)))
-        Tipe.DeleteTipe(added.Id)
-        Assert.False(Tipe.Exists(added.Id))
+        added.Tipe = Unique("Ruko")
+        added.Save()
+        Dim id As Long = ListedId("Tipe", "Tipe", added.Tipe)
+        Dim edited As Tipe = Tipe.GetTipe(id)
+        edited.Tipe &= " baru"
+        edited.Clone.Save()
+        Assert.True(TipeList.GetTipeList().Contains(edited.Tipe))
+        Assert.False(Tipe.UseOnProperty(id))
+        Tipe.DeleteTipe(id)
+        Assert.False(Tipe.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub TransaksiIsListedEditedAndDeleted()
+        Dim added As Transaksi = Transaksi.NewTransaksi()
+        added.Transaksi = Unique("Sewa")
+        added.Save()
+        Dim id As Long = ListedId("Transaksi", "Transaksi", added.Transaksi)
+        Dim edited As Transaksi = Transaksi.GetTransaksi(id)
+        edited.Transaksi &= " baru"
+        edited.Clone.Save()
+        Assert.Equal(edited.Transaksi, Transaksi.GetTransaksi(id).Transaksi)
+        Assert.False(Transaksi.UseOnProperty(id))
+        Transaksi.DeleteTransaksi(id)
+        Assert.False(Transaksi.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub HadapIsListedEditedAndDeleted()
+        Dim added As Hadap = Hadap.NewHadap()
+        added.Hadap = Unique("Timur")
+        added.Save()
+        Dim id As Long = ListedId("Hadap", "Hadap", added.Hadap)
+        Dim edited As Hadap = Hadap.GetHadap(id)
+        edited.Hadap &= " baru"
+        edited.Clone.Save()
+        Assert.Equal(edited.Hadap, Hadap.GetHadap(id).Hadap)
+        Assert.False(Hadap.UseOnProperty(id))
+        Hadap.DeleteHadap(id)
+        Assert.False(Hadap.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub StatusIsListedEditedAndDeleted()
+        Dim added As Status = Status.NewStatus()
+        added.Status = Unique("Terjual")
+        added.Save()
+        Dim id As Long = ListedId("Status", "Status", added.Status)
+        Dim edited As Status = Status.GetStatus(id)
+        edited.Status &= " baru"
+        edited.Clone.Save()
+        Assert.Equal(edited.Status, Status.GetStatus(id).Status)
+        Assert.False(Status.UseOnProperty(id))
+        Status.DeleteStatus(id)
+        Assert.False(Status.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub SertifikatIsListedEditedAndDeleted()
+        Dim added As Sertifikat = Sertifikat.NewSertifikat()
+        added.Sertifikat = Unique("HGB")
+        added.Save()
+        Dim id As Long = ListedId("Sertifikat", "Sertifikat", added.Sertifikat)
+        Dim edited As Sertifikat = Sertifikat.GetSertifikat(id)
+        edited.Sertifikat &= " baru"
+        edited.Clone.Save()
+        Assert.Equal(edited.Sertifikat, Sertifikat.GetSertifikat(id).Sertifikat)
+        Assert.False(Sertifikat.UseOnProperty(id))
+        Sertifikat.DeleteSertifikat(id)
+        Assert.False(Sertifikat.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub KelompokIsListedEditedAndDeleted()
+        Dim added As Kelompok = Kelompok.NewKelompok()
+        added.Kelompok = Unique("Penjual")
+        added.Save()
+        Dim id As Long = ListedId("Kelompok", "Kelompok", added.Kelompok)
+        Dim edited As Kelompok = Kelompok.GetKelompok(id)
+        edited.Kelompok &= " baru"
+        edited.Clone.Save()
+        Assert.Equal(edited.Kelompok, Kelompok.GetKelompok(id).Kelompok)
+        Assert.False(Kelompok.UseOnProperty(id))
+        Kelompok.DeleteKelompok(id)
+        Assert.False(Kelompok.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub ListrikIsListedEditedAndDeleted()
+        Dim added As Listrik = Listrik.NewListrik()
+        added.Listrik = Unique("2200 VA")
+        added.Save()
+        Dim id As Long = ListedId("Listrik", "Listrik", added.Listrik)
+        Dim edited As Listrik = Listrik.GetListrik(id)
+        edited.Listrik &= " baru"
+        edited.Clone.Save()
+        Assert.Equal(edited.Listrik, Listrik.GetListrik(id).Listrik)
+        Assert.False(Listrik.UseOnProperty(id))
+        Listrik.DeleteListrik(id)
+        Assert.False(Listrik.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub HargaPencarianIsListedOfferedInTheSearchEditedAndDeleted()
+        Dim added As HargaPencarian = HargaPencarian.NewHargaPencarian()
+        added.Keterangan = Unique("Murah")
+        added.HargaMin = 0
+        added.HargaMax = 500000000
+        added.Save()
+        Dim id As Long = ListedId("HargaPencarian", "Keterangan", added.Keterangan)
+        Dim form As New Form
+        Dim search As New Screens.PropertiSearch(1)
+        form.Controls.Add(search)
+        form.Show()
+        Assert.True(Ui.Control(search, "cboHargaPencarian").FindStringExact(added.Keterangan) >= 0)
+        form.Dispose()
+        Dim edited As HargaPencarian = HargaPencarian.GetHargaPencarian(id)
+        edited.HargaMax = 600000000
+        edited.Save(True)
+        Assert.Equal(600000000L, HargaPencarian.GetHargaPencarian(id).HargaMax)
+        HargaPencarian.DeleteHargaPencarian(id)
+        Assert.False(HargaPencarian.Exists(id))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyAndDuplicateNamesAreRefused()
+        For Each name As String In {"Daerah", "Tipe", "Transaksi", "Hadap", "Status", "Sertifikat", "Kelompok", "Listrik"}
+            Dim added As Object = GetType(Daerah).Assembly.GetType(GetType(Daerah).Namespace & "." & name).GetMethod("New" & name, Type.EmptyTypes).Invoke(Nothing, Nothing)
+            CallByName(added, name, CallType.Let, Unique(name))
+            added.Save()
+            Dim screen As Control = Open("tip" & name)
+            Dim box As TextBox = Ui.Control(screen, "txt" & name)
+            box.Text = ""
+            Ui.Invoke(screen, "Tambah")
+            Assert.Equal(Res("errKosong"), Ui.Control(screen, "err" & name).GetError(box))
+            box.Text = UCase(CallByName(added, name, CallType.Get))
+            Ui.Invoke(screen, "Tambah")
+            Assert.Equal(Res("errUnik"), Ui.Control(screen, "err" & name).GetError(box))
+            screen.FindForm.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub PriceRangesWithoutDescriptionOrMaximumAreRefused()
+        Dim screen As Control = Open("tipHargaPencarian")
+        Dim errors As ErrorProvider = Ui.Control(screen, "errHargaPencarian")
+        Dim maximum As TextBox = Ui.Control(screen, "txtHargaMaximal")
+        Ui.Invoke(screen, "tipTambah_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(Res("errKosong"), errors.GetError(Ui.Control(screen, "txtKeterangan")))
+        Assert.Equal(Res("errJanganNol"), errors.GetError(maximum))
+        Ui.Control(screen, "txtHargaMinimal").Text = "100"
+        Ui.Invoke(screen, "tipTambah_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(Res("errLebihbesar0"), errors.GetError(maximum))
+        screen.FindForm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LookupsInUseAreNotDeleted()
+        Dim d As Daerah = Daerah.NewDaerah() : d.Daerah = Unique("Daerah") : d.Save()
+        Dim t As Tipe = Tipe.NewTipe() : t.Tipe = Unique("Tipe") : t.Save()
+        Dim tr As Transaksi = Transaksi.NewTransaksi() : tr.Transaksi = Unique("Transaksi") : tr.Save()
+        Dim h As Hadap = Hadap.NewHadap() : h.Hadap = Unique("Hadap") : h.Save()
+        Dim s As Status = Status.NewStatus() : s.Status = Unique("Status") : s.Save()
+        Dim se As Sertifikat = Sertifikat.NewSertifikat() : se.Sertifikat = Unique("Sertifikat") : se.Save()
+        Dim l As Listrik = Listrik.NewListrik() : l.Listrik = Unique("Listrik") : l.Save()
+        Dim k As Kelompok = Kelompok.NewKelompok() : k.Kelompok = Unique("Kelompok") : k.Save()
+        Dim owner As Kontak = Kontak.NewKontak() : owner.Nama = Unique("Pemilik") : owner.IdKelompok = k.Id : owner.Save()
+        Assert.True(Kelompok.UseOnProperty(k.Id))
+        Dim listing As Properti = Properti.NewProperti()
+        With listing
+            .IdDaerah = d.Id : .IdTipe = t.Id : .IdTransaksi = tr.Id : .IdHadap = h.Id : .IdStatus = s.Id
+            .IdSertifikat = se.Id : .IdListrik = l.Id : .IdKontak = owner.Id : .Lokasi = Unique("Jl.")
+            .Gambar = "" : .Deskripsi = "" : .CreatedOn = "2024-01-01" : .LastUpdate = "2024-01-01"
+            .Save()
+        End With
+        Assert.True(Daerah.UseOnProperty(d.Id) And Tipe.UseOnProperty(t.Id) And Transaksi.UseOnProperty(tr.Id) And Hadap.UseOnProperty(h.Id))
+        Assert.True(Status.UseOnProperty(s.Id) And Sertifikat.UseOnProperty(se.Id) And Listrik.UseOnProperty(l.Id))
     End Sub
 
 End Class
