@@ -150,9 +150,9 @@ Public Class PropertiDetail
 
     'On click tipTutup
     Private Sub tipTutup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTutup.Click
-        ' Disposing the parent form closes the whole window and requires this control to be hosted
-        ' on a form.
-        Me.ParentForm.Dispose()
+        ' Closing the parent form (which disposes itself once closed) ends the dialog; disposing it
+        ' leaves the main window disabled under Mono. This control must be hosted on a form.
+        Me.ParentForm.Close()
     End Sub
 
 
