@@ -182,7 +182,7 @@ Public Class Properti
                             picProperti.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/" & .Gambar)
                             ' Pointing the dialog at the copy already in img makes AddImage skip
                             ' the copy when the record is saved without picking a new image.
-                            opDlgGambar.FileName = Application.StartupPath + "\img\" + .Gambar
+                            opDlgGambar.FileName = Application.StartupPath + "/img/" + .Gambar
                             tipTampilkanGambar.Enabled = True
                         Else
                             tipTampilkanGambar.Enabled = False
@@ -261,7 +261,7 @@ Public Class Properti
                 System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath + "\img\")
             End If
 
-            If Not opDlgGambar.FileName = Application.StartupPath + "\img\" + opDlgGambar.SafeFileName Then
+            If Not opDlgGambar.FileName = Application.StartupPath + "/img/" + opDlgGambar.SafeFileName Then
                 If System.IO.File.Exists(Application.StartupPath + "\img\" + opDlgGambar.SafeFileName) Then
                     System.IO.File.Delete(Application.StartupPath + "\img\" + opDlgGambar.SafeFileName)
                 End If
