@@ -199,7 +199,7 @@ Public Class Gambar
 
         ' Double-clicking a row points FileName at the stored copy in the img folder. In that case
         ' no new file was picked, and nothing is deleted or copied.
-        If opDlgGambar.FileName <> Application.StartupPath & "\img\" & opDlgGambar.SafeFileName Then
+        If opDlgGambar.FileName <> Application.StartupPath & "/img/" & opDlgGambar.SafeFileName Then
             ' File.Copy without overwrite throws when the target exists, so any same-named file is
             ' removed first. A new file with the same name therefore replaces the picture of every
             ' record whose Path has that name.
@@ -261,7 +261,7 @@ Public Class Gambar
                             txtPath.Text = .Path
                             ' Setting FileName to the img copy makes AddImageExtended treat a
                             ' later save as "file unchanged".
-                            opDlgGambar.FileName = Application.StartupPath & "\img\" & .Path
+                            opDlgGambar.FileName = Application.StartupPath & "/img/" & .Path
                             tipTampilkanGambar.Enabled = True
                         Else
                             tipTampilkanGambar.Enabled = False
@@ -340,9 +340,9 @@ Public Class Gambar
         grdGambar.Columns("Nama").HeaderText = My.Resources.strGambar
         ' Hidden columns keep their values, and the id cell is still read on double-click and
         ' delete.
-        grdGambar.Columns("id").Visible = False
+        grdGambar.Columns("Id").Visible = False
         grdGambar.Columns("Path").Visible = False
-        grdGambar.Columns("idProperti").Visible = False
+        grdGambar.Columns("IdProperti").Visible = False
     End Sub
 
 

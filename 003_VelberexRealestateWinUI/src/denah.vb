@@ -84,9 +84,9 @@ Public Class denah
             ' These columns are generated from the list bound in the constructor, which runs
             ' before Load.
             grdDenah.Columns("Nama").HeaderText = My.Resources.strDenah
-            grdDenah.Columns("id").Visible = False
+            grdDenah.Columns("Id").Visible = False
             grdDenah.Columns("Path").Visible = False
-            grdDenah.Columns("idProperti").Visible = False
+            grdDenah.Columns("IdProperti").Visible = False
         End Sub
 
     Public Sub New(ByVal id As Long, ByVal idUser As Long)
@@ -219,7 +219,7 @@ Public Class denah
         ' The copy is skipped only when the dialog already points at the stored copy in the denah
         ' folder, as set on double-click. File.Copy will not overwrite, so any same-named file is
         ' deleted first.
-        If opDlgDenah.FileName <> Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName Then
+        If opDlgDenah.FileName <> Application.StartupPath + "/denah/" + opDlgDenah.SafeFileName Then
             If File.Exists(Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName) Then
                 File.Delete(Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName)
             End If
@@ -242,7 +242,7 @@ Public Class denah
                             txtPathDenah.Text = .Path
                             ' Pointing the dialog at the stored copy lets a later save skip
                             ' copying it onto itself.
-                            opDlgDenah.FileName = Application.StartupPath + "\denah\" + .Path
+                            opDlgDenah.FileName = Application.StartupPath + "/denah/" + .Path
                             tipTampilkanGambar.Enabled = True
                         Else
                             tipTampilkanGambar.Enabled = False

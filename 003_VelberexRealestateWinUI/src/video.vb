@@ -181,7 +181,7 @@ Public Class video
         ' The copy is skipped when the chosen file already sits in the video folder. Otherwise any
         ' older file with the same name is deleted first, because File.Copy without overwrite
         ' throws when the target exists.
-        If Not (opDlgVideo.FileName = Application.StartupPath & "\video\" & opDlgVideo.SafeFileName) Then
+        If Not (opDlgVideo.FileName = Application.StartupPath & "/video/" & opDlgVideo.SafeFileName) Then
             If (File.Exists(Application.StartupPath & "\video\" & opDlgVideo.SafeFileName)) Then
                 File.Delete(Application.StartupPath & "\video\" & opDlgVideo.SafeFileName)
             End If
@@ -199,12 +199,12 @@ Public Class video
                     ' When the file is missing from the video folder, txtPath, the player and the
                     ' dialog keep their previous contents.
                     If Not (.Path = String.Empty) AndAlso File.Exists(Application.StartupPath & "\video\" & .Path) Then
-                        wmpVideo.URL = Application.StartupPath & "\video\" & .Path
+                        wmpVideo.URL = Application.StartupPath & "/video/" & .Path
                         txtPath.Text = .Path
                         ' FileName points at the copy already in the video folder, so AddVideo
                         ' sees source equal to destination and skips copying. Otherwise it would
                         ' delete that file and then try to copy from the deleted path.
-                        opDlgVideo.FileName = Application.StartupPath & "\video\" & .Path
+                        opDlgVideo.FileName = Application.StartupPath & "/video/" & .Path
                     End If
 
                     txtNama.Text = .Nama
@@ -280,8 +280,8 @@ Public Class video
             .Columns("Nama").HeaderText = My.Resources.strVideo
             ' These columns are hidden, not removed, because the double-click and delete handlers
             ' read id.
-            .Columns("id").Visible = False
-            .Columns("idProperti").Visible = False
+            .Columns("Id").Visible = False
+            .Columns("IdProperti").Visible = False
             .Columns("Path").Visible = False
         End With
     End Sub
