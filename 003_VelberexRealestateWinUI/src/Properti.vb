@@ -315,13 +315,13 @@ Public Class Properti
 
     Private Sub Hapus()
         Try
-            ' Deletes by Id only after a Yes answer, then disposes the hosting form so the control
-            ' is not used after its record is gone.
+            ' Deletes by Id only after a Yes answer, then closes the hosting form (which disposes
+            ' itself; disposing it directly leaves the main window disabled under Mono).
             Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.NamaProduk)
             If result = MsgBoxResult.Yes Then
                 [Lib].Properti.DeleteProperti(objProperti.Id)
                 MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.strProperti)
-                Me.ParentForm.Dispose()
+                Me.ParentForm.Close()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Hapus")
