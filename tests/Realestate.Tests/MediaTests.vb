@@ -1,0 +1,92 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Scr = Velberex.Realestate.Win.UI
+
+' Photos, videos and floor plans of a listing through their screens; records saved through the Lib as
+' the screens save them (their Tambah, Simpan and Hapus end in a message box).
+Public Class MediaTests
+
+    ''' <summary>
+    ''' Adds a file (record, then the screen's copy step), lists it, opens it by double-click, saves
+    ''' an edit keeping the stored file, then deletes it (listing again after the delete would meet a
+    ''' Mono grid fault, reported). names: dialog, copy step, list step, grid,
+    ''' name box, double-click handler.
+    ''' </summary>
+    Private Shared Function Exercise(ByVal screen As Control, ByVal item As Object, ByVal folder As String, ByVal names() As String,
+                                     ByVal fetch As Func(Of Integer, Object), ByVal delete As Action(Of Integer)) As Object
+        Dim f As New Form
+        f.Controls.Add(screen)
+        f.Show()
+        Dim tag = PropertiTests.NewTag(), file = tag & If(folder = "video", ".mp4", ".png")
+        Dim picked = Path.Combine(Path.GetTempPath, tag, file)
+        PropertiTests.NewPicture(picked)
+        ' xunit shadow-copies the UI assembly, so the copy step would make its folder beside that copy.
+        Directory.CreateDirectory(Path.Combine(Application.StartupPath, folder))
+        item.Nama = "N" & tag : item.Path = file : item.Save()
+        Ui.Control(screen, names(0)).FileName = picked
+        Ui.Invoke(screen, names(1))
+        Dim stored = Path.Combine(Application.StartupPath, folder, file)
+        Assert.True(IO.File.Exists(stored))
+        Ui.Invoke(screen, names(2))
+        Dim grid As DataGridView = Ui.Control(screen, names(3))
+        Assert.Equal(1, grid.RowCount)
+        grid.Rows(0).Selected = True
+        Ui.Invoke(screen, names(5), Nothing, EventArgs.Empty)
+        Assert.Equal("N" & tag, Ui.Control(screen, names(4)).Text)
+        Assert.True(Ui.Control(screen, "tipSimpan").Enabled)
+        Dim edited = fetch(item.Id).Clone
+        edited.Nama = "E" & tag
+        edited.Save(True)
+        Ui.Invoke(screen, names(1))
+        Assert.True(IO.File.Exists(stored))
+        Assert.Equal("E" & tag, fetch(item.Id).Nama)
+        delete(item.Id)
+        Assert.False(item.Exists(item.Id))
+        Return screen
+    End Function
+
+    Private Shared Function NewItem(ByVal item As Object) As Object
+        item.IdProperti = PropertiTests.NewListing(PropertiTests.NewTag()).Id
+        Return item
+    End Function
+
+    <Fact>
+    Public Sub PhotosAreAddedListedOpenedEditedAndDeleted()
+        Dim item = NewItem(Gambar.NewGambar())
+        Dim screen = Exercise(New Scr.Gambar(item.IdProperti, 1L), item, "img",
+            {"opDlgGambar", "AddImageExtended", "TampilkanGambar", "grdGambar", "txtNama", "grdGambar_DoubleClick"},
+            Function(id) Gambar.GetGambar(id), Sub(id) Gambar.DeleteGambar(id))
+        Assert.NotNull(Ui.Control(screen, "picGambar").Image)
+    End Sub
+
+    <Fact>
+    Public Sub VideosAreAddedListedOpenedEditedAndDeleted()
+        Dim item = NewItem(Video.NewVideo())
+        Dim screen = Exercise(New Scr.video(item.IdProperti, 1L), item, "video",
+            {"opDlgVideo", "AddVideo", "TampilkanVideo", "grdVideo", "txtNama", "grdVideo_DoubleClick"},
+            Function(id) Video.GetVideo(id), Sub(id) Video.DeleteVideo(id))
+        Assert.Equal(Application.StartupPath & "/video/" & item.Path, Ui.Control(screen, "wmpVideo").URL)
+    End Sub
+
+    <Fact>
+    Public Sub FloorPlansAreAddedListedOpenedEditedAndDeleted()
+        Dim item = NewItem(Denah.NewDenah())
+        Dim screen = Exercise(New Scr.denah(item.IdProperti, 1L), item, "denah",
+            {"opDlgDenah", "AddDenah", "TampilkanDenah", "grdDenah", "txtDenah", "grdDenah_DoubleClick"},
+            Function(id) Denah.GetDenah(id), Sub(id) Denah.DeleteDenah(id))
+        Assert.NotNull(Ui.Control(screen, "picDenah").Image)
+    End Sub
+
+    <Fact>
+    Public Sub EmptyNameOrFileBlocksTheAdd()
+        Dim id = PropertiTests.NewListing(PropertiTests.NewTag()).Id
+        For Each screen As Control In {New Scr.Gambar(id, 1L), New Scr.video(id, 1L), New Scr.denah(id, 1L)}
+            Ui.Invoke(screen, "tipTambah_Click", Nothing, EventArgs.Empty)
+            Assert.True(CType(Ui.Field(screen, "objCancel"), System.ComponentModel.CancelEventArgs).Cancel)
+        Next
+        Dim c = GambarList.CriteriaInfo.NewCriteriaInfo
+        c.IdProperti = id
+        Assert.Empty(GambarList.GetGambarList(c))
+    End Sub
+
+End Class
