@@ -155,7 +155,9 @@ Public Class PropertiTests
                               End Sub))
         Assert.Equal(0, count(Sub(c) c.KT = "4"))
         Assert.Equal(1, count(Sub(c)
-                                  c.LT = "120" : c.KM = "2" : c.TLP = "1" : c.IdKontak = a.IdKontak : c.IdStatus = a.IdStatus
+                                  c.LT = "120" : c.LB = "90" : c.KM = "2" : c.TLP = "1" : c.IdKontak = a.IdKontak : c.IdStatus = a.IdStatus
+                                  c.IdDaerah = a.IdDaerah : c.IdTipe = a.IdTipe : c.IdTransaksi = a.IdTransaksi : c.IdHadap = a.IdHadap
+                                  c.IdSertifikat = a.IdSertifikat : c.IdListrik = a.IdListrik
                               End Sub))
     End Sub
 
