@@ -182,7 +182,7 @@ Public Class Properti
                             picProperti.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/" & .Gambar)
                             ' Pointing the dialog at the copy already in img makes AddImage skip
                             ' the copy when the record is saved without picking a new image.
-                            opDlgGambar.FileName = Application.StartupPath + "\img\" + .Gambar
+                            opDlgGambar.FileName = Application.StartupPath + "/img/" + .Gambar
                             tipTampilkanGambar.Enabled = True
                         Else
                             tipTampilkanGambar.Enabled = False
@@ -261,7 +261,7 @@ Public Class Properti
                 System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath + "\img\")
             End If
 
-            If Not opDlgGambar.FileName = Application.StartupPath + "\img\" + opDlgGambar.SafeFileName Then
+            If Not opDlgGambar.FileName = Application.StartupPath + "/img/" + opDlgGambar.SafeFileName Then
                 If System.IO.File.Exists(Application.StartupPath + "\img\" + opDlgGambar.SafeFileName) Then
                     System.IO.File.Delete(Application.StartupPath + "\img\" + opDlgGambar.SafeFileName)
                 End If
@@ -315,13 +315,13 @@ Public Class Properti
 
     Private Sub Hapus()
         Try
-            ' Deletes by Id only after a Yes answer, then disposes the hosting form so the control
-            ' is not used after its record is gone.
+            ' Deletes by Id only after a Yes answer, then closes the hosting form (which disposes
+            ' itself; disposing it directly leaves the main window disabled under Mono).
             Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.NamaProduk)
             If result = MsgBoxResult.Yes Then
                 [Lib].Properti.DeleteProperti(objProperti.Id)
                 MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.strProperti)
-                Me.ParentForm.Dispose()
+                Me.ParentForm.Close()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Hapus")
