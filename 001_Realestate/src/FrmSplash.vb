@@ -35,6 +35,6 @@ Public NotInheritable Class FrmSplash
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class

@@ -97,11 +97,11 @@ Public Class frmLogin
                     End With
 
                     objUser = ML.User.GetUser(objCriteriaInfo)
-                    ' The form is only hidden, not closed, so the caller can still read
-                    ' GLOBAL_USERID afterwards.
+                    ' Ending the dialog with a result only hides the modal form, so the caller can
+                    ' still read GLOBAL_USERID; under Mono, Hide alone left the main window disabled.
                     GLOBAL_USERID = CInt(objUser.Id)
 
-                    Me.Hide()
+                    Me.DialogResult = DialogResult.OK
                 Else
                     errLogin.SetError(txtUsername, My.Resources.errLogin)
                 End If
