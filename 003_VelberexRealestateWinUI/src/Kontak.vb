@@ -175,8 +175,8 @@ Public Class Kontak
                     .Item("Email").HeaderText = My.Resources.strEmail
                     .Item("Kelompok").HeaderText = My.Resources.strKelompok
                     .Item("Deskripsi").HeaderText = My.Resources.strDeskripsi
-                    .Item("id").Visible = False
-                    .Item("idKelompok").Visible = False
+                    .Item("Id").Visible = False
+                    .Item("IdKelompok").Visible = False
                 End With
             End With
             With Me.grdKontak.Columns

@@ -32,8 +32,8 @@ Public Class [User]
                 .Columns("Nama").HeaderText = My.Resources.strNama
                 .Columns("Pengguna").HeaderText = My.Resources.strUsername
                 .Columns("KelompokUser").HeaderText = My.Resources.strKelompok
-                .Columns("KataKunci").Visible = False
-                .Columns("id").Visible = False
+                .Columns("Katakunci").Visible = False
+                .Columns("Id").Visible = False
             End With
             With grdKelompokUser
                 .Columns("Nama").DisplayIndex = 0
