@@ -100,7 +100,8 @@ Public Class Database
             End Select
         Catch ex As Exception
             MsgBox(My.Resources.errDatabase, vbExclamation, My.Resources.NamaProduk)
-            Application.Exit()
+            ' Under Mono Application.Exit left the login dialog waiting with no window.
+            Environment.Exit(0)
         End Try
     End Sub
 
