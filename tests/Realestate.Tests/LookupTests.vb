@@ -36,19 +36,26 @@ Public Class LookupTests
         Return id
     End Function
 
+    ''' <summary>
+    ''' A lookup whose screen, and whose name property, is called name: saved new, listed by its
+    ''' screen, renamed and saved as Simpan does, not in use, deleted.
+    ''' </summary>
+    Private Shared Sub ListedEditedAndDeleted(ByVal name As String, ByVal added As Object, ByVal fetch As Func(Of Long, Object), ByVal delete As Action(Of Long))
+        CallByName(added, name, CallType.Let, Unique(name))
+        added.Save()
+        Dim id As Long = ListedId(name, name, CallByName(added, name, CallType.Get))
+        Dim edited As Object = fetch(id)
+        CallByName(edited, name, CallType.Let, CallByName(edited, name, CallType.Get) & " baru")
+        edited.Clone.Save()
+        Assert.Equal(CallByName(edited, name, CallType.Get), CallByName(fetch(id), name, CallType.Get))
+        Assert.False(added.UseOnProperty(CInt(id)))
+        delete(id)
+        Assert.False(added.Exists(id))
+    End Sub
+
     <Fact>
     Public Sub DaerahIsListedEditedAndDeleted()
-        Dim added As Daerah = Daerah.NewDaerah()
-        added.Daerah = Unique("Daerah")
-        added.Save()
-        Dim id As Long = ListedId("Daerah", "Daerah", added.Daerah)
-        Dim edited As Daerah = Daerah.GetDaerah(id)
-        edited.Daerah &= " baru"
-        edited.Clone.Save()
-        Assert.Equal(edited.Daerah, Daerah.GetDaerah(id).Daerah)
-        Assert.False(Daerah.UseOnProperty(id))
-        Daerah.DeleteDaerah(id)
-        Assert.False(Daerah.Exists(id))
+        ListedEditedAndDeleted("Daerah", Daerah.NewDaerah(), Function(id) Daerah.GetDaerah(id), Sub(id) Daerah.DeleteDaerah(id))
     End Sub
 
     <Fact>
@@ -68,92 +75,32 @@ Public Class LookupTests
 
     <Fact>
     Public Sub TransaksiIsListedEditedAndDeleted()
-        Dim added As Transaksi = Transaksi.NewTransaksi()
-        added.Transaksi = Unique("Sewa")
-        added.Save()
-        Dim id As Long = ListedId("Transaksi", "Transaksi", added.Transaksi)
-        Dim edited As Transaksi = Transaksi.GetTransaksi(id)
-        edited.Transaksi &= " baru"
-        edited.Clone.Save()
-        Assert.Equal(edited.Transaksi, Transaksi.GetTransaksi(id).Transaksi)
-        Assert.False(Transaksi.UseOnProperty(id))
-        Transaksi.DeleteTransaksi(id)
-        Assert.False(Transaksi.Exists(id))
+        ListedEditedAndDeleted("Transaksi", Transaksi.NewTransaksi(), Function(id) Transaksi.GetTransaksi(id), Sub(id) Transaksi.DeleteTransaksi(id))
     End Sub
 
     <Fact>
     Public Sub HadapIsListedEditedAndDeleted()
-        Dim added As Hadap = Hadap.NewHadap()
-        added.Hadap = Unique("Timur")
-        added.Save()
-        Dim id As Long = ListedId("Hadap", "Hadap", added.Hadap)
-        Dim edited As Hadap = Hadap.GetHadap(id)
-        edited.Hadap &= " baru"
-        edited.Clone.Save()
-        Assert.Equal(edited.Hadap, Hadap.GetHadap(id).Hadap)
-        Assert.False(Hadap.UseOnProperty(id))
-        Hadap.DeleteHadap(id)
-        Assert.False(Hadap.Exists(id))
+        ListedEditedAndDeleted("Hadap", Hadap.NewHadap(), Function(id) Hadap.GetHadap(id), Sub(id) Hadap.DeleteHadap(id))
     End Sub
 
     <Fact>
     Public Sub StatusIsListedEditedAndDeleted()
-        Dim added As Status = Status.NewStatus()
-        added.Status = Unique("Terjual")
-        added.Save()
-        Dim id As Long = ListedId("Status", "Status", added.Status)
-        Dim edited As Status = Status.GetStatus(id)
-        edited.Status &= " baru"
-        edited.Clone.Save()
-        Assert.Equal(edited.Status, Status.GetStatus(id).Status)
-        Assert.False(Status.UseOnProperty(id))
-        Status.DeleteStatus(id)
-        Assert.False(Status.Exists(id))
+        ListedEditedAndDeleted("Status", Status.NewStatus(), Function(id) Status.GetStatus(id), Sub(id) Status.DeleteStatus(id))
     End Sub
 
     <Fact>
     Public Sub SertifikatIsListedEditedAndDeleted()
-        Dim added As Sertifikat = Sertifikat.NewSertifikat()
-        added.Sertifikat = Unique("HGB")
-        added.Save()
-        Dim id As Long = ListedId("Sertifikat", "Sertifikat", added.Sertifikat)
-        Dim edited As Sertifikat = Sertifikat.GetSertifikat(id)
-        edited.Sertifikat &= " baru"
-        edited.Clone.Save()
-        Assert.Equal(edited.Sertifikat, Sertifikat.GetSertifikat(id).Sertifikat)
-        Assert.False(Sertifikat.UseOnProperty(id))
-        Sertifikat.DeleteSertifikat(id)
-        Assert.False(Sertifikat.Exists(id))
+        ListedEditedAndDeleted("Sertifikat", Sertifikat.NewSertifikat(), Function(id) Sertifikat.GetSertifikat(id), Sub(id) Sertifikat.DeleteSertifikat(id))
     End Sub
 
     <Fact>
     Public Sub KelompokIsListedEditedAndDeleted()
-        Dim added As Kelompok = Kelompok.NewKelompok()
-        added.Kelompok = Unique("Penjual")
-        added.Save()
-        Dim id As Long = ListedId("Kelompok", "Kelompok", added.Kelompok)
-        Dim edited As Kelompok = Kelompok.GetKelompok(id)
-        edited.Kelompok &= " baru"
-        edited.Clone.Save()
-        Assert.Equal(edited.Kelompok, Kelompok.GetKelompok(id).Kelompok)
-        Assert.False(Kelompok.UseOnProperty(id))
-        Kelompok.DeleteKelompok(id)
-        Assert.False(Kelompok.Exists(id))
+        ListedEditedAndDeleted("Kelompok", Kelompok.NewKelompok(), Function(id) Kelompok.GetKelompok(id), Sub(id) Kelompok.DeleteKelompok(id))
     End Sub
 
     <Fact>
     Public Sub ListrikIsListedEditedAndDeleted()
-        Dim added As Listrik = Listrik.NewListrik()
-        added.Listrik = Unique("2200 VA")
-        added.Save()
-        Dim id As Long = ListedId("Listrik", "Listrik", added.Listrik)
-        Dim edited As Listrik = Listrik.GetListrik(id)
-        edited.Listrik &= " baru"
-        edited.Clone.Save()
-        Assert.Equal(edited.Listrik, Listrik.GetListrik(id).Listrik)
-        Assert.False(Listrik.UseOnProperty(id))
-        Listrik.DeleteListrik(id)
-        Assert.False(Listrik.Exists(id))
+        ListedEditedAndDeleted("Listrik", Listrik.NewListrik(), Function(id) Listrik.GetListrik(id), Sub(id) Listrik.DeleteListrik(id))
     End Sub
 
     <Fact>
