@@ -163,4 +163,6 @@ INSERT INTO MST_TBL_KELOMPOK_USER (Id, KelompokUser) VALUES (1, 'Administrator')
 INSERT INTO MST_TBL_KELOMPOK_USER (Id, KelompokUser) VALUES (2, 'Operator');
 INSERT INTO MST_TBL_KELOMPOK_USER (Id, KelompokUser) VALUES (3, 'Tamu');
 
+INSERT INTO MST_TBL_KELOMPOK (Id, Kelompok) VALUES (1, 'Umum');
+
 INSERT INTO MST_TBL_USER (Id, Nama, Pengguna, Katakunci, IdKelompokUser) VALUES (1, 'Administrator', 'admin', 'admin123', 1);
