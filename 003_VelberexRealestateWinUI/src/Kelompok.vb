@@ -151,7 +151,7 @@ Public Class Kelompok
                         Call DapatEdit(False)
                     End If
                 Else
-                    MsgBox(My.Resources.errUnik, MsgBoxStyle.Information, My.Resources.strKelompok)
+                    MsgBox(My.Resources.errDelete, MsgBoxStyle.Information, My.Resources.strKelompok)
                 End If
             End If
         Catch ex As Csla.DataPortalException
