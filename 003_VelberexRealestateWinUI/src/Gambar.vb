@@ -98,6 +98,8 @@ Public Class Gambar
 
             objGambarList = GambarList.GetGambarList(objGambarListCriteria)
 
+            ' The old position may lie past the end of the new list.
+            bsGambar.Position = 0
             bsGambar.DataSource = objGambarList
             grdGambar.DataSource = bsGambar
 

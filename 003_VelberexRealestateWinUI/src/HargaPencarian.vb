@@ -68,6 +68,8 @@ Public Class HargaPencarian
             ' Refetches the whole list each time so the grid shows the result of the last add,
             ' save or delete.
             objHargaPencarianList = HargaPencarianList.GetHargaPencarianList
+            ' The old position may lie past the end of the new list.
+            bsHargaPencarian.Position = 0
             bsHargaPencarian.DataSource = objHargaPencarianList
             grdHargaPencarian.DataSource = bsHargaPencarian
             With grdHargaPencarian

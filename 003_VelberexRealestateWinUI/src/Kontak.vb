@@ -162,6 +162,8 @@ Public Class Kontak
             ' the list item properties, or the lookup throws and the message box in the Catch is
             ' shown.
             objKontakList = KontakList.GetKontakList
+            ' The old position may lie past the end of the new list.
+            bsKontak.Position = 0
             bsKontak.DataSource = objKontakList
             grdKontak.DataSource = bsKontak
             With Me.grdKontak

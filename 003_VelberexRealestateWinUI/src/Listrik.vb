@@ -43,6 +43,8 @@ Public Class Listrik
     Private Sub TampilkanData()
         Try
             objListrikList = ListrikList.GetListrikList
+            ' The old position may lie past the end of the new list.
+            bsListrik.Position = 0
             bsListrik.DataSource = objListrikList
             grdListrik.DataSource = bsListrik
         Catch ex As Exception

@@ -232,6 +232,8 @@ Public Class PropertiSearch
             End With
 
             objPropertiList = PropertiList.GetPropertiList(objCriteria)
+            ' The old position may lie past the end of the new list.
+            bsProperti.Position = 0
             bsProperti.DataSource = objPropertiList
             Me.grdProperti.DataSource = bsProperti
             With Me.grdProperti

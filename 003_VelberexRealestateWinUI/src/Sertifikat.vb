@@ -65,6 +65,8 @@ Public Class Sertifikat
         Me.Cursor = Cursors.WaitCursor
         Try
             objSertifikatList = SertifikatList.GetSertifikatList
+            ' The old position may lie past the end of the new list.
+            bsSertifikat.Position = 0
             bsSertifikat.DataSource = objSertifikatList
             grdSertifikat.DataSource = bsSertifikat
         Catch ex As DataPortalException

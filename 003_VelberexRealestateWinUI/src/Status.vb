@@ -68,6 +68,8 @@ Public Class Status
             ' ValidasiStatus checks for duplicates against this list, so it has to be loaded
             ' before any add or save.
             objStatusList = StatusList.GetStatusList()
+            ' The old position may lie past the end of the new list.
+            bsStatus.Position = 0
             bsStatus.DataSource = objStatusList
             grdStatus.DataSource = bsStatus
         Catch csex As Csla.DataPortalException

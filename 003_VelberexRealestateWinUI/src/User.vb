@@ -26,6 +26,8 @@ Public Class [User]
         Try
             ResetKomponen()
             objuserList = UserList.GetUserList
+            ' The old position may lie past the end of the new list.
+            bsUser.Position = 0
             bsUser.DataSource = objuserList
             Me.grdKelompokUser.DataSource = bsUser
             With grdKelompokUser

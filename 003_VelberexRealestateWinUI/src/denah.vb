@@ -122,6 +122,8 @@ Public Class denah
             Dim filter As DenahList.CriteriaInfo = DenahList.CriteriaInfo.NewCriteriaInfo
             filter.IdProperti = CStr(mID)
             objDenahList = DenahList.GetDenahList(filter)
+            ' The old position may lie past the end of the new list.
+            bsDenah.Position = 0
             bsDenah.DataSource = objDenahList
             grdDenah.DataSource = bsDenah
         Catch exp As Exception

@@ -83,6 +83,8 @@ Public Class video
             objcriteria.IdProperti = CStr(mID)
 
             objVideoList = videoList.GetVideoList(objcriteria)
+            ' The old position may lie past the end of the new list.
+            bsVideo.Position = 0
             bsVideo.DataSource = objVideoList
             grdVideo.DataSource = bsVideo
         Catch ex As Exception

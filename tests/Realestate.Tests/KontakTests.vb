@@ -20,30 +20,32 @@ Public Class KontakTests
 
     <Fact>
     Public Sub KontakIsAddedListedOpenedEditedAndDeleted()
-        Dim added As Kontak = NewKontak()
+        Dim added As Kontak = NewKontak(), another As Kontak = NewKontak()
         Dim screen As New Screens.Kontak
         Dim host As New Form
         host.Controls.Add(screen)
         host.Show()
-        Try
-            Dim grid As DataGridView = Ui.Control(screen, "grdKontak")
-            Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CLng(r.Cells("Id").Value) = added.Id)
-            Assert.False(grid.Columns("Id").Visible)
-            grid.ClearSelection()
-            row.Selected = True
-            Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
-            Assert.Equal(added.Nama, Ui.Control(screen, "txtNama").Text)
-            Assert.Equal(added.IdKelompok, CLng(Ui.Control(screen, "cboKelompok").SelectedValue))
-            Assert.True(Ui.Control(screen, "tipSimpan").Enabled And Ui.Control(screen, "tipHapus").Enabled)
-        Finally
-            host.Dispose()
-        End Try
+        Dim grid As DataGridView = Ui.Control(screen, "grdKontak")
+        Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CLng(r.Cells("Id").Value) = added.Id)
+        Assert.False(grid.Columns("Id").Visible)
+        grid.ClearSelection()
+        row.Selected = True
+        Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal(added.Nama, Ui.Control(screen, "txtNama").Text)
+        Assert.Equal(added.IdKelompok, CLng(Ui.Control(screen, "cboKelompok").SelectedValue))
+        Assert.True(Ui.Control(screen, "tipSimpan").Enabled And Ui.Control(screen, "tipHapus").Enabled)
         Dim opened As Kontak = Kontak.GetKontak(added.Id)
         opened.Kota = "Bandung"
         opened.Clone.Save(True)
         Assert.Equal("Bandung", KontakList.GetKontakList().Cast(Of KontakInfo).Single(Function(k) k.Id = added.Id).Kota)
         Kontak.DeleteKontak(added.Id)
         Assert.False(Kontak.Exists(added.Id))
+        ' As HapusData lists again: one row less, no box, the same columns hidden.
+        Dim before As Integer = grid.RowCount
+        Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, "TampilkanData")))
+        Assert.Equal(before - 1, grid.RowCount)
+        Assert.False(grid.Columns("Id").Visible Or grid.Columns("IdKelompok").Visible)
+        host.Dispose()
     End Sub
 
     <Fact>

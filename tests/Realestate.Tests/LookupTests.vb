@@ -24,38 +24,53 @@ Public Class LookupTests
     End Function
 
     ''' <summary>The Id the screen's grid lists for a name (read as its double-click reads it).</summary>
-    Private Shared Function ListedId(ByVal screen As String, ByVal column As String, ByVal name As String) As Object
-        Dim grid As DataGridView = Ui.Control(Open("tip" & screen), "grd" & screen)
+    Private Shared Function ListedId(ByVal screen As Control, ByVal lookup As String, ByVal column As String, ByVal name As String) As Object
+        Dim grid As DataGridView = Ui.Control(screen, "grd" & lookup)
         Dim id As Object = Nothing
         Assert.False(grid.Columns("Id").Visible)
         For Each row As DataGridViewRow In grid.Rows
             If row.Cells(column).Value = name Then id = row.Cells("Id").Value
         Next
-        grid.FindForm.Dispose()
         Assert.NotNull(id)
         Return id
     End Function
 
     ''' <summary>
-    ''' A lookup whose screen, and whose name property, is called name: saved new, listed by its
-    ''' screen, renamed and saved as Simpan does, not in use, deleted.
+    ''' Deletes a listed row, then lists again from the last row, as after opening that row: one row
+    ''' less and no message box.
     ''' </summary>
-    Private Shared Sub ListedEditedAndDeleted(ByVal name As String, ByVal added As Object, ByVal fetch As Func(Of Long, Object), ByVal delete As Action(Of Long))
+    Private Shared Sub DeletedAndRelisted(ByVal screen As Control, ByVal lookup As String, ByVal delete As Action)
+        Dim grid As DataGridView = Ui.Control(screen, "grd" & lookup)
+        Dim before As Integer = grid.RowCount
+        delete()
+        Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, "TampilkanData")))
+        Assert.Equal(before - 1, grid.RowCount)
+        screen.FindForm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A lookup whose screen, and whose name property, is called name: saved new beside another,
+    ''' listed by its screen, renamed and saved as Simpan does, not in use, deleted and listed again.
+    ''' </summary>
+    Private Shared Sub ListedEditedAndDeleted(ByVal name As String, ByVal added As Object, ByVal another As Object, ByVal fetch As Func(Of Long, Object), ByVal delete As Action(Of Long))
         CallByName(added, name, CallType.Let, Unique(name))
         added.Save()
-        Dim id As Long = ListedId(name, name, CallByName(added, name, CallType.Get))
+        CallByName(another, name, CallType.Let, Unique(name))
+        another.Save()
+        Dim screen As Control = Open("tip" & name)
+        Dim id As Long = ListedId(screen, name, name, CallByName(added, name, CallType.Get))
         Dim edited As Object = fetch(id)
         CallByName(edited, name, CallType.Let, CallByName(edited, name, CallType.Get) & " baru")
         edited.Clone.Save()
         Assert.Equal(CallByName(edited, name, CallType.Get), CallByName(fetch(id), name, CallType.Get))
         Assert.False(added.UseOnProperty(CInt(id)))
-        delete(id)
+        DeletedAndRelisted(screen, name, Sub() delete(id))
         Assert.False(added.Exists(id))
     End Sub
 
     <Fact>
     Public Sub DaerahIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Daerah", Daerah.NewDaerah(), Function(id) Daerah.GetDaerah(id), Sub(id) Daerah.DeleteDaerah(id))
+        ListedEditedAndDeleted("Daerah", Daerah.NewDaerah(), Daerah.NewDaerah(), Function(id) Daerah.GetDaerah(id), Sub(id) Daerah.DeleteDaerah(id))
     End Sub
 
     <Fact>
@@ -63,44 +78,48 @@ Public Class LookupTests
         Dim added As Tipe = Tipe.NewTipe()
         added.Tipe = Unique("Ruko")
         added.Save()
-        Dim id As Long = ListedId("Tipe", "Tipe", added.Tipe)
+        Dim another As Tipe = Tipe.NewTipe()
+        another.Tipe = Unique("Ruko")
+        another.Save()
+        Dim screen As Control = Open("tipTipe")
+        Dim id As Long = ListedId(screen, "Tipe", "Tipe", added.Tipe)
         Dim edited As Tipe = Tipe.GetTipe(id)
         edited.Tipe &= " baru"
         edited.Clone.Save()
         Assert.True(TipeList.GetTipeList().Contains(edited.Tipe))
         Assert.False(Tipe.UseOnProperty(id))
-        Tipe.DeleteTipe(id)
+        DeletedAndRelisted(screen, "Tipe", Sub() Tipe.DeleteTipe(id))
         Assert.False(Tipe.Exists(id))
     End Sub
 
     <Fact>
     Public Sub TransaksiIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Transaksi", Transaksi.NewTransaksi(), Function(id) Transaksi.GetTransaksi(id), Sub(id) Transaksi.DeleteTransaksi(id))
+        ListedEditedAndDeleted("Transaksi", Transaksi.NewTransaksi(), Transaksi.NewTransaksi(), Function(id) Transaksi.GetTransaksi(id), Sub(id) Transaksi.DeleteTransaksi(id))
     End Sub
 
     <Fact>
     Public Sub HadapIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Hadap", Hadap.NewHadap(), Function(id) Hadap.GetHadap(id), Sub(id) Hadap.DeleteHadap(id))
+        ListedEditedAndDeleted("Hadap", Hadap.NewHadap(), Hadap.NewHadap(), Function(id) Hadap.GetHadap(id), Sub(id) Hadap.DeleteHadap(id))
     End Sub
 
     <Fact>
     Public Sub StatusIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Status", Status.NewStatus(), Function(id) Status.GetStatus(id), Sub(id) Status.DeleteStatus(id))
+        ListedEditedAndDeleted("Status", Status.NewStatus(), Status.NewStatus(), Function(id) Status.GetStatus(id), Sub(id) Status.DeleteStatus(id))
     End Sub
 
     <Fact>
     Public Sub SertifikatIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Sertifikat", Sertifikat.NewSertifikat(), Function(id) Sertifikat.GetSertifikat(id), Sub(id) Sertifikat.DeleteSertifikat(id))
+        ListedEditedAndDeleted("Sertifikat", Sertifikat.NewSertifikat(), Sertifikat.NewSertifikat(), Function(id) Sertifikat.GetSertifikat(id), Sub(id) Sertifikat.DeleteSertifikat(id))
     End Sub
 
     <Fact>
     Public Sub KelompokIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Kelompok", Kelompok.NewKelompok(), Function(id) Kelompok.GetKelompok(id), Sub(id) Kelompok.DeleteKelompok(id))
+        ListedEditedAndDeleted("Kelompok", Kelompok.NewKelompok(), Kelompok.NewKelompok(), Function(id) Kelompok.GetKelompok(id), Sub(id) Kelompok.DeleteKelompok(id))
     End Sub
 
     <Fact>
     Public Sub ListrikIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Listrik", Listrik.NewListrik(), Function(id) Listrik.GetListrik(id), Sub(id) Listrik.DeleteListrik(id))
+        ListedEditedAndDeleted("Listrik", Listrik.NewListrik(), Listrik.NewListrik(), Function(id) Listrik.GetListrik(id), Sub(id) Listrik.DeleteListrik(id))
     End Sub
 
     <Fact>
@@ -110,7 +129,12 @@ Public Class LookupTests
         added.HargaMin = 0
         added.HargaMax = 500000000
         added.Save()
-        Dim id As Long = ListedId("HargaPencarian", "Keterangan", added.Keterangan)
+        Dim another As HargaPencarian = HargaPencarian.NewHargaPencarian()
+        another.Keterangan = Unique("Mahal")
+        another.HargaMax = 900000000
+        another.Save()
+        Dim screen As Control = Open("tipHargaPencarian")
+        Dim id As Long = ListedId(screen, "HargaPencarian", "Keterangan", added.Keterangan)
         Dim form As New Form
         Dim search As New Screens.PropertiSearch(1)
         form.Controls.Add(search)
@@ -121,7 +145,7 @@ Public Class LookupTests
         edited.HargaMax = 600000000
         edited.Save(True)
         Assert.Equal(600000000L, HargaPencarian.GetHargaPencarian(id).HargaMax)
-        HargaPencarian.DeleteHargaPencarian(id)
+        DeletedAndRelisted(screen, "HargaPencarian", Sub() HargaPencarian.DeleteHargaPencarian(id))
         Assert.False(HargaPencarian.Exists(id))
     End Sub
 
@@ -169,6 +193,15 @@ Public Class LookupTests
         Dim k As Kelompok = Kelompok.NewKelompok() : k.Kelompok = Unique("Kelompok") : k.Save()
         Dim owner As Kontak = Kontak.NewKontak() : owner.Nama = Unique("Pemilik") : owner.IdKelompok = k.Id : owner.Save()
         Assert.True(Kelompok.UseOnProperty(k.Id))
+        ' Kelompok's Hapus on that group, opened by double-click, refuses with the in-use message.
+        Dim screen As Control = Open("tipKelompok")
+        Dim grid As DataGridView = Ui.Control(screen, "grdKelompok")
+        grid.ClearSelection()
+        grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CLng(r.Cells("Id").Value) = k.Id).Selected = True
+        Ui.Invoke(screen, "grdKelompok_DoubleClick", Nothing, EventArgs.Empty)
+        Assert.Equal({Res("strKelompok") & ": " & Res("errDelete")}, Ui.Boxes(Sub() Ui.Invoke(screen, "tipHapus_Click", Nothing, EventArgs.Empty)))
+        Assert.True(Kelompok.Exists(k.Id))
+        screen.FindForm.Dispose()
         Dim listing As Properti = Properti.NewProperti()
         With listing
             .IdDaerah = d.Id : .IdTipe = t.Id : .IdTransaksi = tr.Id : .IdHadap = h.Id : .IdStatus = s.Id

@@ -7,12 +7,11 @@ Imports Scr = Velberex.Realestate.Win.UI
 Public Class MediaTests
 
     ''' <summary>
-    ''' Adds a file (record, then the screen's copy step), lists it, opens it by double-click, saves
-    ''' an edit keeping the stored file, then deletes it (listing again after the delete would meet a
-    ''' Mono grid fault, reported). names: dialog, copy step, list step, grid,
-    ''' name box, double-click handler.
+    ''' Adds a file (record, then the screen's copy step) beside another, lists both, opens the first
+    ''' by double-click, saves an edit keeping the stored file, deletes it and lists the other again
+    ''' from the last row. names: dialog, copy step, list step, grid, name box, double-click handler.
     ''' </summary>
-    Private Shared Function Exercise(ByVal screen As Control, ByVal item As Object, ByVal folder As String, ByVal names() As String,
+    Private Shared Function Exercise(ByVal screen As Control, ByVal item As Object, ByVal another As Object, ByVal folder As String, ByVal names() As String,
                                      ByVal fetch As Func(Of Integer, Object), ByVal delete As Action(Of Integer)) As Object
         Dim f As New Form
         f.Controls.Add(screen)
@@ -27,9 +26,10 @@ Public Class MediaTests
         Ui.Invoke(screen, names(1))
         Dim stored = Path.Combine(Application.StartupPath, folder, file)
         Assert.True(IO.File.Exists(stored))
+        another.IdProperti = item.IdProperti : another.Nama = "O" & tag : another.Path = file : another.Save()
         Ui.Invoke(screen, names(2))
         Dim grid As DataGridView = Ui.Control(screen, names(3))
-        Assert.Equal(1, grid.RowCount)
+        Assert.Equal(2, grid.RowCount)
         grid.Rows(0).Selected = True
         Ui.Invoke(screen, names(5), Nothing, EventArgs.Empty)
         Assert.Equal("N" & tag, Ui.Control(screen, names(4)).Text)
@@ -42,6 +42,9 @@ Public Class MediaTests
         Assert.Equal("E" & tag, fetch(item.Id).Nama)
         delete(item.Id)
         Assert.False(item.Exists(item.Id))
+        Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, names(2))))
+        Assert.Equal(1, grid.RowCount)
+        Assert.False(grid.Columns("Id").Visible Or grid.Columns("Path").Visible Or grid.Columns("IdProperti").Visible)
         Return screen
     End Function
 
@@ -53,7 +56,7 @@ Public Class MediaTests
     <Fact>
     Public Sub PhotosAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Gambar.NewGambar())
-        Dim screen = Exercise(New Scr.Gambar(item.IdProperti, 1L), item, "img",
+        Dim screen = Exercise(New Scr.Gambar(item.IdProperti, 1L), item, Gambar.NewGambar(), "img",
             {"opDlgGambar", "AddImageExtended", "TampilkanGambar", "grdGambar", "txtNama", "grdGambar_DoubleClick"},
             Function(id) Gambar.GetGambar(id), Sub(id) Gambar.DeleteGambar(id))
         Assert.NotNull(Ui.Control(screen, "picGambar").Image)
@@ -62,7 +65,7 @@ Public Class MediaTests
     <Fact>
     Public Sub VideosAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Video.NewVideo())
-        Dim screen = Exercise(New Scr.video(item.IdProperti, 1L), item, "video",
+        Dim screen = Exercise(New Scr.video(item.IdProperti, 1L), item, Video.NewVideo(), "video",
             {"opDlgVideo", "AddVideo", "TampilkanVideo", "grdVideo", "txtNama", "grdVideo_DoubleClick"},
             Function(id) Video.GetVideo(id), Sub(id) Video.DeleteVideo(id))
         Assert.Equal(Application.StartupPath & "/video/" & item.Path, Ui.Control(screen, "wmpVideo").URL)
@@ -71,7 +74,7 @@ Public Class MediaTests
     <Fact>
     Public Sub FloorPlansAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Denah.NewDenah())
-        Dim screen = Exercise(New Scr.denah(item.IdProperti, 1L), item, "denah",
+        Dim screen = Exercise(New Scr.denah(item.IdProperti, 1L), item, Denah.NewDenah(), "denah",
             {"opDlgDenah", "AddDenah", "TampilkanDenah", "grdDenah", "txtDenah", "grdDenah_DoubleClick"},
             Function(id) Denah.GetDenah(id), Sub(id) Denah.DeleteDenah(id))
         Assert.NotNull(Ui.Control(screen, "picDenah").Image)

@@ -125,10 +125,14 @@ Public Class PropertiTests
     End Sub
 
     <Fact>
-    Public Sub DeletedListingIsGone()
-        Dim tag = NewTag(), p = NewListing(tag)
+    Public Sub DeletedListingIsGoneWhenTheSearchListsAgainFromItsLastRow()
+        Dim tag = NewTag(), p = NewListing(tag & "a"), other = NewListing(tag & "b")
+        Dim s = Search(tag), grid As DataGridView = Part(s, "grdProperti")
+        Assert.Equal(2, grid.RowCount)
         Properti.DeleteProperti(p.Id)
-        Assert.Equal(0, Part(Search(tag), "grdProperti").RowCount)
+        Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(s, "tipTampilkanData_Click", Nothing, EventArgs.Empty)))
+        Assert.Equal(other.Lokasi, grid.Rows.Cast(Of DataGridViewRow).Single.Cells("Lokasi").Value)
+        Assert.False(grid.Columns("Id").Visible Or grid.Columns("Gambar").Visible)
     End Sub
 
     <Fact>

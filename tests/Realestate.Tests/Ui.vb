@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Windows.Forms
 
 ''' <summary>Reaches a form's Friend controls and Private handlers, as the program's events do.</summary>
 Public Module Ui
@@ -14,5 +15,27 @@ Public Module Ui
 
     Public Function Invoke(ByVal owner As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
         Return owner.GetType.GetMethod(name, Flags).Invoke(owner, args)
+    End Function
+
+    ''' <summary>Runs action and returns the message boxes it showed as "title: text", closing each.</summary>
+    Public Function Boxes(ByVal action As Action) As List(Of String)
+        Dim shown As New List(Of String)
+        Dim tick As New Timer With {.Interval = 200}
+        AddHandler tick.Tick, Sub()
+                                  For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").ToList
+                                      shown.Add(box.Text & ": " & Field(box, "msgbox_text"))
+                                      box.Close()
+                                  Next
+                              End Sub
+        tick.Start()
+        action()
+        tick.Dispose()
+        Return shown
+    End Function
+
+    ''' <summary>Puts the grid's current cell on its last row, as a click there does, then relists.</summary>
+    Public Function RelistFromLastRow(ByVal grid As DataGridView, ByVal relist As Action) As List(Of String)
+        grid.CurrentCell = grid.Rows(grid.RowCount - 1).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        Return Boxes(relist)
     End Function
 End Module

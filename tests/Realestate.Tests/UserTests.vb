@@ -17,20 +17,16 @@ Public Class UserTests
         Dim host As New Form
         host.Controls.Add(screen)
         host.Show()
-        Try
-            Dim grid As DataGridView = Ui.Control(screen, "grdKelompokUser")
-            Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("Pengguna").Value = added.Pengguna)
-            Assert.Equal("Operator", row.Cells("KelompokUser").Value)
-            Assert.False(grid.Columns("Katakunci").Visible)
-            grid.ClearSelection()
-            row.Selected = True
-            Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
-            Assert.Equal(added.Pengguna, Ui.Control(screen, "txtUsername").Text)
-            Assert.Equal(2L, CLng(Ui.Control(screen, "cboKelompokUser").SelectedValue))
-            Assert.True(Ui.Control(screen, "tipSimpan").Enabled And Ui.Control(screen, "tipHapus").Enabled)
-        Finally
-            host.Dispose()
-        End Try
+        Dim grid As DataGridView = Ui.Control(screen, "grdKelompokUser")
+        Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("Pengguna").Value = added.Pengguna)
+        Assert.Equal("Operator", row.Cells("KelompokUser").Value)
+        Assert.False(grid.Columns("Katakunci").Visible)
+        grid.ClearSelection()
+        row.Selected = True
+        Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal(added.Pengguna, Ui.Control(screen, "txtUsername").Text)
+        Assert.Equal(2L, CLng(Ui.Control(screen, "cboKelompokUser").SelectedValue))
+        Assert.True(Ui.Control(screen, "tipSimpan").Enabled And Ui.Control(screen, "tipHapus").Enabled)
         Dim opened As User = User.GetUser(added.Id)
         opened.Nama = "Operator Dua"
         opened.Clone.Save(True)
@@ -58,6 +54,12 @@ Public Class UserTests
 
         User.DeleteUser(added.Id)
         Assert.False(User.Exists(added.Id))
+        ' As HapusData lists again: one row less, no box, the same columns hidden.
+        Dim before As Integer = grid.RowCount
+        Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, "DisplayUser")))
+        Assert.Equal(before - 1, grid.RowCount)
+        Assert.False(grid.Columns("Katakunci").Visible Or grid.Columns("Id").Visible)
+        host.Dispose()
     End Sub
 
     <Fact>
