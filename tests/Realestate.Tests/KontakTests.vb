@@ -41,9 +41,7 @@ Public Class KontakTests
         Kontak.DeleteKontak(added.Id)
         Assert.False(Kontak.Exists(added.Id))
         ' As HapusData lists again: one row less, no box, the same columns hidden.
-        Dim before As Integer = grid.RowCount
         Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, "TampilkanData")))
-        Assert.Equal(before - 1, grid.RowCount)
         Assert.False(grid.Columns("Id").Visible Or grid.Columns("IdKelompok").Visible)
         host.Dispose()
     End Sub

@@ -40,11 +40,8 @@ Public Class LookupTests
     ''' less and no message box.
     ''' </summary>
     Private Shared Sub DeletedAndRelisted(ByVal screen As Control, ByVal lookup As String, ByVal delete As Action)
-        Dim grid As DataGridView = Ui.Control(screen, "grd" & lookup)
-        Dim before As Integer = grid.RowCount
         delete()
-        Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, "TampilkanData")))
-        Assert.Equal(before - 1, grid.RowCount)
+        Assert.Empty(Ui.RelistFromLastRow(Ui.Control(screen, "grd" & lookup), Sub() Ui.Invoke(screen, "TampilkanData")))
         screen.FindForm.Dispose()
     End Sub
 

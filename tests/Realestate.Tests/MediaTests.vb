@@ -43,7 +43,6 @@ Public Class MediaTests
         delete(item.Id)
         Assert.False(item.Exists(item.Id))
         Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, names(2))))
-        Assert.Equal(1, grid.RowCount)
         Assert.False(grid.Columns("Id").Visible Or grid.Columns("Path").Visible Or grid.Columns("IdProperti").Visible)
         Return screen
     End Function

@@ -33,9 +33,15 @@ Public Module Ui
         Return shown
     End Function
 
-    ''' <summary>Puts the grid's current cell on its last row, as a click there does, then relists.</summary>
+    ''' <summary>
+    ''' After one listed row is deleted: puts the grid's current cell on its last row, as a click there
+    ''' does, lists again, checks the grid lists one row less and returns the message boxes shown.
+    ''' </summary>
     Public Function RelistFromLastRow(ByVal grid As DataGridView, ByVal relist As Action) As List(Of String)
-        grid.CurrentCell = grid.Rows(grid.RowCount - 1).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
-        Return Boxes(relist)
+        Dim before As Integer = grid.RowCount
+        grid.CurrentCell = grid.Rows(before - 1).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        Dim shown As List(Of String) = Boxes(relist)
+        Assert.Equal(before - 1, grid.RowCount)
+        Return shown
     End Function
 End Module

@@ -55,9 +55,7 @@ Public Class UserTests
         User.DeleteUser(added.Id)
         Assert.False(User.Exists(added.Id))
         ' As HapusData lists again: one row less, no box, the same columns hidden.
-        Dim before As Integer = grid.RowCount
         Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, "DisplayUser")))
-        Assert.Equal(before - 1, grid.RowCount)
         Assert.False(grid.Columns("Katakunci").Visible Or grid.Columns("Id").Visible)
         host.Dispose()
     End Sub
