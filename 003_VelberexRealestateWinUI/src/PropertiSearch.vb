@@ -21,7 +21,8 @@ Public Class PropertiSearch
 
     ''' <summary>
     ''' Each Display method binds a lookup list through its BindingSource with "id" as the value.
-    ''' Text is then cleared so no item shows as chosen, which TampilkanData reads as no filter.
+    ''' Text and the selection are then cleared so no item shows as chosen, which TampilkanData
+    ''' reads as no filter.
     ''' </summary>
     Private Sub DisplayDaerah()
         objDaerahList = DaerahList.GetDaerahList()
@@ -31,6 +32,7 @@ Public Class PropertiSearch
             .ValueMember = "id"
             .DisplayMember = "Daerah"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -42,6 +44,7 @@ Public Class PropertiSearch
             .ValueMember = "id"
             .DisplayMember = "Tipe"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -53,6 +56,7 @@ Public Class PropertiSearch
             .DisplayMember = "Transaksi"
             .ValueMember = "id"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -64,6 +68,7 @@ Public Class PropertiSearch
             .ValueMember = "id"
             .DisplayMember = "Sertifikat"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -75,6 +80,7 @@ Public Class PropertiSearch
             .DisplayMember = "Hadap"
             .ValueMember = "id"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -86,6 +92,7 @@ Public Class PropertiSearch
             .DisplayMember = "Status"
             .ValueMember = "id"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -97,6 +104,7 @@ Public Class PropertiSearch
             .ValueMember = "id"
             .DisplayMember = "Nama"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -108,6 +116,7 @@ Public Class PropertiSearch
             .DisplayMember = "Listrik"
             .ValueMember = "id"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -119,6 +128,7 @@ Public Class PropertiSearch
             .DisplayMember = "Keterangan"
             .ValueMember = "id"
             .Text = ""
+            .SelectedIndex = -1
         End With
     End Sub
 
@@ -152,21 +162,32 @@ Public Class PropertiSearch
     Private Sub ResetKomponen()
         With Me
             .txtLokasi.Text = ""
+            ' Under Mono the first -1 moves a list left on another item back to its first item; the
+            ' second -1 then clears the choice.
             .cboDaerah.Text = ""
+            .cboDaerah.SelectedIndex = -1 : .cboDaerah.SelectedIndex = -1
             .cboTipe.Text = ""
+            .cboTipe.SelectedIndex = -1 : .cboTipe.SelectedIndex = -1
             .cboTransaksi.Text = ""
+            .cboTransaksi.SelectedIndex = -1 : .cboTransaksi.SelectedIndex = -1
             .txtHarga.Text = ""
             .txtHargaAntara.Text = ""
             .cboHargaPencarian.Text = ""
+            .cboHargaPencarian.SelectedIndex = -1 : .cboHargaPencarian.SelectedIndex = -1
             .cboSertifikat.Text = ""
+            .cboSertifikat.SelectedIndex = -1 : .cboSertifikat.SelectedIndex = -1
             .txtLuasTanah.Text = ""
             .txtTelepon.Text = ""
             .txtKamarMandi.Text = ""
             .txtKamarTidur.Text = ""
             .cboListrik.Text = ""
+            .cboListrik.SelectedIndex = -1 : .cboListrik.SelectedIndex = -1
             .cbohadap.Text = ""
+            .cbohadap.SelectedIndex = -1 : .cbohadap.SelectedIndex = -1
             .cboStatus.Text = ""
+            .cboStatus.SelectedIndex = -1 : .cboStatus.SelectedIndex = -1
             .cboKontak.Text = ""
+            .cboKontak.SelectedIndex = -1 : .cboKontak.SelectedIndex = -1
             .txtLuasBangunan.Text = ""
             .chkSaleable.Checked = False
             .objCancel.Cancel = False
@@ -490,13 +511,16 @@ Public Class PropertiSearch
 
     Private Sub txtHarga_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
         If Me.txtHarga.Text <> String.Empty Then
+            ' Cleared twice, as in ResetKomponen.
             Me.cboHargaPencarian.Text = ""
+            Me.cboHargaPencarian.SelectedIndex = -1 : Me.cboHargaPencarian.SelectedIndex = -1
         End If
     End Sub
 
     Private Sub txtHargaAntara_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHargaAntara.TextChanged
         If Me.txtHargaAntara.Text <> String.Empty Then
             Me.cboHargaPencarian.Text = ""
+            Me.cboHargaPencarian.SelectedIndex = -1 : Me.cboHargaPencarian.SelectedIndex = -1
         End If
     End Sub
 

@@ -54,17 +54,31 @@ Public Class PropertiTests
 
     <Fact>
     Public Sub SearchScreenFillsItsListsAndShowsTheMatchingListingInNamedColumns()
-        Dim tag = NewTag(), p = NewListing(tag)
+        Dim tag = NewTag(), p = NewListing(tag), other = NewListing(tag & "b")
         Dim band = HargaPencarian.NewHargaPencarian()
         band.Keterangan = "B" & tag : band.HargaMin = p.Harga - 1 : band.HargaMax = p.Harga + 1 : band.Save()
         Dim s = Search(tag)
         For Each name In {"cboDaerah", "cboTipe", "cboTransaksi", "cboSertifikat", "cbohadap", "cboStatus", "cboKontak", "cboListrik", "cboHargaPencarian"}
             Assert.NotEmpty(Ui.Control(s, name).Items)
         Next
+        ' The list's first region, on the loaded screen and again after Reset, narrows to p alone.
+        Dim daerah As ComboBox = Part(s, "cboDaerah"), first As DaerahInfo = daerah.Items(0)
+        Dim grid As DataGridView = Part(s, "grdProperti")
+        Dim moved = Properti.GetProperti(p.Id) : moved.IdDaerah = first.Id : moved.Save()
+        For Each afterReset In {False, True}
+            If afterReset Then Ui.Invoke(s, "tipReset_Click", Nothing, EventArgs.Empty) : Part(s, "txtLokasi").Text = tag
+            daerah.SelectedIndex = 0
+            Ui.Invoke(s, "tipTampilkanData_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(first.Daerah, daerah.Text)
+            Assert.Equal(p.Lokasi, grid.Rows.Cast(Of DataGridViewRow).Single.Cells("Lokasi").Value)
+        Next
+        ' Reset after another region empties the box too, rather than going back to the first.
+        daerah.SelectedIndex = daerah.Items.Count - 1
+        Ui.Invoke(s, "tipReset_Click", Nothing, EventArgs.Empty) : Part(s, "txtLokasi").Text = tag
+        Assert.Equal("", daerah.Text)
         Part(s, "cboHargaPencarian").SelectedValue = HargaPencarianList.GetHargaPencarianList().Cast(Of HargaPencarianInfo).First(Function(i) i.Keterangan = band.Keterangan).Id
         Part(s, "cboKontak").SelectedValue = CLng(p.IdKontak)
         Ui.Invoke(s, "tipTampilkanData_Click", Nothing, EventArgs.Empty)
-        Dim grid As DataGridView = Part(s, "grdProperti")
         Assert.Equal(1, grid.RowCount)
         Assert.Equal(p.Lokasi, grid.Rows(0).Cells("Lokasi").Value)
         Assert.Equal("K" & tag, grid.Rows(0).Cells("Kontak").Value)
