@@ -83,7 +83,7 @@ Imports Csla.Data
             ' Comparing first keeps the object clean when the same value is assigned again. Only a
             ' real change calls PropertyHasChanged, which marks the object dirty and notifies
             ' bound controls.
-            If Not mNama.Equals(Value) Then
+            If Not String.Equals(mNama, Value) Then
                 mNama = Value
                 Me.PropertyHasChanged()
             End If
@@ -99,7 +99,7 @@ Imports Csla.Data
         <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)> _
         Set(ByVal Value As String)
             Me.CanWriteProperty(True)
-            If Not mPath.Equals(Value) Then
+            If Not String.Equals(mPath, Value) Then
                 mPath = Value
                 Me.PropertyHasChanged()
             End If
@@ -239,6 +239,7 @@ Imports Csla.Data
     ' Begin DO_Fetch
     Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
         Dim sql As String = "SELECT * FROM MST_TBL_Denah Where id=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Denah WHERE Nama=@Nama AND Path=@Path AND IdProperti=@IdProperti"
 
         ' Both providers run the same SQL with the same parameter order and field mapping. Keep
         ' the two branches in step.
@@ -259,7 +260,7 @@ Imports Csla.Data
                         End If
 
                         Using SDR As New SafeDataReader(.ExecuteReader)
-                            SDR.Read()
+                            If Not SDR.Read() Then Throw New DataException("Denah not found")
                             With SDR
                                 mId = .Item("Id")
                                 ' SafeDataReader.GetString returns an empty string for a NULL
@@ -291,7 +292,7 @@ Imports Csla.Data
                         End If
 
                         Using SDR As New SafeDataReader(.ExecuteReader)
-                            SDR.Read()
+                            If Not SDR.Read() Then Throw New DataException("Denah not found")
                             With SDR
                                 mId = .Item("Id")
                                 mNama = .GetString("Nama")
@@ -539,15 +540,15 @@ Imports Csla.Data
     ' move them all from client to server in a single object.
     <Serializable()> _
     Public Class CriteriaInfo
-        Private mNama As Single = 0
+        Private mNama As String = String.Empty
         Private mPath As String = String.Empty
         Private mIdProperti As String = String.Empty
 
-        Public Property Nama() As Single
+        Public Property Nama() As String
             Get
                 Return mNama
             End Get
-            Set(ByVal Value As Single)
+            Set(ByVal Value As String)
                 mNama = Value
             End Set
         End Property

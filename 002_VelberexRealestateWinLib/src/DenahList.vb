@@ -4,7 +4,7 @@ Imports Csla
 Imports Csla.Data
 
 ''' <summary>
-''' Read-only list of floor plans, sorted by name, for one property.
+''' Read-only list of floor plans, sorted by name, for one property (all of them without criteria).
 ''' </summary>
 <Serializable()> Public Class DenahList
     Inherits ReadOnlyListBase(Of DenahList, DenahInfo)
@@ -130,6 +130,7 @@ Imports Csla.Data
         ' It is switched back on after the load.
         Me.RaiseListChangedEvents = False
         Dim sql As String = "SELECT * FROM MST_TBL_Denah Where IdProperti=@idProperti ORDER BY Nama ASC"
+        If Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Denah ORDER BY Nama ASC"
         If Database.getMode = DatabaseMode.sqlserver Then
             Using sqlconnection As New SqlConnection(Database.connRealEstate6)
                 sqlconnection.Open()

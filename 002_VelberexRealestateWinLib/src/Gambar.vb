@@ -54,7 +54,7 @@ Public Class Gambar
             CanWriteProperty(True)
             ' Comparing first means PropertyHasChanged, which marks the object dirty, runs only on
             ' a real change. Assigning the same name leaves IsDirty as it was.
-            If Not mNama.Equals(value) Then
+            If Not String.Equals(mNama, value) Then
                 mNama = value
                 PropertyHasChanged()
             End If
@@ -71,7 +71,7 @@ Public Class Gambar
         <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)> _
         Set(ByVal value As String)
             CanWriteProperty(True)
-            If Not mPath.Equals(value) Then
+            If Not String.Equals(mPath, value) Then
                 mPath = value
                 PropertyHasChanged()
             End If
@@ -195,12 +195,13 @@ Public Class Gambar
     End Sub
 
     ''' <summary>
-    ''' If no row matches, Read returns False and the column reads that follow throw, so fetching an
-    ''' unknown id raises an exception instead of returning an empty object.
+    ''' If no row matches, Read returns False and a not-found DataException is thrown, so fetching
+    ''' an unknown id raises an exception instead of returning an empty object.
     ''' </summary>
     Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
 
         Dim sql As String = "SELECT * FROM MST_TBL_GAMBAR WHERE ID=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_GAMBAR WHERE Nama=@Nama AND Path=@Path AND IdProperti=@IdProperti"
 
         If getMode() = DatabaseMode.sqlserver Then
             Using cn As New SqlClient.SqlConnection(connRealEstate6())
@@ -218,12 +219,11 @@ Public Class Gambar
                         End If
 
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Gambar not found")
                             With dr
                                 mId = CInt(.Item("Id"))
                                 ' SafeDataReader.GetString turns a database NULL into an empty
-                                ' string, so the setters' Equals calls still have a string to
-                                ' compare against.
+                                ' string.
                                 mNama = .GetString("Nama")
                                 mPath = .GetString("Path")
                                 mIdProperti = CInt(.Item("IdProperti"))
@@ -248,7 +248,7 @@ Public Class Gambar
                         End If
 
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Gambar not found")
                             With dr
                                 mId = CInt(.Item("Id"))
                                 mNama = .GetString("Nama")
@@ -518,15 +518,15 @@ Public Class Gambar
     <Serializable()> _
     Public Class CriteriaInfo
 
-        Private mNama As Single = 0.0
+        Private mNama As String = String.Empty
         Private mPath As String = String.Empty
         Private mIdProperti As String = String.Empty
 
-        Public Property Nama() As Single
+        Public Property Nama() As String
             Get
                 Return mNama
             End Get
-            Set(ByVal value As Single)
+            Set(ByVal value As String)
                 mNama = value
             End Set
         End Property

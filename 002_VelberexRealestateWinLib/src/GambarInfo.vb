@@ -9,7 +9,7 @@ Imports Velberex.Realestate.Win.Lib.Database
 ''' </summary>
 <Serializable()> _
     Public Class GambarInfo
-    Inherits ReadOnlyBase(Of DenahInfo)
+    Inherits ReadOnlyBase(Of GambarInfo)
 
 #Region " Business Properties and Methods "
 

@@ -7,7 +7,7 @@ Imports Csla
 Imports Csla.Data
 Imports Velberex.Realestate.Win.Lib.Database
 ''' <summary>
-''' Read-only list of the pictures of one property, sorted by Nama.
+''' Read-only list of the pictures of one property (all of them without criteria), sorted by Nama.
 ''' </summary>
 <Serializable()> _
 Public Class GambarList
@@ -104,6 +104,7 @@ Public Class GambarList
         RaiseListChangedEvents = False
 
         Dim sql As String = "SELECT * FROM MST_TBL_Gambar WHERE IdProperti=@IdProperti ORDER BY Nama ASC"
+        If Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Gambar ORDER BY Nama ASC"
 
         If getMode() = DatabaseMode.sqlserver Then
             Using cn As New SqlClient.SqlConnection(connRealEstate6)

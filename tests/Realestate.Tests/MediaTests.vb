@@ -54,11 +54,15 @@ Public Class MediaTests
 
     <Fact>
     Public Sub PhotosAreAddedListedOpenedEditedAndDeleted()
-        Dim item = NewItem(Gambar.NewGambar())
-        Dim screen = Exercise(New Scr.Gambar(item.IdProperti, 1L), item, Gambar.NewGambar(), "img",
+        Dim item = NewItem(Gambar.NewGambar()), another = Gambar.NewGambar()
+        Dim screen = Exercise(New Scr.Gambar(item.IdProperti, 1L), item, another, "img",
             {"opDlgGambar", "AddImageExtended", "TampilkanGambar", "grdGambar", "txtNama", "grdGambar_DoubleClick"},
             Function(id) Gambar.GetGambar(id), Sub(id) Gambar.DeleteGambar(id))
         Assert.NotNull(Ui.Control(screen, "picGambar").Image)
+        Dim c = Gambar.CriteriaInfo.NewCriteriaInfo : c.Nama = another.Nama : c.Path = another.Path : c.IdProperti = another.IdProperti
+        Assert.Equal(another.Id, Gambar.GetGambar(c).Id)
+        Dim all As GambarList = GambarList.GetGambarList()
+        Assert.True(all.Contains(all.GetItem(another.Id)))
     End Sub
 
     <Fact>
@@ -72,11 +76,14 @@ Public Class MediaTests
 
     <Fact>
     Public Sub FloorPlansAreAddedListedOpenedEditedAndDeleted()
-        Dim item = NewItem(Denah.NewDenah())
-        Dim screen = Exercise(New Scr.denah(item.IdProperti, 1L), item, Denah.NewDenah(), "denah",
+        Dim item = NewItem(Denah.NewDenah()), another = Denah.NewDenah()
+        Dim screen = Exercise(New Scr.denah(item.IdProperti, 1L), item, another, "denah",
             {"opDlgDenah", "AddDenah", "TampilkanDenah", "grdDenah", "txtDenah", "grdDenah_DoubleClick"},
             Function(id) Denah.GetDenah(id), Sub(id) Denah.DeleteDenah(id))
         Assert.NotNull(Ui.Control(screen, "picDenah").Image)
+        Dim c = Denah.CriteriaInfo.NewCriteriaInfo : c.Nama = another.Nama : c.Path = another.Path : c.IdProperti = another.IdProperti
+        Assert.Equal(another.Id, Denah.GetDenah(c).Id)
+        Assert.True(DenahList.GetDenahList().Contains(another.Id))
     End Sub
 
     <Fact>
