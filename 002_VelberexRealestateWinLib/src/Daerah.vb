@@ -33,7 +33,7 @@ Public Class Daerah
             CanWriteProperty(True)
             ' PropertyHasChanged, which marks the object dirty, is raised only when the new text
             ' differs from the current one. Assigning the same value leaves IsDirty unchanged.
-            If Not mDaerah.Equals(Value) Then
+            If Not String.Equals(mDaerah, Value) Then
                 mDaerah = Value
                 PropertyHasChanged()
             End If
@@ -154,9 +154,8 @@ Public Class Daerah
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
-                            ' The row is read on the assumption that the Id matched. The fields
-                            ' are filled from the first row returned.
-                            dr.Read()
+                            ' No matching row is reported as not found, before any column is read.
+                            If Not dr.Read() Then Throw New DataException("Daerah not found")
                             With dr
                                 ' CType requires a value convertible to Long. GetString on the
                                 ' Daerah column comes from SafeDataReader.
@@ -181,7 +180,7 @@ Public Class Daerah
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Daerah not found")
                             With dr
                                 mId = CType(.Item("Id"), Long)
                                 mDaerah = .GetString("Daerah")

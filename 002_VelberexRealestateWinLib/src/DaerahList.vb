@@ -51,9 +51,8 @@ Public Class DaerahList
 
     Public Function Contains(ByVal Daerah As String) As Boolean
         For Each item As DaerahInfo In Me
-            ' Matching ignores case. Each item scanned is stored back with its Daerah lowercased.
-            item.Daerah = LCase(item.Daerah)
-            If item.Daerah.Equals(LCase(Daerah)) Then
+            ' Matching ignores case and leaves the stored Daerah as it is.
+            If LCase(item.Daerah).Equals(LCase(Daerah)) Then
                 Return True
             End If
         Next
@@ -102,6 +101,7 @@ Public Class DaerahList
         ' Set no RaiseListChangedEvents during reading and populating collection.
         Me.RaiseListChangedEvents = False
         Dim qry As String = "SELECT * FROM mst_tbl_Daerah ORDER BY Daerah ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then qry = "SELECT * FROM mst_tbl_Daerah WHERE Daerah=@Daerah ORDER BY Daerah ASC"
 
         ' getMode parses the command line and opens a test connection before this connection is
         ' opened.

@@ -12,7 +12,7 @@ Public Class Hadap
     'private fields
     Private mId As Int64 = -1
     ''' <summary>
-    ''' Starts as empty text so the setter's Equals call has a string to compare against.
+    ''' Starts as empty text, so a new direction has no name yet.
     ''' </summary>
     Private mHadap As String = String.Empty
 
@@ -37,7 +37,7 @@ Public Class Hadap
             ' With True, a denied write throws before the value changes.
             CanWriteProperty(True)
             ' Assigning the same text leaves the object clean, so Save sends no UPDATE for it.
-            If Not mHadap.Equals(Value) Then
+            If Not String.Equals(mHadap, Value) Then
                 mHadap = Value
                 PropertyHasChanged()
             End If
@@ -139,6 +139,7 @@ Public Class Hadap
 
     Private Overloads Sub DataPortal_Fetch(ByVal Criteria As Criteria)
         Dim sql As String = "SELECT * FROM MST_TBL_Hadap WHERE Id=@id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Hadap WHERE Hadap=@Hadap"
         If getMode() = DatabaseMode.sqlserver Then
             Using cn As New SqlClient.SqlConnection(connRealEstate6)
                 cn.Open()
@@ -154,7 +155,7 @@ Public Class Hadap
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As SafeDataReader = New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Hadap not found")
                             With dr
                                 mId = CLng(dr.Item("Id"))
                                 ' SafeDataReader turns a database null in Hadap into empty text.
@@ -177,7 +178,7 @@ Public Class Hadap
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As SafeDataReader = New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Hadap not found")
                             With dr
                                 mId = CLng(dr.Item("Id"))
                                 mHadap = .GetString("Hadap")

@@ -1,7 +1,7 @@
 Imports Csla
 Imports Csla.Data
 ''' <summary>
-''' A read-only list of every direction, filled in one fetch.
+''' A read-only list of every direction, or of those its criteria name, filled in one fetch.
 ''' </summary>
 <Serializable()> _
 Public Class HadapList
@@ -136,8 +136,10 @@ Public Class HadapList
         ' Bound controls get no change event per row while loading, and the last line turns them
         ' back on.
         RaiseListChangedEvents = False
-        ' Fetches all rows sorted by Hadap ascending. An empty table gives an empty list.
+        ' Fetches all rows, or with criteria those whose Hadap equals it, sorted by Hadap ascending.
+        ' An empty table gives an empty list.
         Dim sql As String = "SELECT * FROM MST_TBL_Hadap ORDER BY Hadap ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Hadap WHERE Hadap=@Hadap ORDER BY Hadap ASC"
         If getMode() = DatabaseMode.sqlserver Then
             Using cn As New SqlClient.SqlConnection(connRealEstate6)
                 cn.Open()

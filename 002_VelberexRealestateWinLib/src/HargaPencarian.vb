@@ -44,7 +44,7 @@ Imports System.Data.SqlClient
             Me.CanWriteProperty(True)
             ' The equality check keeps IsDirty unchanged when the same value is assigned
             ' again. DataPortal_Update only writes when IsDirty is set.
-            If Not mKeterangan.Equals(Value) Then
+            If Not String.Equals(mKeterangan, Value) Then
                 mKeterangan = Value
                 Me.PropertyHasChanged()
             End If
@@ -176,6 +176,7 @@ Imports System.Data.SqlClient
     Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
         ' SELECT * is read by column name below, so column order in the table does not matter.
         Dim cmdText As String = "SELECT * FROM MST_TBL_HargaPencarian WHERE ID=@Id"
+        If Criteria.CriteriaInfo IsNot Nothing Then cmdText = "SELECT * FROM MST_TBL_HargaPencarian WHERE Keterangan=@Keterangan AND HargaMin=@HargaMin AND HargaMax=@HargaMax"
 
         If Database.getMode = DatabaseMode.sqlserver Then
             Using cn As New SqlConnection(Database.connRealEstate6)
@@ -196,9 +197,9 @@ Imports System.Data.SqlClient
 
                         Using dr As New SafeDataReader(.ExecuteReader)
 
-                            ' Read's result is not checked. When no row matches, the field
-                            ' reads below throw instead of leaving defaults.
-                            dr.Read()
+                            ' When no row matches, a not-found error is thrown instead of
+                            ' leaving defaults.
+                            If Not dr.Read() Then Throw New DataException("HargaPencarian not found")
                             With dr
                                 mId = CLng(.Item("Id"))
                                 ' SafeDataReader.GetString returns an empty string for a
@@ -230,7 +231,7 @@ Imports System.Data.SqlClient
                         End If
 
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("HargaPencarian not found")
                             With dr
                                 mId = CLng(.Item("Id"))
                                 mKeterangan = .GetString("Keterangan")
@@ -249,7 +250,8 @@ Imports System.Data.SqlClient
     ''' </summary>
     <Transactional(TransactionalTypes.Manual)> _
     Protected Overrides Sub DataPortal_Insert()
-        ' Id is left out of the column list so the database assigns it.
+        ' Id is left out of the column list so the database assigns it; it is then read back as
+        ' the highest Id.
         Dim cmdText As String = "INSERT INTO MST_TBL_HargaPencarian " & _
 "(Keterangan,HargaMin,Hargamax) " & _
 "values " & _
@@ -270,6 +272,9 @@ Imports System.Data.SqlClient
                         .Parameters.AddWithValue("@HargaMax", mHargaMax)
 
                         'NOTE kalo Id autonum tidak perlu parameterized
+                        .ExecuteNonQuery()
+                        .Parameters.Clear()
+                        .CommandText = "SELECT max(Id) FROM MST_TBL_HargaPencarian"
                         mId = Convert.ToInt32(.ExecuteScalar())
                     End With
                 End Using
@@ -291,6 +296,9 @@ Imports System.Data.SqlClient
                         .Parameters.AddWithValue("@HargaMax", mHargaMax)
 
                         'NOTE kalo Id autonum tidak perlu parameterized
+                        .ExecuteNonQuery()
+                        .Parameters.Clear()
+                        .CommandText = "SELECT max(Id) FROM MST_TBL_HargaPencarian"
                         mId = Convert.ToInt32(.ExecuteScalar())
                     End With
                 End Using

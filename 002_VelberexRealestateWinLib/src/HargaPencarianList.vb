@@ -8,7 +8,8 @@ Imports System.Data.SqlClient
 
 
 ''' <summary>
-''' Read-only list of all search price ranges, ordered by HargaMin and then HargaMax.
+''' Read-only list of all search price ranges, or of those matching its criteria, ordered by
+''' HargaMin and then HargaMax.
 ''' </summary>
 <Serializable()> _
 Public Class HargaPencarianList
@@ -97,6 +98,7 @@ Public Class HargaPencarianList
         Dim cmdText As String = "SELECT * " & _
                                "FROM MST_TBL_HargaPencarian ORDER BY " & _
                                "HargaMin, HargaMax ASC"
+        If Criteria.CriteriaInfo IsNot Nothing Then cmdText = "SELECT * FROM MST_TBL_HargaPencarian WHERE Keterangan=@Keterangan AND HargaMin=@HargaMin AND HargaMax=@HargaMax ORDER BY HargaMin, HargaMax ASC"
 
         If Database.getMode = DatabaseMode.sqlserver Then
             Using cn As New SqlConnection(Database.connRealEstate6)
@@ -111,7 +113,7 @@ Public Class HargaPencarianList
 
                             .Parameters.AddWithValue("@HargaMin", Criteria.CriteriaInfo.HargaMin)
 
-                            .Parameters.AddWithValue("@HargaMax", Criteria.CriteriaInfo.HargaMin)
+                            .Parameters.AddWithValue("@HargaMax", Criteria.CriteriaInfo.HargaMax)
                         End If
 
                         Using dr As New SafeDataReader(.ExecuteReader)
@@ -141,7 +143,7 @@ Public Class HargaPencarianList
 
                             .Parameters.AddWithValue("@HargaMin", Criteria.CriteriaInfo.HargaMin)
 
-                            .Parameters.AddWithValue("@HargaMax", Criteria.CriteriaInfo.HargaMin)
+                            .Parameters.AddWithValue("@HargaMax", Criteria.CriteriaInfo.HargaMax)
                         End If
 
                         Using dr As New SafeDataReader(.ExecuteReader)

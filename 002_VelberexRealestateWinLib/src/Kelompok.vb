@@ -20,8 +20,7 @@ Public Class Kelompok
 
     Private mId As Long = -1
     ''' <summary>
-    ''' Starts as an empty string, not Nothing, so the first Equals in the Kelompok setter has an
-    ''' instance to call on.
+    ''' Starts as an empty string, not Nothing, so a new group has no name yet.
     ''' </summary>
     Private mKelompok As String = String.Empty
 
@@ -48,7 +47,7 @@ Public Class Kelompok
             CanWriteProperty(True)
             ' Only a different value marks the object changed. Setting the same name again leaves
             ' IsDirty False, and DataPortal_Update then sends no UPDATE.
-            If Not mKelompok.Equals(Value) Then
+            If Not String.Equals(mKelompok, Value) Then
                 mKelompok = Value
                 PropertyHasChanged()
             End If
@@ -151,6 +150,7 @@ Public Class Kelompok
         ' The same text serves both providers. OLE DB binds parameters by position, so the order
         ' they are added must match the order of the placeholders.
         Dim sql As String = "SELECT * FROM MST_TBL_Kelompok WHERE Id=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Kelompok WHERE Kelompok=@Kelompok"
 
         If getMode() = DatabaseMode.sqlserver Then
             Using cnn As New SqlConnection(connRealEstate6)
@@ -167,9 +167,8 @@ Public Class Kelompok
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
-                            ' The result of Read is not checked. Only the first row is read, and
-                            ' the Id is expected to exist.
-                            dr.Read()
+                            ' Only the first row is read. With no row the group is not found.
+                            If Not dr.Read() Then Throw New DataException("Kelompok not found")
                             With dr
                                 mId = .Item("Id")
                                 ' SafeDataReader returns NULL names as an empty string.
@@ -193,7 +192,7 @@ Public Class Kelompok
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Kelompok not found")
                             With dr
                                 mId = .Item("Id")
                                 mKelompok = .GetString("Kelompok")

@@ -7,7 +7,7 @@ Imports Velberex.Realestate.Win.Lib.Entity
 
 
 ''' <summary>
-''' Read-only list of all contact groups, sorted by name.
+''' Read-only list of all contact groups, or of those its criteria name, sorted by name.
 ''' </summary>
 <Serializable()> _
 Public Class KelompokList
@@ -108,8 +108,9 @@ Public Class KelompokList
         ' List change events are off while rows load, so bound controls are not notified once per
         ' added row. They are switched back on after the load.
         Me.RaiseListChangedEvents = False
-        ' Returns every group ordered by name, whatever CriteriaInfo holds.
+        ' Returns every group ordered by name, or with a CriteriaInfo the groups of that name.
         Dim sql As String = "SELECT * FROM MST_TBL_Kelompok ORDER BY Kelompok ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Kelompok WHERE Kelompok=@Kelompok ORDER BY Kelompok ASC"
 
         If getMode() = DatabaseMode.sqlserver Then
             Using cnn As New SqlConnection(connRealEstate6)

@@ -67,7 +67,12 @@ Public Class LookupTests
 
     <Fact>
     Public Sub DaerahIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Daerah", Daerah.NewDaerah(), Daerah.NewDaerah(), Function(id) Daerah.GetDaerah(id), Sub(id) Daerah.DeleteDaerah(id))
+        Dim another As Daerah = Daerah.NewDaerah()
+        ListedEditedAndDeleted("Daerah", Daerah.NewDaerah(), another, Function(id) Daerah.GetDaerah(id), Sub(id) Daerah.DeleteDaerah(id))
+        Dim c = DaerahList.CriteriaInfo.NewCriteriaInfo : c.Daerah = another.Daerah
+        Dim listed As DaerahList = DaerahList.GetDaerahList(c)
+        Assert.True(listed.Contains(UCase(another.Daerah)))
+        Assert.Equal(another.Daerah, listed.Single.Daerah)
     End Sub
 
     <Fact>
@@ -96,7 +101,12 @@ Public Class LookupTests
 
     <Fact>
     Public Sub HadapIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Hadap", Hadap.NewHadap(), Hadap.NewHadap(), Function(id) Hadap.GetHadap(id), Sub(id) Hadap.DeleteHadap(id))
+        Dim another As Hadap = Hadap.NewHadap()
+        ListedEditedAndDeleted("Hadap", Hadap.NewHadap(), another, Function(id) Hadap.GetHadap(id), Sub(id) Hadap.DeleteHadap(id))
+        Dim c = Hadap.CriteriaInfo.NewCriteriaInfo : c.Hadap = another.Hadap
+        Assert.Equal(another.Id, Hadap.GetHadap(c).Id)
+        Dim lc = HadapList.CriteriaInfo.NewCriteriaInfo : lc.Hadap = another.Hadap
+        Assert.Equal(another.Id, HadapList.GetHadapList(lc).Single.Id)
     End Sub
 
     <Fact>
@@ -111,7 +121,12 @@ Public Class LookupTests
 
     <Fact>
     Public Sub KelompokIsListedEditedAndDeleted()
-        ListedEditedAndDeleted("Kelompok", Kelompok.NewKelompok(), Kelompok.NewKelompok(), Function(id) Kelompok.GetKelompok(id), Sub(id) Kelompok.DeleteKelompok(id))
+        Dim another As Kelompok = Kelompok.NewKelompok()
+        ListedEditedAndDeleted("Kelompok", Kelompok.NewKelompok(), another, Function(id) Kelompok.GetKelompok(id), Sub(id) Kelompok.DeleteKelompok(id))
+        Dim c = Kelompok.CriteriaInfo.NewCriteriaInfo : c.Kelompok = another.Kelompok
+        Assert.Equal(another.Id, Kelompok.GetKelompok(c).Id)
+        Dim lc = KelompokList.CriteriaInfo.NewCriteriaInfo : lc.Kelompok = another.Kelompok
+        Assert.Equal(another.Id, KelompokList.GetKelompokList(lc).Single.Id)
     End Sub
 
     <Fact>
@@ -132,6 +147,11 @@ Public Class LookupTests
         another.Save()
         Dim screen As Control = Open("tipHargaPencarian")
         Dim id As Long = ListedId(screen, "HargaPencarian", "Keterangan", added.Keterangan)
+        Assert.Equal(id, added.Id)
+        Dim c = HargaPencarian.CriteriaInfo.NewCriteriaInfo : c.Keterangan = added.Keterangan : c.HargaMin = 0 : c.HargaMax = 500000000
+        Assert.Equal(id, HargaPencarian.GetHargaPencarian(c).Id)
+        Dim lc = HargaPencarianList.CriteriaInfo.NewCriteriaInfo : lc.Keterangan = added.Keterangan : lc.HargaMin = 0 : lc.HargaMax = 500000000
+        Assert.Equal(id, HargaPencarianList.GetHargaPencarianList(lc).Single.Id)
         Dim form As New Form
         Dim search As New Screens.PropertiSearch(1)
         form.Controls.Add(search)
