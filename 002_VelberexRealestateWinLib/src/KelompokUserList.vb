@@ -141,6 +141,7 @@ Imports Csla
             "SELECT * " & _
             "FROM MST_TBL_Kelompok_User " & _
             "ORDER BY KelompokUSer ASC"
+        If Not (Criteria.CriteriaInfo Is Nothing) Then sql = "SELECT * FROM MST_TBL_Kelompok_User WHERE KelompokUser=@KelompokUser ORDER BY KelompokUSer ASC"
 
         'Open the query using SQLClient object.
         If Database.getMode = DatabaseMode.sqlserver Then

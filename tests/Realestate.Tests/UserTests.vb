@@ -20,6 +20,8 @@ Public Class UserTests
         Dim grid As DataGridView = Ui.Control(screen, "grdKelompokUser")
         Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("Pengguna").Value = added.Pengguna)
         Assert.Equal("Operator", row.Cells("KelompokUser").Value)
+        Dim groups = KelompokUserList.CriteriaInfo.NewCriteriaInfo : groups.KelompokUser = "Operator"
+        Assert.Equal(2L, KelompokUserList.GetKelompokUserList(groups).Single.Id)
         Assert.False(grid.Columns("Katakunci").Visible)
         grid.ClearSelection()
         row.Selected = True
