@@ -73,6 +73,8 @@ Public Class LookupTests
         Dim listed As DaerahList = DaerahList.GetDaerahList(c)
         Assert.True(listed.Contains(UCase(another.Daerah)))
         Assert.Equal(another.Daerah, listed.Single.Daerah)
+        c.Daerah = Unique("Daerah")
+        Assert.Empty(DaerahList.GetDaerahList(c))
     End Sub
 
     <Fact>
