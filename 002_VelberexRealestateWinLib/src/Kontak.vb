@@ -456,7 +456,8 @@ Public Class Kontak
     Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
 
 		 
-        Const sql As String = "SELECT * FROM MST_TBL_Kontak WHERE Id=@Id"
+        Dim sql As String = "SELECT * FROM MST_TBL_Kontak WHERE Id=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Kontak WHERE Nama=@Nama AND Alamat=@Alamat AND Kota=@Kota AND KodePos=@KodePos AND Telepon=@Telepon AND Handphone=@Handphone AND Email=@Email AND Deskripsi=@Deskripsi AND IdKelompok=@IdKelompok"
 		
 		' The SQL Server mode uses SqlClient. Every other mode goes through OleDb with the same
 		' connection string and SQL text, so both branches have to be changed together.
@@ -492,9 +493,8 @@ Public Class Kontak
 							.Parameters.AddWithValue("@Id", Criteria.Id)
 						End If
 						Using dr As New SafeDataReader(cm.ExecuteReader())
-							' Id is matched exactly, so only the first row is read into the
-							' fields.
-							dr.Read()
+							' Only the first matching row is read into the fields.
+							If Not dr.Read() Then Throw New DataException("Kontak not found")
 							With dr
 								' Id and IdKelompok come back as Object from Item and are
 								' converted to Long on assignment. The string columns go through
@@ -548,7 +548,7 @@ Public Class Kontak
 							.Parameters.AddWithValue("@Id", Criteria.Id)
 						End If
 						Using dr As New SafeDataReader(cm.ExecuteReader())
-							dr.Read()
+							If Not dr.Read() Then Throw New DataException("Kontak not found")
 							With dr
 								mId = .Item("Id")
 								mNama = .GetString("Nama")

@@ -134,6 +134,7 @@ Public Class KontakList
                                           "a.email,a.deskripsi,a.idkelompok,b.kelompok " & _
                                 "from mst_tbl_kontak a,mst_tbl_kelompok b " & _
                                 "where a.idkelompok=b.id ORDER BY Nama ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "select a.id,a.nama,a.alamat,a.kota,a.kodepos,a.telepon,a.handphone,a.email,a.deskripsi,a.idkelompok,b.kelompok from mst_tbl_kontak a,mst_tbl_kelompok b where a.idkelompok=b.id AND a.nama=@Nama AND a.alamat=@Alamat AND a.kota=@Kota AND a.kodepos=@KodePos AND a.telepon=@Telepon AND a.handphone=@Handphone AND a.email=@Email AND a.deskripsi=@Deskripsi AND a.idkelompok=@IdKelompok ORDER BY Nama ASC"
         ' Both providers run the same SQL text; only the connection and command types differ.
         If Database.getMode = DatabaseMode.sqlserver Then
 

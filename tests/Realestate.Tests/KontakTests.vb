@@ -21,6 +21,14 @@ Public Class KontakTests
     <Fact>
     Public Sub KontakIsAddedListedOpenedEditedAndDeleted()
         Dim added As Kontak = NewKontak(), another As Kontak = NewKontak()
+        ' Fetched, and listed alone, by all its values.
+        Dim c = Kontak.CriteriaInfo.NewCriteriaInfo, lc = KontakList.CriteriaInfo.NewCriteriaInfo
+        For Each f As String In {"Nama", "Alamat", "Kota", "KodePos", "Telepon", "Handphone", "Email", "Deskripsi", "IdKelompok"}
+            CallByName(c, f, CallType.Let, CallByName(added, f, CallType.Get))
+            CallByName(lc, f, CallType.Let, CallByName(added, f, CallType.Get))
+        Next
+        Assert.Equal(added.Id, Kontak.GetKontak(c).Id)
+        Assert.Equal({added.Id}, KontakList.GetKontakList(lc).Select(Function(k) k.Id))
         Dim screen As New Screens.Kontak
         Dim host As New Form
         host.Controls.Add(screen)
