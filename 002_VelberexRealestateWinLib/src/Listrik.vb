@@ -219,6 +219,7 @@ Public Class Listrik
     Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
         Dim SQL As String
         SQL = "SELECT * FROM MST_TBL_Listrik WHERE ID=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then SQL = "SELECT * FROM MST_TBL_Listrik WHERE Listrik=@Listrik"
         If getMode() = DatabaseMode.sqlserver Then
             Using cn As New SqlConnection(connRealEstate6)
                 cn.Open()
@@ -233,7 +234,7 @@ Public Class Listrik
                         End If
 
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Listrik not found")
                             With dr
                                 mId = .Item("Id")
                                 ' SafeDataReader turns a NULL Listrik into an empty string.
@@ -259,7 +260,7 @@ Public Class Listrik
                         End If
 
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Listrik not found")
                             With dr
                                 mId = .Item("Id")
                                 mListrik = .GetString("Listrik")
@@ -800,6 +801,7 @@ Public Class ListrikList
         ' Rows are returned sorted by Listrik in ascending order, and the list keeps that
         ' order. An empty table gives an empty list.
         SQL = "SELECT * FROM MST_TBL_Listrik ORDER BY Listrik ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then SQL = "SELECT * FROM MST_TBL_Listrik WHERE Listrik=@Listrik ORDER BY Listrik ASC"
         If getMode() = DatabaseMode.sqlserver Then
             Using cn As New SqlConnection(connRealEstate6)
                 cn.Open()

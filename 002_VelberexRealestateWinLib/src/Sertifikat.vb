@@ -188,12 +188,12 @@ Public Class Sertifikat
     End Sub
 
     ''' <summary>
-    ''' The return value of dr.Read is not checked. If no row matches, the column reads below
-    ''' throw instead of producing an empty object.
+    ''' If no row matches, the fetch throws instead of producing an empty object.
     ''' </summary>
     Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
 
         Dim cmdText As String = "SELECT * FROM MST_TBL_Sertifikat WHERE ID=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then cmdText = "SELECT * FROM MST_TBL_Sertifikat WHERE Sertifikat=@Sertifikat"
 
         ' getMode selects the provider. Both branches send the same SQL text and parameters.
         If getMode = DatabaseMode.sqlserver Then
@@ -213,7 +213,7 @@ Public Class Sertifikat
 
                         End If
                         Using dr As SafeDataReader = New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Sertifikat not found")
                             With dr
                                 ' Item returns Object, and the assignment to Long relies on
                                 ' implicit conversion.
@@ -247,7 +247,7 @@ Public Class Sertifikat
 
                         End If
                         Using dr As SafeDataReader = New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Sertifikat not found")
                             With dr
                                 mId = .Item("Id")
                                 mSertifikat = .GetString("Sertifikat")
@@ -818,6 +818,7 @@ Public Class SertifikatList
         ' Rows arrive sorted by name, which fixes the positions used by the Long indexer.
         Dim cmdText As String = "SELECT * FROM MST_TBL_Sertifikat " + _
         "ORDER BY Sertifikat ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then cmdText = "SELECT * FROM MST_TBL_Sertifikat WHERE Sertifikat=@Sertifikat ORDER BY Sertifikat ASC"
 
         If getMode = DatabaseMode.sqlserver Then
             Using cn As New SqlConnection(connRealEstate6)

@@ -201,13 +201,14 @@ Public Class Status
                         command.CommandText = "SELECT * FROM MST_TBL_Status WHERE ID=@Id"
 
                         If Criteria.CriteriaInfo IsNot Nothing Then
+                            command.CommandText = "SELECT * FROM MST_TBL_Status WHERE Status=@Status"
                             command.Parameters.AddWithValue("@Status", Criteria.CriteriaInfo.Status)
                         Else
                             command.Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
 
                         Using dr As New SafeDataReader(command.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Status not found")
                             With dr
                                 mId = CLng(.Item("Id"))
                                 mStatus = .GetString("Status")
@@ -223,13 +224,14 @@ Public Class Status
                         command.CommandText = "SELECT * FROM MST_TBL_Status WHERE ID=@Id"
 
                         If Criteria.CriteriaInfo IsNot Nothing Then
+                            command.CommandText = "SELECT * FROM MST_TBL_Status WHERE Status=@Status"
                             command.Parameters.AddWithValue("@Status", Criteria.CriteriaInfo.Status)
                         Else
                             command.Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
 
                         Using dr As New SafeDataReader(command.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Status not found")
                             With dr
                                 mId = CLng(.Item("Id"))
                                 mStatus = .GetString("Status")

@@ -50,9 +50,8 @@ Public Class StatusList
     Public Overloads Function Contains(ByVal Status As String) As Boolean
 
         For Each customer As StatusInfo In Me
-            customer.Status = LCase(customer.Status)
             ' Both sides are lowercased before comparing, so "Sold" matches "SOLD".
-            If customer.Status.Equals(LCase(Status)) Then
+            If LCase(customer.Status).Equals(LCase(Status)) Then
                 Return True
             End If
         Next
@@ -130,6 +129,7 @@ Public Class StatusList
                         command.CommandText = "SELECT * FROM MST_TBL_Status ORDER BY Status ASC"
 
                         If Criteria.CriteriaInfo IsNot Nothing Then
+                            command.CommandText = "SELECT * FROM MST_TBL_Status WHERE Status=@Status ORDER BY Status ASC"
                             command.Parameters.AddWithValue("@Status", Criteria.CriteriaInfo.Status)
                         End If
 
@@ -153,6 +153,7 @@ Public Class StatusList
                         command.CommandText = "SELECT * FROM MST_TBL_Status ORDER BY Status ASC"
 
                         If Criteria.CriteriaInfo IsNot Nothing Then
+                            command.CommandText = "SELECT * FROM MST_TBL_Status WHERE Status=@Status ORDER BY Status ASC"
                             command.Parameters.AddWithValue("@Status", Criteria.CriteriaInfo.Status)
                         End If
 

@@ -167,6 +167,7 @@ Public Class Tipe
         ' Every data method repeats the same SQL and parameters in a SqlClient branch and an OleDb
         ' branch, and the two must stay in step.
         Dim sql As String = "SELECT * FROM MST_TBL_TIPE WHERE Id=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_TIPE WHERE Tipe=@Tipe"
         If Database.getMode = DatabaseMode.sqlserver Then
             Using connection As _
               New SqlConnection(Database.connRealEstate6)
@@ -181,7 +182,7 @@ Public Class Tipe
                         .Parameters.AddWithValue("@Id", Criteria.Id)
                     End If
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Tipe not found")
                             With dr
                                 ' Late-bound read of the Id column, converted to Long on
                                 ' assignment.
@@ -208,7 +209,7 @@ Public Class Tipe
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Tipe not found")
                             With dr
                                 mId = !Id
                                 mTipe = .GetString("Tipe")

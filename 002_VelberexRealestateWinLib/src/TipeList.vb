@@ -59,13 +59,11 @@ Public Class TipeList
    End Function
 
    ''' <summary>
-   ''' The match ignores case, but each Tipe it visits is lowercased in place. Items up to the match
-   ''' therefore show lowercase names afterwards.
+   ''' The match ignores case and leaves the stored names as they are.
    ''' </summary>
    Public Function Contains(ByVal Tipe As String) As Boolean
         For Each child As TipeInfo In Me
-            child.Tipe = LCase(child.Tipe)
-            If child.Tipe.Equals(LCase(Tipe)) Then
+            If LCase(child.Tipe).Equals(LCase(Tipe)) Then
                 Return True
             End If
       Next
@@ -120,6 +118,7 @@ Public Class TipeList
         ' The ORDER BY is what keeps the list alphabetical by name, since items are added in
         ' reader order.
         Dim sql As String = "SELECT * FROM MST_TBL_Tipe ORDER BY Tipe ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Tipe WHERE Tipe=@Tipe ORDER BY Tipe ASC"
         If Database.getMode = DatabaseMode.sqlserver Then
             Using connection As _
               New SqlConnection(Database.connRealEstate6)

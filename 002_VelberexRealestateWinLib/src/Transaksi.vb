@@ -248,6 +248,7 @@ Public Class Transaksi
 
     Private Overloads Sub DataPortal_Fetch(ByVal Criteria As Criteria)
         Dim sql As String = "SELECT * FROM MST_TBL_TRANSAKSI WHERE Id=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_TRANSAKSI WHERE Transaksi=@Transaksi"
         If Not Database.getMode = DatabaseMode.sqlserver Then
         Using cnn As New OleDbConnection(Database.connRealEstate6())
             cnn.Open()
@@ -261,7 +262,7 @@ Public Class Transaksi
                         .Parameters.AddWithValue("@Id", Criteria.Id)
                     End If
                     Using dr As New SafeDataReader(.ExecuteReader)
-                        dr.Read()
+                        If Not dr.Read() Then Throw New DataException("Transaksi not found")
                         With dr
                             ' The column is read as Int32 and widened into the Int64 field.
                             mId = dr.GetInt32("Id")
@@ -285,7 +286,7 @@ Public Class Transaksi
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As New SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Transaksi not found")
                             With dr
                                 mId = dr.GetInt32("Id")
                                 mTransaksi = dr.GetString("Transaksi")

@@ -84,8 +84,7 @@ Public Class TransaksiList
     ''' </summary>
     Public Overloads Function Contains(ByVal Transaksi As String) As Boolean
         For Each obj As TransaksiInfo In Me
-            obj.Transaksi = LCase(obj.Transaksi)
-            If obj.Transaksi.Equals(LCase(Transaksi)) Then
+            If LCase(obj.Transaksi).Equals(LCase(Transaksi)) Then
                 Return True
             End If
         Next
@@ -142,6 +141,7 @@ Public Class TransaksiList
         Me.RaiseListChangedEvents = False
         ' Rows come back sorted by name, and items are added in that order.
         Dim sql As String = "SELECT * FROM MST_TBL_TRANSAKSI ORDER BY Transaksi ASC"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_TRANSAKSI WHERE Transaksi=@Transaksi ORDER BY Transaksi ASC"
 If Not Database.getMode = DatabaseMode.sqlserver Then
         Using cnn As New OleDbConnection(Database.connRealEstate6())
             cnn.Open()

@@ -84,6 +84,14 @@ Public Class LookupTests
         edited.Tipe &= " baru"
         edited.Clone.Save()
         Assert.True(TipeList.GetTipeList().Contains(edited.Tipe))
+        ' Fetched and listed by name; Contains ignores case and leaves the names as they are.
+        Dim c = Tipe.CriteriaInfo.NewCriteriaInfo, lc = TipeList.CriteriaInfo.NewCriteriaInfo
+        c.Tipe = another.Tipe : lc.Tipe = another.Tipe
+        Assert.Equal(another.Id, Tipe.GetTipe(c).Id)
+        Dim list As TipeList = TipeList.GetTipeList(lc)
+        Assert.Equal({another.Id}, list.Select(Function(i) i.Id))
+        Assert.True(list.Contains(UCase(another.Tipe)))
+        Assert.Equal(another.Tipe, list.Single.Tipe)
         Assert.False(Tipe.UseOnProperty(id))
         DeletedAndRelisted(screen, "Tipe", Sub() Tipe.DeleteTipe(id))
         Assert.False(Tipe.Exists(id))
@@ -92,6 +100,15 @@ Public Class LookupTests
     <Fact>
     Public Sub TransaksiIsListedEditedAndDeleted()
         ListedEditedAndDeleted("Transaksi", Transaksi.NewTransaksi(), Transaksi.NewTransaksi(), Function(id) Transaksi.GetTransaksi(id), Sub(id) Transaksi.DeleteTransaksi(id))
+        ' Fetched and listed by name; Contains ignores case and leaves the names as they are.
+        Dim t As Transaksi = Transaksi.NewTransaksi() : t.Transaksi = Unique("Jual") : t.Save()
+        Dim c = Transaksi.CriteriaInfo.NewCriteriaInfo, lc = TransaksiList.CriteriaInfo.NewCriteriaInfo
+        c.Transaksi = t.Transaksi : lc.Transaksi = t.Transaksi
+        Assert.Equal(t.Id, Transaksi.GetTransaksi(c).Id)
+        Dim list As TransaksiList = TransaksiList.GetTransaksiList(lc)
+        Assert.Equal({t.Id}, list.Select(Function(i) i.Id))
+        Assert.True(list.Contains(UCase(t.Transaksi)))
+        Assert.Equal(t.Transaksi, list.Single.Transaksi)
     End Sub
 
     <Fact>
@@ -102,11 +119,26 @@ Public Class LookupTests
     <Fact>
     Public Sub StatusIsListedEditedAndDeleted()
         ListedEditedAndDeleted("Status", Status.NewStatus(), Status.NewStatus(), Function(id) Status.GetStatus(id), Sub(id) Status.DeleteStatus(id))
+        ' Fetched and listed by name; Contains ignores case and leaves the names as they are.
+        Dim s As Status = Status.NewStatus() : s.Status = Unique("Terjual") : s.Save()
+        Dim c = Status.CriteriaInfo.NewCriteriaInfo, lc = StatusList.CriteriaInfo.NewCriteriaInfo
+        c.Status = s.Status : lc.Status = s.Status
+        Assert.Equal(s.Id, Status.GetStatus(c).Id)
+        Dim list As StatusList = StatusList.GetStatusList(lc)
+        Assert.Equal({s.Id}, list.Select(Function(i) i.Id))
+        Assert.True(list.Contains(UCase(s.Status)))
+        Assert.Equal(s.Status, list.Single.Status)
     End Sub
 
     <Fact>
     Public Sub SertifikatIsListedEditedAndDeleted()
         ListedEditedAndDeleted("Sertifikat", Sertifikat.NewSertifikat(), Sertifikat.NewSertifikat(), Function(id) Sertifikat.GetSertifikat(id), Sub(id) Sertifikat.DeleteSertifikat(id))
+        ' Fetched and listed by name.
+        Dim se As Sertifikat = Sertifikat.NewSertifikat() : se.Sertifikat = Unique("SHM") : se.Save()
+        Dim c = Sertifikat.CriteriaInfo.NewCriteriaInfo, lc = SertifikatList.CriteriaInfo.NewCriteriaInfo
+        c.Sertifikat = se.Sertifikat : lc.Sertifikat = se.Sertifikat
+        Assert.Equal(se.Id, Sertifikat.GetSertifikat(c).Id)
+        Assert.Equal({se.Id}, SertifikatList.GetSertifikatList(lc).Select(Function(i) i.Id))
     End Sub
 
     <Fact>
@@ -117,6 +149,12 @@ Public Class LookupTests
     <Fact>
     Public Sub ListrikIsListedEditedAndDeleted()
         ListedEditedAndDeleted("Listrik", Listrik.NewListrik(), Listrik.NewListrik(), Function(id) Listrik.GetListrik(id), Sub(id) Listrik.DeleteListrik(id))
+        ' Fetched and listed by name.
+        Dim l As Listrik = Listrik.NewListrik() : l.Listrik = Unique("PLN") : l.Save()
+        Dim c = Listrik.CriteriaInfo.NewCriteriaInfo, lc = ListrikList.CriteriaInfo.NewCriteriaInfo
+        c.Listrik = l.Listrik : lc.Listrik = l.Listrik
+        Assert.Equal(l.Id, Listrik.GetListrik(c).Id)
+        Assert.Equal({l.Id}, ListrikList.GetListrikList(lc).Select(Function(i) i.Id))
     End Sub
 
     <Fact>
