@@ -210,7 +210,7 @@ Public Class User
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As Data.SafeDataReader = New Data.SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("User not found")
                             With dr
                                 mId = dr("Id")
                                 mNama = .GetString("Nama")
@@ -237,7 +237,7 @@ Public Class User
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As Data.SafeDataReader = New Data.SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("User not found")
                             With dr
                                 mId = dr("Id")
                                 mNama = .GetString("Nama")

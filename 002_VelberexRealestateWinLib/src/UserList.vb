@@ -164,6 +164,7 @@ Public Class UserList
 		' The join sits in the WHERE clause, so a user whose idkelompokuser has no matching row in
 		' MST_TBL_Kelompok_User is left out of the list.
 		Dim sql As String = "SELECT a.id,a.nama, a.Pengguna,a.katakunci,b.kelompokuser FROM MST_TBL_User a, MST_TBL_Kelompok_User b  WHERE a.idkelompokuser=b.id ORDER BY Nama"
+		If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT a.id,a.nama, a.Pengguna,a.katakunci,b.kelompokuser FROM MST_TBL_User a, MST_TBL_Kelompok_User b  WHERE a.idkelompokuser=b.id AND a.nama=@Nama AND a.Pengguna=@Pengguna AND a.katakunci=@Katakunci AND b.kelompokuser=@KelompokUser ORDER BY Nama"
         If Database.getMode = DatabaseMode.sqlserver Then
             Using Connection As New System.Data.SqlClient.SqlConnection(Database.connRealEstate6)
                 Connection.Open()

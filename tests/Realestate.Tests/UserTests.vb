@@ -13,6 +13,9 @@ Public Class UserTests
         added.Nama = "Operator" : added.Pengguna = "op" & Guid.NewGuid.ToString("N") : added.Katakunci = "operator1"
         added.IdKelompokUser = 2
         added = added.Save()
+        Dim c = UserList.CriteriaInfo.NewCriteriaInfo
+        c.Nama = "Operator" : c.Pengguna = added.Pengguna : c.Katakunci = "operator1" : c.KelompokUser = "Operator"
+        Assert.Equal({added.Id}, UserList.GetUserList(c).Select(Function(u) u.Id))
         Dim screen As New Screens.User
         Dim host As New Form
         host.Controls.Add(screen)
@@ -54,6 +57,7 @@ Public Class UserTests
 
         User.DeleteUser(added.Id)
         Assert.False(User.Exists(added.Id))
+        Assert.Equal("User not found", Assert.Throws(Of Csla.DataPortalException)(Sub() User.GetUser(added.Id)).InnerException.Message)
         ' As HapusData lists again: one row less, no box, the same columns hidden.
         Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(screen, "DisplayUser")))
         Assert.False(grid.Columns("Katakunci").Visible Or grid.Columns("Id").Visible)
