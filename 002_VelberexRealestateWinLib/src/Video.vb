@@ -192,6 +192,7 @@ Public Class Video
 
 	Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
         Dim sql As String = "SELECT * FROM MST_TBL_Video WHERE Id=@Id"
+        If Not Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Video WHERE Nama=@Nama AND Path=@Path AND IdProperti=@IdProperti"
         If Database.getMode = DatabaseMode.sqlserver Then
             Using Connection As New System.Data.SqlClient.SqlConnection(Database.connRealEstate6)
                 Connection.Open()
@@ -210,7 +211,7 @@ Public Class Video
                         ' SafeDataReader returns an empty string for a NULL Nama or Path instead
                         ' of throwing.
                         Using dr As New Data.SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Video not found")
                             With dr
                                 mId = .Item("Id")
                                 mNama = .GetString("Nama")
@@ -237,7 +238,7 @@ Public Class Video
                             .Parameters.AddWithValue("@Id", Criteria.Id)
                         End If
                         Using dr As New Data.SafeDataReader(.ExecuteReader)
-                            dr.Read()
+                            If Not dr.Read() Then Throw New DataException("Video not found")
                             With dr
                                 mId = .Item("Id")
                                 mNama = .GetString("Nama")
@@ -300,9 +301,7 @@ Public Class Video
 
     <Transactional(TransactionalTypes.Manual)> _
     Protected Overrides Sub DataPortal_Update()
-        ' The SET list holds only Nama and Path, so a changed IdProperti is not written by an
-        ' update.
-        Dim sql As String = "Update MST_TBL_Video SET Nama=@nama,Path=@Path WHERE Id=@id"
+        Dim sql As String = "Update MST_TBL_Video SET Nama=@nama,Path=@Path,IdProperti=@IdProperti WHERE Id=@id"
         If Database.getMode = DatabaseMode.sqlserver Then
             Using Connection As New System.Data.SqlClient.SqlConnection(Database.connRealEstate6)
                 Connection.Open()
@@ -316,6 +315,7 @@ Public Class Video
 
                             .Parameters.AddWithValue("@Nama", mNama)
                             .Parameters.AddWithValue("@Path", mPath)
+                            .Parameters.AddWithValue("@IdProperti", mIdProperti)
 
                             .Parameters.AddWithValue("@Id", mId)
 
@@ -334,9 +334,10 @@ Public Class Video
                             .CommandText = sql
 
                             ' For OleDb, @Id must stay the last parameter added because it is the
-                            ' third placeholder in the statement.
+                            ' last placeholder in the statement.
                             .Parameters.AddWithValue("@Nama", mNama)
                             .Parameters.AddWithValue("@Path", mPath)
+                            .Parameters.AddWithValue("@IdProperti", mIdProperti)
 
                             .Parameters.AddWithValue("@Id", mId)
 
@@ -472,15 +473,15 @@ Public Class Video
 
 	<Serializable()> _
 	Public Class CriteriaInfo
-		Private mNama As single = 0
+		Private mNama As String = String.Empty
 		Private   mPath As String = String.Empty
 		Private mIdProperti As String = String.Empty	
 		
-		Public Property Nama as single
+		Public Property Nama as String
 		Get
 			Return mNama
 		End Get
-		Set(ByVal Value as single)
+		Set(ByVal Value as String)
 			mNama = Value
 		End Set
 	End Property

@@ -148,8 +148,9 @@ Public Class videoList
 
         Dim cmdtext As String
 
-        'Select all videos of one property
+        'Select all videos of one property, or all videos when no criteria are given
         cmdtext = "SELECT * FROM MST_TBL_Video Where idproperti=@idproperti ORDER BY Nama"
+        If Criteria.CriteriaInfo Is Nothing Then cmdtext = "SELECT * FROM MST_TBL_Video ORDER BY Nama"
 
         ' Any mode other than sqlserver, including access, takes the OleDb branch.
         If Database.getMode = DatabaseMode.sqlserver Then

@@ -63,11 +63,20 @@ Public Class MediaTests
 
     <Fact>
     Public Sub VideosAreAddedListedOpenedEditedAndDeleted()
-        Dim item = NewItem(Video.NewVideo())
-        Dim screen = Exercise(New Scr.video(item.IdProperti, 1L), item, Video.NewVideo(), "video",
+        Dim item = NewItem(Video.NewVideo()), another = Video.NewVideo()
+        Dim screen = Exercise(New Scr.video(item.IdProperti, 1L), item, another, "video",
             {"opDlgVideo", "AddVideo", "TampilkanVideo", "grdVideo", "txtNama", "grdVideo_DoubleClick"},
             Function(id) Video.GetVideo(id), Sub(id) Video.DeleteVideo(id))
         Assert.Equal(Application.StartupPath & "/video/" & item.Path, Ui.Control(screen, "wmpVideo").URL)
+        ' The other video is among all videos, is fetched by its values, and moves to another listing.
+        Assert.Contains(videoList.GetVideoList(), Function(v As VideoInfo) v.Id = another.Id)
+        Dim c = Video.CriteriaInfo.NewCriteriaInfo
+        c.Nama = another.Nama : c.Path = another.Path : c.IdProperti = another.IdProperti
+        Dim moved = Video.GetVideo(c)
+        Assert.Equal(another.Id, moved.Id)
+        moved.IdProperti = PropertiTests.NewListing(PropertiTests.NewTag()).Id
+        moved.Save()
+        Assert.Equal(moved.IdProperti, Video.GetVideo(another.Id).IdProperti)
     End Sub
 
     <Fact>
