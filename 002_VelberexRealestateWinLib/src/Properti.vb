@@ -539,6 +539,7 @@ Imports Csla
           ' Columns are read by name below, so SELECT * does not depend on column order in the
           ' table.
           Dim sqlstring As String = "SELECT * FROM MST_TBL_PROPERTI WHERE Id=@Id"
+          If Not Criteria.CriteriaInfo Is Nothing Then sqlstring = "SELECT * FROM MST_TBL_PROPERTI WHERE IdDaerah=@IdDaerah AND IdTransaksi=@IdTransaksi AND IdHadap=@IdHadap AND IdSertifikat=@IdSertifikat AND IdKontak=@IdKontak AND IdStatus=@IdStatus AND Lokasi=@Lokasi AND Harga=@Harga AND LT=@LT AND LB=@LB AND TLP=@TLP AND KT=@KT AND KM=@KM AND Gambar=@Gambar AND Deskripsi=@Deskripsi AND CreatedOn=@CreatedOn AND LastUpdate=@LastUpdate AND Saleable=@Saleable"
           ' getMode() picks the provider for the whole call. The SqlClient and OleDb branches
           ' repeat the same steps, so any change to one has to be made to the other as well.
           If getMode() = DatabaseMode.sqlserver Then
@@ -581,7 +582,7 @@ Imports Csla
                           ' empty SmartDate for GetSmartDate and False for GetBoolean. Nullable
                           ' text and date columns therefore never yield Nothing.
                           Using r As New Csla.Data.SafeDataReader(.ExecuteReader)
-                              r.Read()
+                              If Not r.Read() Then Throw New DataException("Properti not found")
                               With r
                                   ' CType converts the boxed column value to Int32. The column
                                   ' must hold a value that can be converted to Int32.
@@ -653,7 +654,7 @@ Imports Csla
 
 
                           Using r As New Csla.Data.SafeDataReader(.ExecuteReader)
-                              r.Read()
+                              If Not r.Read() Then Throw New DataException("Properti not found")
                               With r
                                   mId = CType(r.Item("Id"), Int32)
                                   mIdDaerah = CType(r.Item("IdDaerah"), Int32)
@@ -1236,7 +1237,7 @@ Imports Csla
 
               ' Only the Id column is selected, because the scalar result is compared against
               ' zero.
-              Dim sqlstring As String = "SELECT Id FROM tblProperti WHERE Id = @Id"
+              Dim sqlstring As String = "SELECT Id FROM MST_TBL_PROPERTI WHERE Id = @Id"
 
               If getMode() = DatabaseMode.sqlserver Then
                   ' Each branch opens and closes its own connection, so the command holds

@@ -136,6 +136,14 @@ Public Class PropertiTests
         Ui.Invoke(detail, "AddImage")
         Assert.True(File.Exists(stored))
         Assert.Equal(800000000L, Properti.GetProperti(p.Id).Harga)
+        ' Fetched by all its values, with its dates set to whole days.
+        Dim dated = Properti.GetProperti(p.Id) : dated.CreatedOn = "2024-01-01" : dated.LastUpdate = "2024-01-02" : dated.Save()
+        Dim c = Properti.CriteriaInfo.NewCriteriaInfo
+        For Each name As String In {"IdDaerah", "IdTransaksi", "IdHadap", "IdSertifikat", "IdKontak", "IdStatus", "Lokasi", "Harga", "LT", "LB", "TLP", "KT", "KM", "Gambar", "Deskripsi", "Saleable"}
+            CallByName(c, name, CallType.Let, CallByName(dated, name, CallType.Get))
+        Next
+        c.CreatedOn = New Csla.SmartDate(#1/1/2024#) : c.LastUpdate = New Csla.SmartDate(#1/2/2024#)
+        Assert.Equal(p.Id, Properti.GetProperti(c).Id)
     End Sub
 
     <Fact>
@@ -143,7 +151,9 @@ Public Class PropertiTests
         Dim tag = NewTag(), p = NewListing(tag & "a"), other = NewListing(tag & "b")
         Dim s = Search(tag), grid As DataGridView = Part(s, "grdProperti")
         Assert.Equal(2, grid.RowCount)
+        Assert.True(Properti.Exists(p.Id))
         Properti.DeleteProperti(p.Id)
+        Assert.False(Properti.Exists(p.Id))
         Assert.Empty(Ui.RelistFromLastRow(grid, Sub() Ui.Invoke(s, "tipTampilkanData_Click", Nothing, EventArgs.Empty)))
         Assert.Equal(other.Lokasi, grid.Rows.Cast(Of DataGridViewRow).Single.Cells("Lokasi").Value)
         Assert.False(grid.Columns("Id").Visible Or grid.Columns("Gambar").Visible)
