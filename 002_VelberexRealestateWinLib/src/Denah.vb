@@ -362,9 +362,8 @@ Imports Csla.Data
     ' Begin DO_Update
     <Transactional(TransactionalTypes.Manual)> _
     Protected Overrides Sub DataPortal_Update()
-        ' Only Nama and Path are written. IdProperti keeps the value the row was inserted with.
         Dim sql As String = _
-           "Update MST_TBL_Denah SET Nama=@Nama,Path=@Path WHERE Id=@id"
+           "Update MST_TBL_Denah SET Nama=@Nama,Path=@Path,IdProperti=@IdProperti WHERE Id=@id"
 
         If Database.getMode = DatabaseMode.sqlserver Then
             Using sqlconnection As New SqlConnection(Database.connRealEstate6)
@@ -379,6 +378,7 @@ Imports Csla.Data
 
                             .Parameters.AddWithValue("@Nama", mNama)
                             .Parameters.AddWithValue("@Path", mPath)
+                            .Parameters.AddWithValue("@IdProperti", mIdProperti)
                             .Parameters.AddWithValue("@Id", mId)
 
                             .ExecuteNonQuery()
@@ -395,10 +395,11 @@ Imports Csla.Data
                             .CommandType = System.Data.CommandType.Text
                             .CommandText = sql
 
-                            ' Order Nama, Path, Id follows the markers in the UPDATE text, as OLE
-                            ' DB binds by position.
+                            ' Order Nama, Path, IdProperti, Id follows the markers in the UPDATE
+                            ' text, as OLE DB binds by position.
                             .Parameters.AddWithValue("@Nama", mNama)
                             .Parameters.AddWithValue("@Path", mPath)
+                            .Parameters.AddWithValue("@IdProperti", mIdProperti)
                             .Parameters.AddWithValue("@Id", mId)
 
                             .ExecuteNonQuery()

@@ -313,9 +313,7 @@ Public Class Gambar
 
     <Transactional(TransactionalTypes.Manual)> _
     Protected Overrides Sub DataPortal_Update()
-        ' Only Nama and Path are written. IdProperti keeps its stored value whatever the object
-        ' holds.
-        Dim sql As String = "Update MST_TBL_Gambar SET Nama=@Nama,Path=@Path WHERE Id=@Id"
+        Dim sql As String = "Update MST_TBL_Gambar SET Nama=@Nama,Path=@Path,IdProperti=@IdProperti WHERE Id=@Id"
 
         If getMode() = DatabaseMode.sqlserver Then
             Using cn As New SqlClient.SqlConnection(connRealEstate6())
@@ -329,6 +327,7 @@ Public Class Gambar
                             .CommandText = sql
                             .Parameters.AddWithValue("@Nama", mNama)
                             .Parameters.AddWithValue("@Path", mPath)
+                            .Parameters.AddWithValue("@IdProperti", mIdProperti)
                             .Parameters.AddWithValue("@Id", mId)
                             .ExecuteNonQuery()
                         End With
@@ -343,10 +342,11 @@ Public Class Gambar
                         With cm
                             .CommandType = CommandType.Text
                             .CommandText = sql
-                            ' OLE DB binding is positional, so @Nama, @Path and @Id must stay in
-                            ' the order their placeholders appear in sql.
+                            ' OLE DB binding is positional, so @Nama, @Path, @IdProperti and @Id
+                            ' must stay in the order their placeholders appear in sql.
                             .Parameters.AddWithValue("@Nama", mNama)
                             .Parameters.AddWithValue("@Path", mPath)
+                            .Parameters.AddWithValue("@IdProperti", mIdProperti)
                             .Parameters.AddWithValue("@Id", mId)
                             .ExecuteNonQuery()
                         End With

@@ -60,7 +60,10 @@ Public Class MediaTests
             Function(id) Gambar.GetGambar(id), Sub(id) Gambar.DeleteGambar(id))
         Assert.NotNull(Ui.Control(screen, "picGambar").Image)
         Dim c = Gambar.CriteriaInfo.NewCriteriaInfo : c.Nama = another.Nama : c.Path = another.Path : c.IdProperti = another.IdProperti
-        Assert.Equal(another.Id, Gambar.GetGambar(c).Id)
+        Dim moved = Gambar.GetGambar(c)
+        Assert.Equal(another.Id, moved.Id)
+        moved.IdProperti = PropertiTests.NewListing(PropertiTests.NewTag()).Id : moved.Save()
+        Assert.Equal(moved.IdProperti, Gambar.GetGambar(another.Id).IdProperti)
         Dim all As GambarList = GambarList.GetGambarList()
         Assert.True(all.Contains(all.GetItem(another.Id)))
     End Sub
@@ -91,7 +94,10 @@ Public Class MediaTests
             Function(id) Denah.GetDenah(id), Sub(id) Denah.DeleteDenah(id))
         Assert.NotNull(Ui.Control(screen, "picDenah").Image)
         Dim c = Denah.CriteriaInfo.NewCriteriaInfo : c.Nama = another.Nama : c.Path = another.Path : c.IdProperti = another.IdProperti
-        Assert.Equal(another.Id, Denah.GetDenah(c).Id)
+        Dim moved = Denah.GetDenah(c)
+        Assert.Equal(another.Id, moved.Id)
+        moved.IdProperti = PropertiTests.NewListing(PropertiTests.NewTag()).Id : moved.Save()
+        Assert.Equal(moved.IdProperti, Denah.GetDenah(another.Id).IdProperti)
         Assert.True(DenahList.GetDenahList().Contains(another.Id))
     End Sub
 
