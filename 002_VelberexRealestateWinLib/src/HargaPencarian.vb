@@ -250,8 +250,8 @@ Imports System.Data.SqlClient
     ''' </summary>
     <Transactional(TransactionalTypes.Manual)> _
     Protected Overrides Sub DataPortal_Insert()
-        ' Id is left out of the column list so the database assigns it; it is then read back as
-        ' the highest Id.
+        ' Id is left out of the column list so the database assigns it; @@IDENTITY then reads back
+        ' the key this connection's INSERT made.
         Dim cmdText As String = "INSERT INTO MST_TBL_HargaPencarian " & _
 "(Keterangan,HargaMin,Hargamax) " & _
 "values " & _
@@ -274,7 +274,7 @@ Imports System.Data.SqlClient
                         'NOTE kalo Id autonum tidak perlu parameterized
                         .ExecuteNonQuery()
                         .Parameters.Clear()
-                        .CommandText = "SELECT max(Id) FROM MST_TBL_HargaPencarian"
+                        .CommandText = "SELECT @@IDENTITY"
                         mId = Convert.ToInt32(.ExecuteScalar())
                     End With
                 End Using
@@ -298,7 +298,7 @@ Imports System.Data.SqlClient
                         'NOTE kalo Id autonum tidak perlu parameterized
                         .ExecuteNonQuery()
                         .Parameters.Clear()
-                        .CommandText = "SELECT max(Id) FROM MST_TBL_HargaPencarian"
+                        .CommandText = "SELECT @@IDENTITY"
                         mId = Convert.ToInt32(.ExecuteScalar())
                     End With
                 End Using

@@ -305,7 +305,8 @@ Class Session
     Function Execute(w As BinaryWriter, sql As String, prms As Dictionary(Of String, Object), doneTok As Byte) As Boolean
         Try
             Using cmd = db.CreateCommand()
-                cmd.CommandText = sql
+                ' @@IDENTITY is the last key this session's INSERT made: SQLite keeps it per connection.
+                cmd.CommandText = Regex.Replace(sql, "@@IDENTITY\b", "last_insert_rowid()", RegexOptions.IgnoreCase)
                 ' SQL Server parameter names ignore case, SQLite's do not: bind every spelling the SQL uses.
                 Dim bound As New HashSet(Of String)()
                 For Each t As Match In ParamRx.Matches(sql)
