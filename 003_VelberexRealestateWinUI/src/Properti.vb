@@ -28,10 +28,11 @@ Public Class Properti
 
     Private Sub tipTambah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTambah.Click
         Validasi()
-        ' Once validation passes, the toolbar switches to edit mode. Tambah is hidden, and Simpan
-        ' and Hapus then act on objProperti.
+        ' Once validation passes and the record is stored, the toolbar switches to edit mode. Tambah
+        ' is hidden, and Simpan and Hapus then act on objProperti.
         If objCancel.Cancel = False Then
             TambahData()
+            If objProperti Is Nothing OrElse objProperti.IsNew Then Exit Sub
             tipTambah.Visible = False
             tipSimpan.Visible = True
             tipHapus.Visible = True
@@ -115,8 +116,8 @@ Public Class Properti
 
 
                 ' AddImage runs only after Save returns without an exception, so a failed insert
-                ' copies no image.
-                .Save()
+                ' copies no image, and objProperti stays new. The saved object replaces it.
+                objProperti = .Save()
                 AddImage()
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strProperti)
             End With
@@ -252,8 +253,9 @@ Public Class Properti
     End Sub
 
     ''' <summary>
-    ''' Copies the chosen image into the img folder under StartupPath, replacing any file of the
-    ''' same name there. Nothing is copied when the dialog already points at that folder's copy.
+    ''' Copies the chosen image into the img folder under StartupPath, under the name in txtGambar,
+    ''' replacing any file of that name there. Nothing is copied when the dialog already points at
+    ''' that copy.
     ''' </summary>
     Private Sub AddImage()
         If Not opDlgGambar.FileName = String.Empty Then
@@ -261,11 +263,11 @@ Public Class Properti
                 System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath + "\img\")
             End If
 
-            If Not opDlgGambar.FileName = Application.StartupPath + "/img/" + opDlgGambar.SafeFileName Then
-                If System.IO.File.Exists(Application.StartupPath + "\img\" + opDlgGambar.SafeFileName) Then
-                    System.IO.File.Delete(Application.StartupPath + "\img\" + opDlgGambar.SafeFileName)
+            If Not opDlgGambar.FileName = Application.StartupPath + "/img/" + txtGambar.Text Then
+                If System.IO.File.Exists(Application.StartupPath + "\img\" + txtGambar.Text) Then
+                    System.IO.File.Delete(Application.StartupPath + "\img\" + txtGambar.Text)
                 End If
-                System.IO.File.Copy(opDlgGambar.FileName, Application.StartupPath + "\img\" + opDlgGambar.SafeFileName)
+                System.IO.File.Copy(opDlgGambar.FileName, Application.StartupPath + "\img\" + txtGambar.Text)
                 tipTampilkanGambar.Enabled = True
             Else
                 tipTampilkanGambar.Enabled = False
@@ -295,7 +297,6 @@ Public Class Properti
                 .IdKontak = CType(cboKontak.SelectedValue, Integer)
                 .Gambar = txtGambar.Text
                 .Deskripsi = txtDeskripsi.Text
-                .CreatedOn = Now()
                 .LastUpdate = Now()
                 .Saleable = chkSaleable.Checked
 
@@ -634,10 +635,10 @@ Public Class Properti
             opDlgGambar.ShowDialog()
             If Not opDlgGambar.FileName = String.Empty Then
                 If System.IO.File.Exists(opDlgGambar.FileName) Then
-                    ' Only the bare file name goes into Gambar. AddImage copies the file into the
-                    ' img folder under that name, and Properti_Load rebuilds the full path from
-                    ' it.
-                    txtGambar.Text = opDlgGambar.SafeFileName
+                    ' Only the bare file name goes into Gambar, with a unique prefix when a file in
+                    ' img (another record's) already has that name. AddImage copies the file into
+                    ' the img folder under it, and Properti_Load rebuilds the full path from it.
+                    txtGambar.Text = If(System.IO.File.Exists(Application.StartupPath + "\img\" + opDlgGambar.SafeFileName), Guid.NewGuid.ToString("N") + "_", "") + opDlgGambar.SafeFileName
                     picProperti.Image = System.Drawing.Image.FromFile(opDlgGambar.FileName)
                 End If
             End If

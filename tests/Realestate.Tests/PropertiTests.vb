@@ -108,14 +108,32 @@ Public Class PropertiTests
         Directory.CreateDirectory(Path.Combine(Application.StartupPath, "img"))
         Dim detail As New Scr.Properti(1L)
         Part(detail, "opDlgGambar").FileName = picked
+        Part(detail, "txtGambar").Text = p.Gambar
         Ui.Invoke(detail, "AddImage")
         Assert.True(File.Exists(Path.Combine(Application.StartupPath, "img", p.Gambar)))
         Assert.Equal(1, Part(Search(tag), "grdProperti").RowCount)
+        ' An add that the database refuses leaves the screen in add mode.
+        Using conn As New System.Data.SqlClient.SqlConnection(Database.connRealEstate6()), cmd = conn.CreateCommand()
+            conn.Open()
+            cmd.CommandText = "CREATE TRIGGER refuse" & tag & " BEFORE INSERT ON MST_TBL_PROPERTI WHEN NEW.Lokasi = 'R" & tag & "' BEGIN SELECT RAISE(ABORT, 'refused'); END"
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim f As New Form
+        f.Controls.Add(detail)
+        f.Show()
+        For Each box In {"txtHarga", "txtLuasTanah", "txtLuasBangunan", "txtTelepon", "txtKamarTidur", "txtKamarMandi"}
+            Part(detail, box).Text = "1"
+        Next
+        Part(detail, "txtLokasi").Text = "R" & tag : Part(detail, "txtDeskripsi").Text = "Rumah"
+        Assert.StartsWith("Error in Method TambahData: ", Ui.Boxes(Sub() Ui.Invoke(detail, "tipTambah_Click", Nothing, EventArgs.Empty)).Single)
+        Assert.True(Part(detail, "tipTambah").Visible And Not Part(detail, "tipSimpan").Visible)
     End Sub
 
     <Fact>
     Public Sub OpenedListingShowsItsValuesAndSavingKeepsItsPicture()
         Dim tag = NewTag(), p = NewListing(tag)
+        p.CreatedOn = CStr(#1/1/2020#) : p.Save()
+        Dim made = Properti.GetProperti(p.Id).CreatedOn
         Dim stored = Path.Combine(Application.StartupPath, "img", p.Gambar)
         NewPicture(stored)
         Dim detail As New Scr.Properti(p.Id, 1L)
@@ -136,6 +154,9 @@ Public Class PropertiTests
         Ui.Invoke(detail, "AddImage")
         Assert.True(File.Exists(stored))
         Assert.Equal(800000000L, Properti.GetProperti(p.Id).Harga)
+        ' Simpan on the screen keeps the listing's creation date.
+        Ui.Boxes(Sub() Ui.Invoke(detail, "tipSimpan_Click", Nothing, EventArgs.Empty))
+        Assert.Equal(made, Properti.GetProperti(p.Id).CreatedOn)
     End Sub
 
     <Fact>
