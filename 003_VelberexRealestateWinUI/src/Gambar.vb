@@ -201,15 +201,15 @@ Public Class Gambar
 
         ' Double-clicking a row points FileName at the stored copy in the img folder. In that case
         ' no new file was picked, and nothing is deleted or copied.
-        If opDlgGambar.FileName <> Application.StartupPath & "/img/" & opDlgGambar.SafeFileName Then
+        If opDlgGambar.FileName <> Application.StartupPath & "/img/" & txtPath.Text Then
             ' File.Copy without overwrite throws when the target exists, so any same-named file is
-            ' removed first. A new file with the same name therefore replaces the picture of every
-            ' record whose Path has that name.
-            If System.IO.File.Exists(Application.StartupPath & "\img\" & opDlgGambar.SafeFileName) = True Then
-                System.IO.File.Delete(Application.StartupPath & "\img\" & opDlgGambar.SafeFileName)
+            ' removed first. btnGambar_Click gives a picked file a name no other file in img has, so
+            ' the picture of another record is never replaced.
+            If System.IO.File.Exists(Application.StartupPath & "\img\" & txtPath.Text) = True Then
+                System.IO.File.Delete(Application.StartupPath & "\img\" & txtPath.Text)
             End If
 
-            System.IO.File.Copy(opDlgGambar.FileName, Application.StartupPath & "\img\" & opDlgGambar.SafeFileName)
+            System.IO.File.Copy(opDlgGambar.FileName, Application.StartupPath & "\img\" & txtPath.Text)
             tipTampilkanGambar.Enabled = True
         Else
             tipTampilkanGambar.Enabled = False
@@ -255,8 +255,12 @@ Public Class Gambar
                     GetGambar(grdGambar.SelectedRows(0).Cells("id").Value)
 
                 With objGambar
-                    ' With no Path, or no file in img, nothing is loaded and zoom is off. The name
-                    ' is still shown and editing is still enabled.
+                    ' The previous row's file is cleared first. With no Path, or no file in img,
+                    ' nothing is loaded and zoom is off. The name is still shown and editing is
+                    ' still enabled.
+                    txtPath.Text = ""
+                    picGambar.Image = Nothing
+                    opDlgGambar.FileName = ""
                     If .Path <> String.Empty Then
                         If System.IO.File.Exists(Application.StartupPath & "\img\" & .Path) Then
                             picGambar.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/" & .Path)
@@ -314,8 +318,9 @@ Public Class Gambar
                 If System.IO.File.Exists(opDlgGambar.FileName) Then
                     ' Only the file name is stored in Path. For example, picking
                     ' C:\Photos\front.jpg stores "front.jpg", and the copy becomes
-                    ' StartupPath\img\front.jpg.
-                    txtPath.Text = opDlgGambar.SafeFileName
+                    ' StartupPath\img\front.jpg. When img already holds a file of that name,
+                    ' the name gets a unique prefix.
+                    txtPath.Text = If(System.IO.File.Exists(Application.StartupPath & "\img\" & opDlgGambar.SafeFileName), Guid.NewGuid.ToString("N") & "_", "") & opDlgGambar.SafeFileName
                     picGambar.Image = System.Drawing.Image.FromFile(opDlgGambar.FileName)
                 End If
             End If

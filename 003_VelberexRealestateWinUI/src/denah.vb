@@ -218,15 +218,15 @@ Public Class denah
             Directory.CreateDirectory(My.Application.Info.DirectoryPath + "\denah\")
         End If
 
-        ' The copy is skipped only when the dialog already points at the stored copy in the denah
-        ' folder, as set on double-click. File.Copy will not overwrite, so any same-named file is
-        ' deleted first.
-        If opDlgDenah.FileName <> Application.StartupPath + "/denah/" + opDlgDenah.SafeFileName Then
-            If File.Exists(Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName) Then
-                File.Delete(Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName)
+        ' The copy, under the name in txtPathDenah, is skipped only when the dialog already points
+        ' at that stored copy in the denah folder, as set on double-click. File.Copy will not
+        ' overwrite, so any same-named file is deleted first.
+        If opDlgDenah.FileName <> Application.StartupPath + "/denah/" + txtPathDenah.Text Then
+            If File.Exists(Application.StartupPath + "\denah\" + txtPathDenah.Text) Then
+                File.Delete(Application.StartupPath + "\denah\" + txtPathDenah.Text)
             End If
 
-            File.Copy(opDlgDenah.FileName, Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName)
+            File.Copy(opDlgDenah.FileName, Application.StartupPath + "\denah\" + txtPathDenah.Text)
             tipTampilkanGambar.Enabled = True
         Else
             tipTampilkanGambar.Enabled = False
@@ -238,6 +238,10 @@ Public Class denah
             If grdDenah.Rows.Count > 0 Then
                 objDenah = Velberex.Realestate.Win.Lib.Denah.GetDenah(grdDenah.SelectedRows(0).Cells("id").Value)
                 With objDenah
+                    ' The previous row's file is cleared first, so a row without one shows none.
+                    txtPathDenah.Text = ""
+                    picDenah.Image = Nothing
+                    opDlgDenah.FileName = ""
                     If .Path <> String.Empty Then
                         If File.Exists(Application.StartupPath + "\denah\" + .Path) Then
                             picDenah.Image = Image.FromFile(Application.StartupPath + "/denah/" + .Path)
@@ -297,10 +301,13 @@ Public Class denah
                 ' that exists is taken.
                 If opDlgDenah.FileName <> String.Empty Then
                     If File.Exists(opDlgDenah.FileName) Then
-                        ' Only the bare file name is stored. Images with the same name from
-                        ' different folders end up in one file in the denah folder.
-                        txtPathDenah.Text = opDlgDenah.SafeFileName
-                        picDenah.Image = Image.FromFile(opDlgDenah.FileName)
+                        ' Only the bare file name is stored, with a unique prefix when the denah
+                        ' folder already holds a file of that name, so each record keeps its own.
+                        txtPathDenah.Text = If(File.Exists(Application.StartupPath + "\denah\" + opDlgDenah.SafeFileName), Guid.NewGuid.ToString("N") + "_", "") + opDlgDenah.SafeFileName
+                        ' A copy is shown, so the picked file is not kept open.
+                        Using img As Image = Image.FromFile(opDlgDenah.FileName)
+                            picDenah.Image = New Bitmap(img)
+                        End Using
                     End If
                 End If
             Catch ex As Exception

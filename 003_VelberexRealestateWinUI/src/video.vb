@@ -180,14 +180,14 @@ Public Class video
             Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\video\")
         End If
 
-        ' The copy is skipped when the chosen file already sits in the video folder. Otherwise any
-        ' older file with the same name is deleted first, because File.Copy without overwrite
-        ' throws when the target exists.
-        If Not (opDlgVideo.FileName = Application.StartupPath & "/video/" & opDlgVideo.SafeFileName) Then
-            If (File.Exists(Application.StartupPath & "\video\" & opDlgVideo.SafeFileName)) Then
-                File.Delete(Application.StartupPath & "\video\" & opDlgVideo.SafeFileName)
+        ' The copy, under the name in txtPath, is skipped when the chosen file already is that file
+        ' in the video folder. Otherwise any older file with the same name is deleted first,
+        ' because File.Copy without overwrite throws when the target exists.
+        If Not (opDlgVideo.FileName = Application.StartupPath & "/video/" & txtPath.Text) Then
+            If (File.Exists(Application.StartupPath & "\video\" & txtPath.Text)) Then
+                File.Delete(Application.StartupPath & "\video\" & txtPath.Text)
             End If
-            File.Copy(opDlgVideo.FileName, Application.StartupPath & "\video\" & opDlgVideo.SafeFileName)
+            File.Copy(opDlgVideo.FileName, Application.StartupPath & "\video\" & txtPath.Text)
         End If
     End Sub
 
@@ -198,8 +198,11 @@ Public Class video
                 objVideo = Velberex.Realestate.Win.Lib.Video.GetVideo(grdVideo.SelectedRows(0).Cells("id").Value)
 
                 With objVideo
-                    ' When the file is missing from the video folder, txtPath, the player and the
-                    ' dialog keep their previous contents.
+                    ' txtPath, the player and the dialog are cleared first, so they stay empty when
+                    ' the file is missing from the video folder.
+                    txtPath.Text = ""
+                    wmpVideo.URL = Nothing
+                    opDlgVideo.FileName = ""
                     If Not (.Path = String.Empty) AndAlso File.Exists(Application.StartupPath & "\video\" & .Path) Then
                         wmpVideo.URL = Application.StartupPath & "/video/" & .Path
                         txtPath.Text = .Path
@@ -254,9 +257,10 @@ Public Class video
             ' existence check keeps a stale or never-chosen name out of txtPath.
             If Not (opDlgVideo.FileName = String.Empty) Then
                 If (File.Exists(opDlgVideo.FileName)) Then
-                    ' Only the bare file name is stored as Path; every later lookup prefixes it
-                    ' with the video folder.
-                    txtPath.Text = opDlgVideo.SafeFileName
+                    ' Only the bare file name is stored as Path, with a unique prefix when the
+                    ' video folder already holds a file of that name; every later lookup prefixes
+                    ' it with the video folder.
+                    txtPath.Text = If(File.Exists(Application.StartupPath & "\video\" & opDlgVideo.SafeFileName), Guid.NewGuid.ToString("N") & "_", "") & opDlgVideo.SafeFileName
                     wmpVideo.URL = opDlgVideo.FileName
                 End If
             End If

@@ -9,7 +9,8 @@ Public Class MediaTests
     ''' <summary>
     ''' Adds a file (record, then the screen's copy step) beside another, lists both, opens the first
     ''' by double-click, saves an edit keeping the stored file, deletes it and lists the other again
-    ''' from the last row. names: dialog, copy step, list step, grid, name box, double-click handler.
+    ''' from the last row. The other's file is missing. names: dialog, copy step, list step, grid,
+    ''' name box, double-click handler, path box.
     ''' </summary>
     Private Shared Function Exercise(ByVal screen As Control, ByVal item As Object, ByVal another As Object, ByVal folder As String, ByVal names() As String,
                                      ByVal fetch As Func(Of Integer, Object), ByVal delete As Action(Of Integer)) As Object
@@ -23,13 +24,21 @@ Public Class MediaTests
         Directory.CreateDirectory(Path.Combine(Application.StartupPath, folder))
         item.Nama = "N" & tag : item.Path = file : item.Save()
         Ui.Control(screen, names(0)).FileName = picked
+        Ui.Control(screen, names(6)).Text = file
         Ui.Invoke(screen, names(1))
         Dim stored = Path.Combine(Application.StartupPath, folder, file)
         Assert.True(IO.File.Exists(stored))
-        another.IdProperti = item.IdProperti : another.Nama = "O" & tag : another.Path = file : another.Save()
+        another.IdProperti = item.IdProperti : another.Nama = "O" & tag : another.Path = "x" & file : another.Save()
         Ui.Invoke(screen, names(2))
         Dim grid As DataGridView = Ui.Control(screen, names(3))
         Assert.Equal(2, grid.RowCount)
+        ' The other row, opened after one with a file, shows no file, so saving it asks for one.
+        For Each row In {0, 1}
+            grid.ClearSelection() : grid.Rows(row).Selected = True
+            Ui.Invoke(screen, names(5), Nothing, EventArgs.Empty)
+        Next
+        Assert.Equal("", Ui.Control(screen, names(6)).Text)
+        grid.ClearSelection()
         grid.Rows(0).Selected = True
         Ui.Invoke(screen, names(5), Nothing, EventArgs.Empty)
         Assert.Equal("N" & tag, Ui.Control(screen, names(4)).Text)
@@ -56,7 +65,7 @@ Public Class MediaTests
     Public Sub PhotosAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Gambar.NewGambar())
         Dim screen = Exercise(New Scr.Gambar(item.IdProperti, 1L), item, Gambar.NewGambar(), "img",
-            {"opDlgGambar", "AddImageExtended", "TampilkanGambar", "grdGambar", "txtNama", "grdGambar_DoubleClick"},
+            {"opDlgGambar", "AddImageExtended", "TampilkanGambar", "grdGambar", "txtNama", "grdGambar_DoubleClick", "txtPath"},
             Function(id) Gambar.GetGambar(id), Sub(id) Gambar.DeleteGambar(id))
         Assert.NotNull(Ui.Control(screen, "picGambar").Image)
     End Sub
@@ -65,7 +74,7 @@ Public Class MediaTests
     Public Sub VideosAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Video.NewVideo())
         Dim screen = Exercise(New Scr.video(item.IdProperti, 1L), item, Video.NewVideo(), "video",
-            {"opDlgVideo", "AddVideo", "TampilkanVideo", "grdVideo", "txtNama", "grdVideo_DoubleClick"},
+            {"opDlgVideo", "AddVideo", "TampilkanVideo", "grdVideo", "txtNama", "grdVideo_DoubleClick", "txtPath"},
             Function(id) Video.GetVideo(id), Sub(id) Video.DeleteVideo(id))
         Assert.Equal(Application.StartupPath & "/video/" & item.Path, Ui.Control(screen, "wmpVideo").URL)
     End Sub
@@ -74,9 +83,25 @@ Public Class MediaTests
     Public Sub FloorPlansAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Denah.NewDenah())
         Dim screen = Exercise(New Scr.denah(item.IdProperti, 1L), item, Denah.NewDenah(), "denah",
-            {"opDlgDenah", "AddDenah", "TampilkanDenah", "grdDenah", "txtDenah", "grdDenah_DoubleClick"},
+            {"opDlgDenah", "AddDenah", "TampilkanDenah", "grdDenah", "txtDenah", "grdDenah_DoubleClick", "txtPathDenah"},
             Function(id) Denah.GetDenah(id), Sub(id) Denah.DeleteDenah(id))
         Assert.NotNull(Ui.Control(screen, "picDenah").Image)
+        ' A plan picked with the name of a stored plan is added under a name of its own. Closing the
+        ' dialog leaves the FileName set here, which the screen takes whatever the dialog returns.
+        Dim tag = PropertiTests.NewTag(), picked = Path.Combine(Path.GetTempPath, tag, "plan.png")
+        PropertiTests.NewPicture(picked)
+        PropertiTests.NewPicture(Path.Combine(Application.StartupPath, "denah", "plan.png"))
+        Ui.Control(screen, "opDlgDenah").FileName = picked
+        Dim tick As New Timer With {.Interval = 200}
+        AddHandler tick.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType.Name = "DialogForm").ToList.ForEach(Sub(o) o.Close())
+        tick.Start()
+        Ui.Invoke(screen, "btnDenah_Click", Nothing, EventArgs.Empty)
+        tick.Dispose()
+        Dim named As String = Ui.Control(screen, "txtPathDenah").Text
+        Assert.NotEqual("plan.png", named)
+        Ui.Control(screen, "txtDenah").Text = "P" & tag
+        Ui.Boxes(Sub() Ui.Invoke(screen, "tipTambah_Click", Nothing, EventArgs.Empty))
+        Assert.True(File.Exists(Path.Combine(Application.StartupPath, "denah", named)))
     End Sub
 
     <Fact>
