@@ -60,8 +60,9 @@ Public Class PropertiDetail
     'On click tipProperti
     Private Sub tipProperti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipProperti.Click
         Try
-            ' Clear runs before the new view is built, so a failed conversion or constructor
-            ' leaves the panel empty rather than showing the previous view.
+            ' The previous view is disposed (no view is reused) and the panel cleared before the
+            ' new view is built, so a failed conversion or constructor leaves the panel empty.
+            If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
             pnlContent.Controls.Clear()
             ' Only the editing constructor sets mID, so Nothing here means a new listing and the
             ' data view is built from the user ID alone.
@@ -95,6 +96,7 @@ Public Class PropertiDetail
     'On click tipGambar
     Private Sub tipGambar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipGambar.Click
         Try
+            If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
             pnlContent.Controls.Clear()
             ' mID and mIDUser must be numeric; otherwise the conversion throws and the message box
             ' below reports it.
@@ -115,6 +117,7 @@ Public Class PropertiDetail
     'On click tipVideo
     Private Sub tipVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipVideo.Click
         Try
+            If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
             pnlContent.Controls.Clear()
             Dim pVideo As New video(CType(mID, Long), CType(mIDUser, Long))
             With pnlContent.Controls
@@ -133,6 +136,7 @@ Public Class PropertiDetail
     'On click tipDenah
     Private Sub tipDenah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipDenah.Click
         Try
+            If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
             pnlContent.Controls.Clear()
             Dim pDenah As New denah(CType(mID, Long), CType(mIDUser, Long))
             With pnlContent.Controls
