@@ -133,7 +133,8 @@ Public Class [User]
             With objUser
                 .Nama = txtNama.Text
                 .Pengguna = txtUsername.Text
-                .Katakunci = txtPassword.Text
+                ' Both password boxes left empty keep the stored password.
+                If txtPassword.Text <> String.Empty Then .Katakunci = txtPassword.Text
                 .IdKelompokUser = CLng(cboKelompokUser.SelectedValue)
                 objUserClone = .Clone
                 objUser = objUserClone.Save(True)
@@ -225,7 +226,10 @@ Public Class [User]
     End Sub
 
     Private Sub ValidasiPassword()
-        If txtPassword.Text = String.Empty Then
+        If txtPassword.Text & txtPassword2.Text = String.Empty And tipUser.Items.Item("tipSimpan").Enabled Then
+            ' A user opened for editing keeps the stored password while both boxes stay empty.
+            errUser.SetError(txtPassword, "")
+        ElseIf txtPassword.Text = String.Empty Then
             errUser.SetError(txtPassword, My.Resources.errKosong)
             objCancel.Cancel = True
         ElseIf txtPassword.Text.Length < 7 Then
@@ -237,7 +241,9 @@ Public Class [User]
     End Sub
 
     Private Sub ValidasiPassword2()
-        If txtPassword2.Text = String.Empty Then
+        If txtPassword.Text & txtPassword2.Text = String.Empty And tipUser.Items.Item("tipSimpan").Enabled Then
+            errUser.SetError(txtPassword2, "")
+        ElseIf txtPassword2.Text = String.Empty Then
             errUser.SetError(txtPassword2, My.Resources.errKosong)
             objCancel.Cancel = True
         ElseIf txtPassword2.Text.Length > 50 Then
@@ -276,8 +282,6 @@ Public Class [User]
             With objUser
                 txtNama.Text = .Nama
                 txtUsername.Text = .Pengguna
-                txtPassword.Text = .Katakunci
-                txtPassword2.Text = .Katakunci
                 cboKelompokUser.SelectedValue = .IdKelompokUser
             End With
         End If

@@ -27,6 +27,11 @@ Public Class UserTests
         Assert.Equal(added.Pengguna, Ui.Control(screen, "txtUsername").Text)
         Assert.Equal(2L, CLng(Ui.Control(screen, "cboKelompokUser").SelectedValue))
         Assert.True(Ui.Control(screen, "tipSimpan").Enabled And Ui.Control(screen, "tipHapus").Enabled)
+        ' The stored password is not put in the boxes; left empty, Simpan keeps it.
+        Assert.Equal("", Ui.Control(screen, "txtPassword").Text & Ui.Control(screen, "txtPassword2").Text)
+        Ui.Control(screen, "txtNama").Text = "Operator Satu"
+        Assert.Equal({Res.GetString("strUser") & ": " & Res.GetString("msgboxUpdate")}, Ui.Boxes(Sub() Ui.Invoke(screen, "tipSimpan_Click", Nothing, EventArgs.Empty)))
+        Assert.Equal("operator1", User.GetUser(added.Id).Katakunci)
         Dim opened As User = User.GetUser(added.Id)
         opened.Nama = "Operator Dua"
         opened.Clone.Save(True)
