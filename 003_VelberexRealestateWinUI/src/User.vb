@@ -123,6 +123,8 @@ Public Class [User]
             MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strUser)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TambahData")
+            ' The caller then keeps the form, so the entered data is not lost.
+            objCancel.Cancel = True
         End Try
     End Sub
 
@@ -142,6 +144,7 @@ Public Class [User]
             MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strUser)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanData")
+            objCancel.Cancel = True
         End Try
     End Sub
 
@@ -166,6 +169,7 @@ Public Class [User]
         ValidasiPassword2()
         If objCancel.Cancel = False Then
             TambahData()
+            If objCancel.Cancel Then Exit Sub
             DapatEdit(False)
             ResetKomponen()
             TampilkanData()
@@ -177,6 +181,7 @@ Public Class [User]
         ValidasiPassword2()
         If objCancel.Cancel = False Then
             SimpanData()
+            If objCancel.Cancel Then Exit Sub
             DapatEdit(False)
             ResetKomponen()
             TampilkanData()
