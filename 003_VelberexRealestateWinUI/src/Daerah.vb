@@ -6,7 +6,7 @@ Public Class Daerah
     Private objDaerah As [Lib].Daerah
     ''' <summary>
     ''' Used only as a flag: ValidasiDaerah sets Cancel, Tambah and Simpan read it, and
-    ''' ResetKomponen clears it.
+    ''' ResetKomponen and Hapus clear it.
     ''' </summary>
     Private objCancel As New System.ComponentModel.CancelEventArgs
 
@@ -119,6 +119,8 @@ Public Class Daerah
     Private Sub Hapus()
         Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If objCancel.Cancel Then Exit Sub
 
 

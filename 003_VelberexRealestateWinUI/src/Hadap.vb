@@ -113,6 +113,8 @@ Public Class Hadap
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If objCancel.Cancel = False Then
                 ' An entry used by a property is refused before the user is asked to confirm.
                 If [Lib].Hadap.UseOnProperty(objHadap.Id) = False Then

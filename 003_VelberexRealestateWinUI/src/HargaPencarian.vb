@@ -33,6 +33,8 @@ Public Class HargaPencarian
     End Sub
 
     Private Sub tipHapus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipHapus.Click
+        ' A save refused by validation leaves the flag set; it does not stop a delete.
+        objcancel.Cancel = False
         If objcancel.Cancel = False Then
             Hapus()
             ResetKomponen()

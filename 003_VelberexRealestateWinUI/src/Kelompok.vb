@@ -133,6 +133,8 @@ Public Class Kelompok
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            Me.objCancel.Cancel = False
             If Me.objCancel.Cancel = False Then
                 ' A group still used by a property is not deleted. The user gets a message
                 ' instead.

@@ -4,7 +4,7 @@ Public Class Listrik
     Private objListrik As [Lib].Listrik
     ''' <summary>
     ''' Shared by validation and the delete step: Validasi sets Cancel when the name is refused, and
-    ''' ResetKomponen clears it.
+    ''' ResetKomponen and Hapus clear it.
     ''' </summary>
     Dim objcancel As New System.ComponentModel.CancelEventArgs()
 
@@ -98,7 +98,8 @@ Public Class Listrik
     Private Sub Hapus()
         Dim objResult As MsgBoxResult
         Try
-            ' Delete only goes ahead when the last validation did not cancel.
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objcancel.Cancel = False
             If objcancel.Cancel = False Then
                 ' An option still used by a property is refused before the user is asked to
                 ' confirm.

@@ -4,8 +4,8 @@ Public Class Sertifikat
     Dim objSertifikatList As SertifikatList
     Dim objSertifikat As Velberex.Realestate.Win.Lib.Sertifikat
     ''' <summary>
-    ''' Shared validation flag. Validasi sets it, ResetKomponen clears it, and Tambah, Simpan and
-    ''' Hapus stop while it is set.
+    ''' Shared validation flag. Validasi sets it, ResetKomponen and Hapus clear it, and Tambah and
+    ''' Simpan stop while it is set.
     ''' </summary>
     Dim objCancel As New System.ComponentModel.CancelEventArgs
 
@@ -117,8 +117,8 @@ Public Class Sertifikat
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
-            ' Deletion is refused while the last validation failed; a grid double-click calls
-            ' ResetKomponen, which clears the flag.
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If objCancel.Cancel Then
                 Exit Sub
             Else

@@ -4,8 +4,8 @@ Public Class Status
     Private objStatusList As StatusList
     Private objStatus As [Lib].Status
     ''' <summary>
-    ''' Validation sets this flag and the add, save and delete paths read it; only ResetKomponen and
-    ''' ValidasiStatus clear it, so Hapus does nothing while it is still set.
+    ''' Validation sets this flag and the add and save paths read it; ResetKomponen, ValidasiStatus
+    ''' and Hapus clear it.
     ''' </summary>
     Private objCancel As New CancelEventArgs
 #Region "Toolstrip Control"
@@ -109,6 +109,8 @@ Public Class Status
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If Not objCancel.Cancel = True Then
                 ' A status still used by a property is never deleted, and the user gets errDelete
                 ' instead.

@@ -13,8 +13,8 @@ Public Class Tipe
     Dim objTipeList As TipeList
     Dim objTipe As Velberex.Realestate.Win.Lib.Tipe
     ''' <summary>
-    ''' Shared validation flag. ValidasiTipe sets it, ResetKomponen clears it, and Tambah, Simpan
-    ''' and Hapus only proceed while it is False.
+    ''' Shared validation flag. ValidasiTipe sets it, ResetKomponen and Hapus clear it, and Tambah
+    ''' and Simpan only proceed while it is False.
     ''' </summary>
     Dim objCancel As New System.ComponentModel.CancelEventArgs
 
@@ -170,6 +170,8 @@ Public Class Tipe
         ' reported by the general Exception handler. Deletion is refused while UseOnProperty
         ' reports the type is still in use.
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             '' Bila tidak ada validasi yang dilanggar
             If objCancel.Cancel = False Then
                 ''Cek Referential Integrity

@@ -11,8 +11,8 @@ Public Class Transaksi
     Private objTransaksi As [Lib].Transaksi
 
     ''' <summary>
-    ''' Holds the result of the last validation. Tambah, Simpan and Hapus act only while Cancel is
-    ''' False, and ResetKomponen clears it.
+    ''' Holds the result of the last validation. Tambah and Simpan act only while Cancel is False,
+    ''' and ResetKomponen and Hapus clear it.
     ''' </summary>
     Private objCancel As New System.ComponentModel.CancelEventArgs
 
@@ -139,6 +139,8 @@ Public Class Transaksi
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If Not objCancel.Cancel Then
                 ' A type used on a property is not deleted. The message is shown and edit mode
                 ' stays on.

@@ -82,6 +82,8 @@ Public Class [User]
 
     Private Sub HapusData()
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If objCancel.Cancel = False Then
                 Dim Reply As New MsgBoxResult
                 Reply = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strUser)
