@@ -184,6 +184,10 @@ Public Class Daerah
                     DapatEdit(False)
 
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strDaerah)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objDaerah = [Lib].Daerah.GetDaerah(objDaerah.Id)
                 End If
             Else
                 ' Reset Data

@@ -161,6 +161,10 @@ Public Class Hadap
                     DapatEdit(False)
                     TampilkanData()
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strHadap)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objHadap = [Lib].Hadap.GetHadap(objHadap.Id)
                 End If
             Else
                 ResetKomponen()

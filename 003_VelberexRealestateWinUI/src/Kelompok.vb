@@ -184,6 +184,10 @@ Public Class Kelompok
                     Call DapatEdit(False)
                     Call TampilkanData()
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strKelompok)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    Me.objKelompok = Global.Velberex.Realestate.Win.Lib.Kelompok.GetKelompok(Me.objKelompok.Id)
                 End If
             Else
                 Call ResetKomponen()

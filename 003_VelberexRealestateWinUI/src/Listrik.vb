@@ -86,6 +86,10 @@ Public Class Listrik
                     DapatEdit(False)
                     TampilkanData()
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, My.Resources.strListrik)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objListrik = [Lib].Listrik.GetListrik(objListrik.Id)
                 End If
             Else
                 ResetKomponen()

@@ -163,6 +163,9 @@ Public Class Sertifikat
                 If .IsDirty Then
                     Call Validasi()
                     If objCancel.Cancel Then
+                        ' Reading the entry again drops the refused name, so its own name passes
+                        ' when it is typed back.
+                        objSertifikat = Velberex.Realestate.Win.Lib.Sertifikat.GetSertifikat(.Id)
                         Exit Sub
                     Else
                         Dim newobjSertifikat As Velberex.Realestate.Win.Lib.Sertifikat

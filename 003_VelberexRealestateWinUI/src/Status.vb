@@ -157,6 +157,10 @@ Public Class Status
                     Call DapatEdit(False)
                     Call TampilkanData()
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strStatus)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objStatus = [Lib].Status.GetStatus(objStatus.Id)
                 End If
             Else
                 Call ResetKomponen()

@@ -247,6 +247,10 @@ Public Class Tipe
                     TampilkanData()
                     ''Informasikan ke user
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strTipe)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objTipe = Velberex.Realestate.Win.Lib.Tipe.GetTipe(objTipe.Id)
                 End If
             Else
                 ''Kembalikan kondisi awal

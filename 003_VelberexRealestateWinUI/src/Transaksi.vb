@@ -196,6 +196,10 @@ Public Class Transaksi
                     TampilkanData()
 
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strTransaksi)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objTransaksi = [Lib].Transaksi.GetTransaksi(objTransaksi.Id)
                 End If
             Else
                 ResetKomponen()
