@@ -188,6 +188,8 @@ Public Class Listrik
 
         lblListrik.Text = My.Resources.strListrik
 
+        ' A list that failed to load leaves the grid without columns.
+        If grdListrik.Columns.Count = 0 Then Exit Sub
         grdListrik.Columns("Listrik").HeaderText = My.Resources.strListrik
         grdListrik.Columns("Id").Visible = False
     End Sub

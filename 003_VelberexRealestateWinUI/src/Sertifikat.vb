@@ -45,6 +45,8 @@ Public Class Sertifikat
             .Items("tipTutup").Text = My.Resources.btnTutup
         End With
         lblSertifikat.Text = My.Resources.strSertifikat
+        ' A list that failed to load leaves the grid without columns.
+        If grdSertifikat.Columns.Count = 0 Then Exit Sub
         grdSertifikat.Columns("Sertifikat").HeaderText = My.Resources.strSertifikat
         grdSertifikat.Columns("Id").Visible = False
     End Sub

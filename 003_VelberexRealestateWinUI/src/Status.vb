@@ -44,6 +44,8 @@ Public Class Status
             .Items("tipTutup").Text = My.Resources.btnTutup
         End With
         lblStatus.Text = My.Resources.strStatus
+        ' A list that failed to load leaves the grid without columns.
+        If grdStatus.Columns.Count = 0 Then Exit Sub
         grdStatus.Columns("Status").HeaderText = My.Resources.strStatus
         ' Mono's column lookup by name minds case, so this is spelled "Id" as the double-click
         ' handler reads it.
