@@ -160,6 +160,8 @@ Public Class Listrik
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error in Method validasiListrik")
+            ' A name that could not be checked is not saved.
+            objcancel.Cancel = True
         End Try
     End Sub
     Private Sub grdListrik_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdListrik.DoubleClick
