@@ -6,7 +6,9 @@ Public Class Konfigurasi
 
     Private Sub tipDaerah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipDaerah.Click
         ' Removing the current screen first keeps exactly one child in the panel, so the new
-        ' screen never sits behind an old one.
+        ' screen never sits behind an old one; nothing shows the old screen again, so it is
+        ' disposed.
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Daerah
         pnlContent.Controls.Add(Child)
@@ -20,6 +22,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipTipe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTipe.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Tipe()
         pnlContent.Controls.Add(Child)
@@ -32,6 +35,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipTransaksi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTransaksi.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Transaksi()
         pnlContent.Controls.Add(Child)
@@ -44,6 +48,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipHadap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipHadap.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Hadap()
         pnlContent.Controls.Add(Child)
@@ -56,6 +61,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipStatus.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Status()
         pnlContent.Controls.Add(Child)
@@ -68,6 +74,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipSertifikat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipSertifikat.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Sertifikat()
         pnlContent.Controls.Add(Child)
@@ -80,6 +87,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipKelompok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipKelompok.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Kelompok()
         pnlContent.Controls.Add(Child)
@@ -92,6 +100,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipListrik_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipListrik.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New Listrik()
         pnlContent.Controls.Add(Child)
@@ -104,6 +113,7 @@ Public Class Konfigurasi
     End Sub
 
     Private Sub tipHargaPencarian_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipHargaPencarian.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim Child As New HargaPencarian()
         pnlContent.Controls.Add(Child)

@@ -96,6 +96,17 @@ Public Class LookupTests
 
     <Fact>
     Public Sub HadapIsListedEditedAndDeleted()
+        ' Tampilkan Data lists an entry saved after the screen opened; another screen disposes it.
+        Dim screen As Control = Open("tipHadap")
+        Dim grid As DataGridView = Ui.Control(screen, "grdHadap")
+        Dim saved As Hadap = Hadap.NewHadap() : saved.Hadap = Unique("Hadap") : saved.Save()
+        Ui.Control(screen, "tipTampilkanData").PerformClick()
+        Assert.Contains(saved.Hadap, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Hadap").Value)))
+        Dim form As Form = screen.FindForm
+        Ui.Invoke(screen.Parent.Parent, "tipDaerah_Click", Nothing, EventArgs.Empty)
+        Assert.True(screen.IsDisposed)
+        Hadap.DeleteHadap(saved.Id)
+        form.Dispose()
         ListedEditedAndDeleted("Hadap", Hadap.NewHadap(), Hadap.NewHadap(), Function(id) Hadap.GetHadap(id), Sub(id) Hadap.DeleteHadap(id))
     End Sub
 
