@@ -102,7 +102,8 @@ Public Class FrmMain
 
     Private Sub tipProperti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipProperti.Click
         ' Each click removes the current view and builds a new one, so no view keeps state
-        ' across menu switches.
+        ' across menu switches; the removed view is disposed.
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim flatProperti As New PropertiSearch(objUserLib.Id)
         pnlContent.Controls.Add(flatProperti)
@@ -114,6 +115,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub tipKontak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipKontak.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim flatKontak As New Velberex.Realestate.Win.UI.Kontak
         pnlContent.Controls.Add(flatKontak)
@@ -125,6 +127,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub tipKonfigurasi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipKonfigurasi.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim flatKonfigurasi As New Konfigurasi
         pnlContent.Controls.Add(flatKonfigurasi)
@@ -136,6 +139,7 @@ Public Class FrmMain
     End Sub
 
     Private Sub tipUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipUser.Click
+        If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
         Dim flatUser As New Velberex.Realestate.Win.UI.User
         pnlContent.Controls.Add(flatUser)
@@ -177,8 +181,9 @@ Public Class FrmMain
                 objUserLib = Velberex.Realestate.Win.Lib.User.GetUser(objLogin.GLOBAL_USERID)
                 Me.Show()
                 SetMenu(objUserLib.IdKelompokUser)
-                ' Clears the view built for the previous user, so the new user starts with an
-                ' empty panel.
+                ' Clears and disposes the view built for the previous user, so the new user
+                ' starts with an empty panel.
+                If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
                 pnlContent.Controls.Clear()
             Else
                 End
