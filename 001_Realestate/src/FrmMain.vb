@@ -155,14 +155,16 @@ Public Class FrmMain
         With objSplash
             .ShowButton = True
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
     Private Sub tipWebsiteVelberex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipWebsiteVelberex.Click
         Dim webbrws As New WebBrowser
         ' Passing True opens the page in a separate browser window, so this control is never
-        ' shown.
+        ' shown and is disposed once it has asked for that window.
         webbrws.Navigate("http://www.vendor.example", True)
+        webbrws.Dispose()
 
     End Sub
 

@@ -117,13 +117,16 @@ Public Class frmLogin
         With New FrmSplash
             .ShowButton = True
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Sub tipWebsiteVelberex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipWebsiteVelberex.Click
         'Show the vendor website
         Dim Browser As New System.Windows.Forms.WebBrowser
-        ' Passing True opens a separate browser window, so this control is never shown.
+        ' Passing True opens a separate browser window, so this control is never shown and is
+        ' disposed once it has asked for that window.
         Browser.Navigate("http://www.vendor.example", True)
+        Browser.Dispose()
     End Sub
     Private Sub tipKeluar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipKeluar.Click
         End
