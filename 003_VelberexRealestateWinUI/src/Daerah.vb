@@ -6,7 +6,7 @@ Public Class Daerah
     Private objDaerah As [Lib].Daerah
     ''' <summary>
     ''' Used only as a flag: ValidasiDaerah sets Cancel, Tambah and Simpan read it, and
-    ''' ResetKomponen clears it.
+    ''' ResetKomponen and Hapus clear it.
     ''' </summary>
     Private objCancel As New System.ComponentModel.CancelEventArgs
 
@@ -119,6 +119,8 @@ Public Class Daerah
     Private Sub Hapus()
         Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If objCancel.Cancel Then Exit Sub
 
 
@@ -182,6 +184,10 @@ Public Class Daerah
                     DapatEdit(False)
 
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strDaerah)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objDaerah = [Lib].Daerah.GetDaerah(objDaerah.Id)
                 End If
             Else
                 ' Reset Data

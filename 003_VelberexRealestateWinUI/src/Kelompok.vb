@@ -133,6 +133,8 @@ Public Class Kelompok
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            Me.objCancel.Cancel = False
             If Me.objCancel.Cancel = False Then
                 ' A group still used by a property is not deleted. The user gets a message
                 ' instead.
@@ -182,6 +184,10 @@ Public Class Kelompok
                     Call DapatEdit(False)
                     Call TampilkanData()
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strKelompok)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    Me.objKelompok = Global.Velberex.Realestate.Win.Lib.Kelompok.GetKelompok(Me.objKelompok.Id)
                 End If
             Else
                 Call ResetKomponen()

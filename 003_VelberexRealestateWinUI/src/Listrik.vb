@@ -4,7 +4,7 @@ Public Class Listrik
     Private objListrik As [Lib].Listrik
     ''' <summary>
     ''' Shared by validation and the delete step: Validasi sets Cancel when the name is refused, and
-    ''' ResetKomponen clears it.
+    ''' ResetKomponen and Hapus clear it.
     ''' </summary>
     Dim objcancel As New System.ComponentModel.CancelEventArgs()
 
@@ -86,6 +86,10 @@ Public Class Listrik
                     DapatEdit(False)
                     TampilkanData()
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, My.Resources.strListrik)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objListrik = [Lib].Listrik.GetListrik(objListrik.Id)
                 End If
             Else
                 ResetKomponen()
@@ -98,7 +102,8 @@ Public Class Listrik
     Private Sub Hapus()
         Dim objResult As MsgBoxResult
         Try
-            ' Delete only goes ahead when the last validation did not cancel.
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objcancel.Cancel = False
             If objcancel.Cancel = False Then
                 ' An option still used by a property is refused before the user is asked to
                 ' confirm.
@@ -155,6 +160,8 @@ Public Class Listrik
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error in Method validasiListrik")
+            ' A name that could not be checked is not saved.
+            objcancel.Cancel = True
         End Try
     End Sub
     Private Sub grdListrik_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdListrik.DoubleClick
@@ -183,6 +190,8 @@ Public Class Listrik
 
         lblListrik.Text = My.Resources.strListrik
 
+        ' A list that failed to load leaves the grid without columns.
+        If grdListrik.Columns.Count = 0 Then Exit Sub
         grdListrik.Columns("Listrik").HeaderText = My.Resources.strListrik
         grdListrik.Columns("Id").Visible = False
     End Sub

@@ -4,8 +4,8 @@ Public Class Sertifikat
     Dim objSertifikatList As SertifikatList
     Dim objSertifikat As Velberex.Realestate.Win.Lib.Sertifikat
     ''' <summary>
-    ''' Shared validation flag. Validasi sets it, ResetKomponen clears it, and Tambah, Simpan and
-    ''' Hapus stop while it is set.
+    ''' Shared validation flag. Validasi sets it, ResetKomponen and Hapus clear it, and Tambah and
+    ''' Simpan stop while it is set.
     ''' </summary>
     Dim objCancel As New System.ComponentModel.CancelEventArgs
 
@@ -45,6 +45,8 @@ Public Class Sertifikat
             .Items("tipTutup").Text = My.Resources.btnTutup
         End With
         lblSertifikat.Text = My.Resources.strSertifikat
+        ' A list that failed to load leaves the grid without columns.
+        If grdSertifikat.Columns.Count = 0 Then Exit Sub
         grdSertifikat.Columns("Sertifikat").HeaderText = My.Resources.strSertifikat
         grdSertifikat.Columns("Id").Visible = False
     End Sub
@@ -117,8 +119,8 @@ Public Class Sertifikat
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
-            ' Deletion is refused while the last validation failed; a grid double-click calls
-            ' ResetKomponen, which clears the flag.
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If objCancel.Cancel Then
                 Exit Sub
             Else
@@ -163,6 +165,9 @@ Public Class Sertifikat
                 If .IsDirty Then
                     Call Validasi()
                     If objCancel.Cancel Then
+                        ' Reading the entry again drops the refused name, so its own name passes
+                        ' when it is typed back.
+                        objSertifikat = Velberex.Realestate.Win.Lib.Sertifikat.GetSertifikat(.Id)
                         Exit Sub
                     Else
                         Dim newobjSertifikat As Velberex.Realestate.Win.Lib.Sertifikat

@@ -4,8 +4,8 @@ Public Class Status
     Private objStatusList As StatusList
     Private objStatus As [Lib].Status
     ''' <summary>
-    ''' Validation sets this flag and the add, save and delete paths read it; only ResetKomponen and
-    ''' ValidasiStatus clear it, so Hapus does nothing while it is still set.
+    ''' Validation sets this flag and the add and save paths read it; ResetKomponen, ValidasiStatus
+    ''' and Hapus clear it.
     ''' </summary>
     Private objCancel As New CancelEventArgs
 #Region "Toolstrip Control"
@@ -44,6 +44,8 @@ Public Class Status
             .Items("tipTutup").Text = My.Resources.btnTutup
         End With
         lblStatus.Text = My.Resources.strStatus
+        ' A list that failed to load leaves the grid without columns.
+        If grdStatus.Columns.Count = 0 Then Exit Sub
         grdStatus.Columns("Status").HeaderText = My.Resources.strStatus
         ' Mono's column lookup by name minds case, so this is spelled "Id" as the double-click
         ' handler reads it.
@@ -109,6 +111,8 @@ Public Class Status
     Private Sub Hapus()
         Me.Cursor = Cursors.WaitCursor
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If Not objCancel.Cancel = True Then
                 ' A status still used by a property is never deleted, and the user gets errDelete
                 ' instead.
@@ -155,6 +159,10 @@ Public Class Status
                     Call DapatEdit(False)
                     Call TampilkanData()
                     MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strStatus)
+                Else
+                    ' Reading the entry again drops the refused name, so its own name passes
+                    ' when it is typed back.
+                    objStatus = [Lib].Status.GetStatus(objStatus.Id)
                 End If
             Else
                 Call ResetKomponen()

@@ -82,6 +82,8 @@ Public Class [User]
 
     Private Sub HapusData()
         Try
+            ' A save refused by validation leaves the flag set; it does not stop a delete.
+            objCancel.Cancel = False
             If objCancel.Cancel = False Then
                 Dim Reply As New MsgBoxResult
                 Reply = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strUser)
@@ -123,6 +125,8 @@ Public Class [User]
             MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strUser)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TambahData")
+            ' The caller then keeps the form, so the entered data is not lost.
+            objCancel.Cancel = True
         End Try
     End Sub
 
@@ -133,7 +137,8 @@ Public Class [User]
             With objUser
                 .Nama = txtNama.Text
                 .Pengguna = txtUsername.Text
-                .Katakunci = txtPassword.Text
+                ' Both password boxes left empty keep the stored password.
+                If txtPassword.Text <> String.Empty Then .Katakunci = txtPassword.Text
                 .IdKelompokUser = CLng(cboKelompokUser.SelectedValue)
                 objUserClone = .Clone
                 objUser = objUserClone.Save(True)
@@ -141,6 +146,7 @@ Public Class [User]
             MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strUser)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanData")
+            objCancel.Cancel = True
         End Try
     End Sub
 
@@ -165,6 +171,7 @@ Public Class [User]
         ValidasiPassword2()
         If objCancel.Cancel = False Then
             TambahData()
+            If objCancel.Cancel Then Exit Sub
             DapatEdit(False)
             ResetKomponen()
             TampilkanData()
@@ -176,6 +183,7 @@ Public Class [User]
         ValidasiPassword2()
         If objCancel.Cancel = False Then
             SimpanData()
+            If objCancel.Cancel Then Exit Sub
             DapatEdit(False)
             ResetKomponen()
             TampilkanData()
@@ -225,7 +233,10 @@ Public Class [User]
     End Sub
 
     Private Sub ValidasiPassword()
-        If txtPassword.Text = String.Empty Then
+        If txtPassword.Text & txtPassword2.Text = String.Empty And tipUser.Items.Item("tipSimpan").Enabled Then
+            ' A user opened for editing keeps the stored password while both boxes stay empty.
+            errUser.SetError(txtPassword, "")
+        ElseIf txtPassword.Text = String.Empty Then
             errUser.SetError(txtPassword, My.Resources.errKosong)
             objCancel.Cancel = True
         ElseIf txtPassword.Text.Length < 7 Then
@@ -237,7 +248,9 @@ Public Class [User]
     End Sub
 
     Private Sub ValidasiPassword2()
-        If txtPassword2.Text = String.Empty Then
+        If txtPassword.Text & txtPassword2.Text = String.Empty And tipUser.Items.Item("tipSimpan").Enabled Then
+            errUser.SetError(txtPassword2, "")
+        ElseIf txtPassword2.Text = String.Empty Then
             errUser.SetError(txtPassword2, My.Resources.errKosong)
             objCancel.Cancel = True
         ElseIf txtPassword2.Text.Length > 50 Then
@@ -276,8 +289,6 @@ Public Class [User]
             With objUser
                 txtNama.Text = .Nama
                 txtUsername.Text = .Pengguna
-                txtPassword.Text = .Katakunci
-                txtPassword2.Text = .Katakunci
                 cboKelompokUser.SelectedValue = .IdKelompokUser
             End With
         End If

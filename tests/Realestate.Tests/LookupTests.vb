@@ -120,6 +120,17 @@ Public Class LookupTests
 
     <Fact>
     Public Sub HadapIsListedEditedAndDeleted()
+        ' Tampilkan Data lists an entry saved after the screen opened; another screen disposes it.
+        Dim screen As Control = Open("tipHadap")
+        Dim grid As DataGridView = Ui.Control(screen, "grdHadap")
+        Dim saved As Hadap = Hadap.NewHadap() : saved.Hadap = Unique("Hadap") : saved.Save()
+        Ui.Control(screen, "tipTampilkanData").PerformClick()
+        Assert.Contains(saved.Hadap, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Hadap").Value)))
+        Dim form As Form = screen.FindForm
+        Ui.Invoke(screen.Parent.Parent, "tipDaerah_Click", Nothing, EventArgs.Empty)
+        Assert.True(screen.IsDisposed)
+        Hadap.DeleteHadap(saved.Id)
+        form.Dispose()
         Dim another As Hadap = Hadap.NewHadap()
         ListedEditedAndDeleted("Hadap", Hadap.NewHadap(), another, Function(id) Hadap.GetHadap(id), Sub(id) Hadap.DeleteHadap(id))
         Dim c = Hadap.CriteriaInfo.NewCriteriaInfo : c.Hadap = another.Hadap
