@@ -105,9 +105,9 @@ Public Class FrmMain
         ' across menu switches; the removed view is disposed.
         If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
-        Dim flatProperti As New PropertiSearch(objUserLib.Id)
-        pnlContent.Controls.Add(flatProperti)
-        With flatProperti
+        Dim objPropertiSearch As New PropertiSearch(objUserLib.Id)
+        pnlContent.Controls.Add(objPropertiSearch)
+        With objPropertiSearch
             .Show()
             .BringToFront()
             .Dock = DockStyle.Fill
@@ -117,9 +117,9 @@ Public Class FrmMain
     Private Sub tipKontak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipKontak.Click
         If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
-        Dim flatKontak As New Velberex.Realestate.Win.UI.Kontak
-        pnlContent.Controls.Add(flatKontak)
-        With flatKontak
+        Dim objKontak As New Velberex.Realestate.Win.UI.Kontak
+        pnlContent.Controls.Add(objKontak)
+        With objKontak
             .Show()
             .BringToFront()
             .Dock = DockStyle.Fill
@@ -129,9 +129,9 @@ Public Class FrmMain
     Private Sub tipKonfigurasi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipKonfigurasi.Click
         If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
-        Dim flatKonfigurasi As New Konfigurasi
-        pnlContent.Controls.Add(flatKonfigurasi)
-        With flatKonfigurasi
+        Dim objKonfigurasi As New Konfigurasi
+        pnlContent.Controls.Add(objKonfigurasi)
+        With objKonfigurasi
             .Show()
             .BringToFront()
             .Dock = DockStyle.Fill
@@ -141,9 +141,9 @@ Public Class FrmMain
     Private Sub tipUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipUser.Click
         If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
         pnlContent.Controls.Clear()
-        Dim flatUser As New Velberex.Realestate.Win.UI.User
-        pnlContent.Controls.Add(flatUser)
-        With flatUser
+        Dim objUser As New Velberex.Realestate.Win.UI.User
+        pnlContent.Controls.Add(objUser)
+        With objUser
             .Show()
             .BringToFront()
             .Dock = DockStyle.Fill
@@ -160,11 +160,11 @@ Public Class FrmMain
     End Sub
 
     Private Sub tipWebsiteVelberex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipWebsiteVelberex.Click
-        Dim webbrws As New WebBrowser
+        Dim Browser As New WebBrowser
         ' Passing True opens the page in a separate browser window, so this control is never
         ' shown and is disposed once it has asked for that window.
-        webbrws.Navigate("http://www.vendor.example", True)
-        webbrws.Dispose()
+        Browser.Navigate("http://www.vendor.example", True)
+        Browser.Dispose()
 
     End Sub
 
