@@ -286,9 +286,9 @@ Public Class Daerah
     Private Overloads Sub DataPortal_Delete(ByVal Criteria As Criteria)
         Dim CmdText As [String] = "DELETE FROM MST_TBL_Daerah WHERE Id=@Id"
         If Database.getMode() = DatabaseMode.sqlserver Then
-            Using connRealEstate4 As New SqlConnection(Database.connRealEstate6)
-                connRealEstate4.Open()
-                Using cmdLocation As SqlCommand = connRealEstate4.CreateCommand
+            Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
+                connRealEstate6.Open()
+                Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
                     With cmdLocation
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
@@ -303,9 +303,9 @@ Public Class Daerah
                 End Using
             End Using
         Else
-            Using connRealEstate4 As New OleDbConnection(Database.connRealEstate6)
-                connRealEstate4.Open()
-                Using cmdLocation As OleDbCommand = connRealEstate4.CreateCommand
+            Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
+                connRealEstate6.Open()
+                Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
                     With cmdLocation
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
@@ -361,9 +361,9 @@ Public Class Daerah
         Protected Overrides Sub DataPortal_Execute()
             Dim CmdText As [String] = "SELECT Id FROM MST_TBL_Daerah WHERE Id = @Id"
             If Database.getMode() = DatabaseMode.sqlserver Then
-                Using connRealEstate4 As New SqlConnection(Database.connRealEstate6)
-                    connRealEstate4.Open()
-                    Using cmdLocation As SqlCommand = connRealEstate4.CreateCommand
+                Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
+                    connRealEstate6.Open()
+                    Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
                         With cmdLocation
                             .CommandType = CommandType.Text
                             .CommandText = CmdText
@@ -377,9 +377,9 @@ Public Class Daerah
                     End Using
                 End Using
             Else
-                Using connRealEstate4 As New OleDbConnection(Database.connRealEstate6)
-                    connRealEstate4.Open()
-                    Using cmdLocation As OleDbCommand = connRealEstate4.CreateCommand
+                Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
+                    connRealEstate6.Open()
+                    Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
                         With cmdLocation
                             .CommandType = CommandType.Text
                             .CommandText = CmdText
