@@ -140,8 +140,8 @@ Public Class Daerah
         If Database.getMode = DatabaseMode.sqlserver Then
             Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As SqlCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         ' When a CriteriaInfo is supplied, its Id is used and Criteria.Id stays at
@@ -169,8 +169,8 @@ Public Class Daerah
         Else
             Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As OleDbCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         If Not Criteria.CriteriaInfo Is Nothing Then
@@ -207,8 +207,8 @@ Public Class Daerah
         If Database.getMode() = DatabaseMode.sqlserver Then
             Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As SqlCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         .Parameters.AddWithValue("@Id", mId)
@@ -220,8 +220,8 @@ Public Class Daerah
         Else
             Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As OleDbCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         .Parameters.AddWithValue("@Id", mId)
@@ -243,8 +243,8 @@ Public Class Daerah
                 ' The UPDATE is issued only when the object has changes. The connection is still
                 ' opened either way.
                 If Me.IsDirty Then
-                    Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
-                        With cmdLocation
+                    Using cmd As SqlCommand = connRealEstate6.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = CmdText
                             ' Parameters are added in the order their markers appear in the
@@ -261,8 +261,8 @@ Public Class Daerah
             Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
                 If Me.IsDirty Then
-                    Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
-                        With cmdLocation
+                    Using cmd As OleDbCommand = connRealEstate6.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = CmdText
                             .Parameters.AddWithValue("@Daerah", mDaerah)
@@ -288,8 +288,8 @@ Public Class Daerah
         If Database.getMode() = DatabaseMode.sqlserver Then
             Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As SqlCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         If Not Criteria.CriteriaInfo Is Nothing Then
@@ -305,8 +305,8 @@ Public Class Daerah
         Else
             Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As OleDbCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         If Not Criteria.CriteriaInfo Is Nothing Then
@@ -363,8 +363,8 @@ Public Class Daerah
             If Database.getMode() = DatabaseMode.sqlserver Then
                 Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
                     connRealEstate6.Open()
-                    Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
-                        With cmdLocation
+                    Using cmd As SqlCommand = connRealEstate6.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = CmdText
                             .Parameters.AddWithValue("@Id", mId)
@@ -379,8 +379,8 @@ Public Class Daerah
             Else
                 Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
                     connRealEstate6.Open()
-                    Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
-                        With cmdLocation
+                    Using cmd As OleDbCommand = connRealEstate6.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = CmdText
                             .Parameters.AddWithValue("@Id", mId)
@@ -460,8 +460,8 @@ Public Class Daerah
         If Database.getMode() = DatabaseMode.sqlserver Then
             Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As SqlCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
@@ -476,8 +476,8 @@ Public Class Daerah
         Else
             Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As OleDbCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
@@ -503,8 +503,8 @@ Public Class Daerah
         If Database.getMode() = DatabaseMode.sqlserver Then
             Using connRealEstate6 As New SqlConnection(Database.connRealEstate6)
                 connRealEstate6.Open()
-                Using cmdLocation As SqlCommand = connRealEstate6.CreateCommand
-                    With cmdLocation
+                Using cmd As SqlCommand = connRealEstate6.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = CmdText
                         .Parameters.AddWithValue("@Id", id)
@@ -518,8 +518,8 @@ Public Class Daerah
         End If
         Using connRealEstate6 As New OleDbConnection(Database.connRealEstate6)
             connRealEstate6.Open()
-            Using cmdLocation As OleDbCommand = connRealEstate6.CreateCommand
-                With cmdLocation
+            Using cmd As OleDbCommand = connRealEstate6.CreateCommand
+                With cmd
                     .CommandType = CommandType.Text
                     .CommandText = CmdText
                     .Parameters.AddWithValue("@Id", id)
