@@ -180,10 +180,10 @@ Public Class Kelompok
             End Using
 
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         If Not Criteria.CriteriaInfo Is Nothing Then
@@ -230,10 +230,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         .Parameters.AddWithValue("@Id", mId)
@@ -268,11 +268,11 @@ Public Class Kelompok
                 End If
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
                 If MyBase.IsDirty Then
-                    Using cmmd As OleDbCommand = cnnn.CreateCommand
-                        With cmmd
+                    Using cmd As OleDbCommand = cnn.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.AddWithValue("@Kelompok", mKelompok)
@@ -316,10 +316,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         If Not Criteria.CriteriaInfo Is Nothing Then
@@ -438,10 +438,10 @@ Public Class Kelompok
                     End Using
                 End Using
             Else
-                Using cnnn As New OleDbConnection(connRealEstate6)
-                    cnnn.Open()
-                    Using cmmd As OleDbCommand = cnnn.CreateCommand
-                        With cmmd
+                Using cnn As New OleDbConnection(connRealEstate6)
+                    cnn.Open()
+                    Using cmd As OleDbCommand = cnn.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.AddWithValue("@Id", mId)
@@ -481,10 +481,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
@@ -523,10 +523,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         .Parameters.AddWithValue("@Id", id)

@@ -136,10 +136,10 @@ Public Class KelompokList
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         If Not Criteria.CriteriaInfo Is Nothing Then
