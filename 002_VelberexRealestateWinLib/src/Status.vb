@@ -194,9 +194,9 @@ Public Class Status
             ' Fields are read by column name, so the table must have Id and Status columns. Only
             ' the first row returned is used.
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT * FROM MST_TBL_Status WHERE ID=@Id"
 
@@ -217,9 +217,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New System.Data.OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As System.Data.OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New System.Data.OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As System.Data.OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT * FROM MST_TBL_Status WHERE ID=@Id"
 
@@ -253,9 +253,9 @@ Public Class Status
         Call GetStatusID()
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "INSERT INTO MST_TBL_Status " & _
         "(Id,Status) values " & _
@@ -267,9 +267,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "INSERT INTO MST_TBL_Status " & _
         "(Id,Status) values " & _
@@ -288,12 +288,12 @@ Public Class Status
     Protected Overrides Sub DataPortal_Update()
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
                     ' When nothing changed, no statement is sent, though the connection is still
                     ' opened.
                     If MyBase.IsDirty Then
-                        Using command As SqlCommand = Status.CreateCommand
+                        Using command As SqlCommand = connection.CreateCommand
                             command.CommandType = CommandType.Text
                             command.CommandText = "UPDATE MST_TBL_Status " & _
             "SET Status=@Status " & _
@@ -305,10 +305,10 @@ Public Class Status
                     End If
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
                     If MyBase.IsDirty Then
-                        Using command As OleDb.OleDbCommand = Status.CreateCommand
+                        Using command As OleDb.OleDbCommand = connection.CreateCommand
                             command.CommandType = CommandType.Text
                             command.CommandText = "UPDATE MST_TBL_Status " & _
             "SET Status=@Status " & _
@@ -334,9 +334,9 @@ Public Class Status
     Private Overloads Sub DataPortal_Delete(ByVal Criteria As Criteria)
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "DELETE FROM MST_TBL_Status " & _
   "Where Id =@id"
@@ -349,9 +349,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "DELETE FROM MST_TBL_Status " & _
       "Where Id =@id"
@@ -391,9 +391,9 @@ Public Class Status
         Protected Overrides Sub DataPortal_Execute()
             Select Case Database.getMode
                 Case DatabaseMode.sqlserver
-                    Using Status As New SqlConnection(Database.connRealEstate6)
-                        Status.Open()
-                        Using cmm As SqlCommand = Status.CreateCommand
+                    Using connection As New SqlConnection(Database.connRealEstate6)
+                        connection.Open()
+                        Using cmm As SqlCommand = connection.CreateCommand
                             cmm.CommandType = CommandType.Text
                             cmm.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
                             cmm.Parameters.AddWithValue("@Id", mId)
@@ -406,9 +406,9 @@ Public Class Status
                         End Using
                     End Using
                 Case Else
-                    Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                        Status.Open()
-                        Using cmm As OleDb.OleDbCommand = Status.CreateCommand
+                    Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                        connection.Open()
+                        Using cmm As OleDb.OleDbCommand = connection.CreateCommand
                             cmm.CommandType = CommandType.Text
                             cmm.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
                             cmm.Parameters.AddWithValue("@Id", mId)
@@ -438,9 +438,9 @@ Public Class Status
     Private Sub GetStatusID()
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT max(Id) FROM MST_TBL_Status"
                         Using dr As New SafeDataReader(command.ExecuteReader)
@@ -452,9 +452,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT max(Id) FROM MST_TBL_Status"
                         Using dr As New SafeDataReader(command.ExecuteReader)
@@ -475,9 +475,9 @@ Public Class Status
     Public Shared Function UseOnProperty(ByVal id As Integer) As Boolean
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using cmm As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using cmm As SqlCommand = connection.CreateCommand
                         cmm.CommandType = CommandType.Text
                         cmm.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
                         "WHERE IdStatus = @Id"
@@ -495,9 +495,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using cmm As OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using cmm As OleDb.OleDbCommand = connection.CreateCommand
                         cmm.CommandType = CommandType.Text
                         cmm.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
                         "WHERE IdStatus = @Id"

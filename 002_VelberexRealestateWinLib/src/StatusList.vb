@@ -122,9 +122,9 @@ Public Class StatusList
         ' differs.
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand()
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand()
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT * FROM MST_TBL_Status ORDER BY Status ASC"
 
@@ -146,9 +146,9 @@ Public Class StatusList
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As OleDb.OleDbCommand = Status.CreateCommand()
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand()
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT * FROM MST_TBL_Status ORDER BY Status ASC"
 
