@@ -393,14 +393,14 @@ Public Class Status
                 Case DatabaseMode.sqlserver
                     Using connection As New SqlConnection(Database.connRealEstate6)
                         connection.Open()
-                        Using cmm As SqlCommand = connection.CreateCommand
-                            cmm.CommandType = CommandType.Text
-                            cmm.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
-                            cmm.Parameters.AddWithValue("@Id", mId)
+                        Using command As SqlCommand = connection.CreateCommand
+                            command.CommandType = CommandType.Text
+                            command.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
+                            command.Parameters.AddWithValue("@Id", mId)
                             ' With no matching row, ExecuteScalar returns Nothing, which converts
                             ' to 0. Exists is therefore True only when the Id is found and is
                             ' greater than 0.
-                            Dim Reader As Long = Convert.ToInt32(cmm.ExecuteScalar)
+                            Dim Reader As Long = Convert.ToInt32(command.ExecuteScalar)
                             mExists = (Reader > 0)
 
                         End Using
@@ -408,11 +408,11 @@ Public Class Status
                 Case Else
                     Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
                         connection.Open()
-                        Using cmm As OleDb.OleDbCommand = connection.CreateCommand
-                            cmm.CommandType = CommandType.Text
-                            cmm.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
-                            cmm.Parameters.AddWithValue("@Id", mId)
-                            Dim Reader As Long = Convert.ToInt32(cmm.ExecuteScalar)
+                        Using command As OleDb.OleDbCommand = connection.CreateCommand
+                            command.CommandType = CommandType.Text
+                            command.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
+                            command.Parameters.AddWithValue("@Id", mId)
+                            Dim Reader As Long = Convert.ToInt32(command.ExecuteScalar)
                             mExists = (Reader > 0)
                         End Using
                     End Using
@@ -477,16 +477,16 @@ Public Class Status
             Case DatabaseMode.sqlserver
                 Using connection As New SqlConnection(Database.connRealEstate6)
                     connection.Open()
-                    Using cmm As SqlCommand = connection.CreateCommand
-                        cmm.CommandType = CommandType.Text
-                        cmm.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
+                    Using command As SqlCommand = connection.CreateCommand
+                        command.CommandType = CommandType.Text
+                        command.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
                         "WHERE IdStatus = @Id"
-                        cmm.Parameters.AddWithValue("@Id", id)
+                        command.Parameters.AddWithValue("@Id", id)
                         Dim rec As Long
                         ' The scalar is the first matching IdStatus, which equals id, or Nothing
                         ' when no property uses it, which converts to 0. The result is True only
                         ' for an id above 0 that some property uses.
-                        rec = Convert.ToInt64(cmm.ExecuteScalar())
+                        rec = Convert.ToInt64(command.ExecuteScalar())
                         If rec > 0 Then
                             Return True
                         Else
@@ -497,13 +497,13 @@ Public Class Status
             Case Else
                 Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
                     connection.Open()
-                    Using cmm As OleDb.OleDbCommand = connection.CreateCommand
-                        cmm.CommandType = CommandType.Text
-                        cmm.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
+                        command.CommandType = CommandType.Text
+                        command.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
                         "WHERE IdStatus = @Id"
-                        cmm.Parameters.AddWithValue("@Id", id)
+                        command.Parameters.AddWithValue("@Id", id)
                         Dim rec As Long
-                        rec = Convert.ToInt64(cmm.ExecuteScalar())
+                        rec = Convert.ToInt64(command.ExecuteScalar())
                         If rec > 0 Then
                             Return True
                         Else
