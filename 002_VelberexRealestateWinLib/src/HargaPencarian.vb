@@ -546,8 +546,8 @@ Imports System.Data.SqlClient
                             ' Nothing when no row matches. Convert.ToInt32(Nothing) is 0. For
                             ' example, finding Id 7 gives 7 > 0 = True, and no row gives 0 > 0
                             ' = False.
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = (count > 0)
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using
@@ -559,8 +559,8 @@ Imports System.Data.SqlClient
                             .CommandType = CommandType.Text
                             .CommandText = cmdText
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = (count > 0)
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using

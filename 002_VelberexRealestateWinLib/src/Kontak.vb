@@ -869,8 +869,8 @@ Public Class Kontak
 							' when no row matches. Convert.ToInt64(Nothing) gives 0, so no match
 							' reads as False. A contact stored with Id 0 or below also reads as
 							' False.
-							Dim cnt As Long = Convert.ToInt64(.ExecuteScalar)
-							mExists = (cnt > 0)
+							Dim result As Long = Convert.ToInt64(.ExecuteScalar)
+							mExists = (result > 0)
 
 						End With
 					End Using
@@ -887,8 +887,8 @@ Public Class Kontak
 
 							.Parameters.AddWithValue("@Id", mId)
 
-							Dim cnt As Long = Convert.ToInt64(.ExecuteScalar)
-							mExists = (cnt > 0)
+							Dim result As Long = Convert.ToInt64(.ExecuteScalar)
+							mExists = (result > 0)
 
 						End With
 					End Using
@@ -972,10 +972,10 @@ Public Class Kontak
 						' The scalar is the IdKontak of the first property row that refers to this
 						' contact, or 0 when none does. Any positive Id means the contact is still
 						' linked.
-						Dim cnt As Long = Convert.ToInt64(.ExecuteScalar)
+						Dim result As Long = Convert.ToInt64(.ExecuteScalar)
 						' Returning from inside the Using blocks still disposes the command and
 						' closes the connection.
-						Return cnt > 0
+						Return result > 0
 
 					End With
 				End Using
@@ -991,8 +991,8 @@ Public Class Kontak
 						.CommandText = sql
 						.Parameters.AddWithValue("@Id", id)
 
-						Dim cnt As Long = Convert.ToInt64(.ExecuteScalar)
-						Return cnt > 0
+						Dim result As Long = Convert.ToInt64(.ExecuteScalar)
+						Return result > 0
 
 					End With
 				End Using

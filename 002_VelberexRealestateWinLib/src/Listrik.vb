@@ -446,8 +446,8 @@ Public Class Listrik
                             ' row matches. Nothing converts to 0, so Exists is False for a
                             ' missing row and True only when the stored Id is greater than
                             ' zero.
-                            Dim obj As Long = Convert.ToInt32(.ExecuteScalar())
-                            mExists = (obj > 0)
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar())
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using
@@ -459,8 +459,8 @@ Public Class Listrik
                             .CommandType = CommandType.Text
                             .CommandText = SQL
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim obj As Long = Convert.ToInt32(.ExecuteScalar())
-                            mExists = (obj > 0)
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar())
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using
@@ -535,8 +535,8 @@ Public Class Listrik
                     ' The scalar is the first referencing IdListrik value, or Nothing when no
                     ' property uses this entry. Nothing converts to 0, so the result is True
                     ' only when a referencing row exists and its value is above zero.
-                    Dim dumObj As Long = Convert.ToInt64(cm.ExecuteScalar())
-                    Return dumObj > 0
+                    Dim result As Long = Convert.ToInt64(cm.ExecuteScalar())
+                    Return result > 0
                 End Using
             End Using
         Else
@@ -546,8 +546,8 @@ Public Class Listrik
                     cm.CommandType = CommandType.Text
                     cm.CommandText = SQL
                     cm.Parameters.AddWithValue("@Id", id)
-                    Dim dumObj As Long = Convert.ToInt64(cm.ExecuteScalar())
-                    Return dumObj > 0
+                    Dim result As Long = Convert.ToInt64(cm.ExecuteScalar())
+                    Return result > 0
                 End Using
             End Using
         End If

@@ -472,8 +472,8 @@ Public Class Sertifikat
                             ' ExecuteScalar returns the Id column of the first row, not a row
                             ' count. When no row matches it returns Nothing, which converts to
                             ' 0. Example: Id 5 present gives 5 > 0, True.
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = count > 0
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = result > 0
                         End With
                     End Using
                 End Using
@@ -486,8 +486,8 @@ Public Class Sertifikat
                             .CommandType = CommandType.Text
                             .CommandText = cmdText
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = count > 0
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = result > 0
                         End With
                     End Using
                 End Using
@@ -566,8 +566,8 @@ Public Class Sertifikat
                         .Parameters.AddWithValue("@Id", id)
                         ' The scalar is the matching IdSertifikat value. When no property uses
                         ' the id it is Nothing, which gives 0 and False.
-                        Dim count As Long = Convert.ToInt64(.ExecuteScalar)
-                        Return count > 0
+                        Dim result As Long = Convert.ToInt64(.ExecuteScalar)
+                        Return result > 0
                     End With
                 End Using
             End Using
@@ -579,8 +579,8 @@ Public Class Sertifikat
                         .CommandType = CommandType.Text
                         .CommandText = cmdText
                         .Parameters.AddWithValue("@Id", id)
-                        Dim count As Long = Convert.ToInt64(.ExecuteScalar)
-                        Return count > 0
+                        Dim result As Long = Convert.ToInt64(.ExecuteScalar)
+                        Return result > 0
                     End With
                 End Using
             End Using

@@ -400,8 +400,8 @@ Public Class Status
                             ' With no matching row, ExecuteScalar returns Nothing, which converts
                             ' to 0. Exists is therefore True only when the Id is found and is
                             ' greater than 0.
-                            Dim Reader As Long = Convert.ToInt32(command.ExecuteScalar)
-                            mExists = (Reader > 0)
+                            Dim result As Long = Convert.ToInt32(command.ExecuteScalar)
+                            mExists = (result > 0)
 
                         End Using
                     End Using
@@ -412,8 +412,8 @@ Public Class Status
                             command.CommandType = CommandType.Text
                             command.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
                             command.Parameters.AddWithValue("@Id", mId)
-                            Dim Reader As Long = Convert.ToInt32(command.ExecuteScalar)
-                            mExists = (Reader > 0)
+                            Dim result As Long = Convert.ToInt32(command.ExecuteScalar)
+                            mExists = (result > 0)
                         End Using
                     End Using
             End Select

@@ -163,8 +163,8 @@ Public Class Transaksi
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim mids As Long = Convert.toint32(.ExecuteScalar)
-                            mExists = (mids > 0)
+                            Dim result As Long = Convert.toint32(.ExecuteScalar)
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using
@@ -176,8 +176,8 @@ Public Class Transaksi
                                 .CommandType = CommandType.Text
                                 .CommandText = sql
                                 .Parameters.AddWithValue("@Id", mId)
-                                Dim mids As Long = Convert.toint32(.ExecuteScalar)
-                                mExists = (mids > 0)
+                                Dim result As Long = Convert.toint32(.ExecuteScalar)
+                                mExists = (result > 0)
                             End With
                         End Using
                     End Using

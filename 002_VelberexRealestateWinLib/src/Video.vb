@@ -550,8 +550,8 @@ Public Class Video
                             ' ExecuteScalar returns the Id of the first matching row, or Nothing
                             ' when there is none. Convert.ToInt32 turns Nothing into 0, so a
                             ' missing row gives False.
-                            Dim count As Integer = Convert.ToInt32(.ExecuteScalar())
-                            mExists = (count > 0)
+                            Dim result As Integer = Convert.ToInt32(.ExecuteScalar())
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using
@@ -564,8 +564,8 @@ Public Class Video
                             .CommandText = sql
 
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim count As Integer = Convert.ToInt32(.ExecuteScalar())
-                            mExists = (count > 0)
+                            Dim result As Integer = Convert.ToInt32(.ExecuteScalar())
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using
