@@ -63,8 +63,8 @@ Public Class DaerahList
     ''' A match follows DaerahInfo.Equals.
     ''' </summary>
     Public Function Contains(ByVal Item As DaerahInfo) As Boolean
-        For Each cnt As DaerahInfo In Me
-            If cnt.Equals(Item) Then
+        For Each info As DaerahInfo In Me
+            If info.Equals(Item) Then
                 Return True
             End If
         Next

@@ -155,8 +155,8 @@ Public Class HadapList
                             ' load.
                             IsReadOnly = False
                             While dr.Read
-                                Dim list As New HadapInfo(dr)
-                                Me.Add(list)
+                                Dim info As New HadapInfo(dr)
+                                Me.Add(info)
                             End While
                             IsReadOnly = True
                         End Using
@@ -176,8 +176,8 @@ Public Class HadapList
                         Using dr As SafeDataReader = New SafeDataReader(.ExecuteReader)
                             IsReadOnly = False
                             While dr.Read
-                                Dim list As New HadapInfo(dr)
-                                Me.Add(list)
+                                Dim info As New HadapInfo(dr)
+                                Me.Add(info)
                             End While
                             IsReadOnly = True
                         End Using

@@ -32,39 +32,39 @@ Public Class HargaPencarianList
     ''' </summary>
     Default Public Overloads ReadOnly Property Item(ByVal Id As Integer) As HargaPencarianInfo
         Get
-            For Each HargaPencarian As HargaPencarianInfo In Me
-                If HargaPencarian.Id.Equals(Id) Then Return HargaPencarian
+            For Each info As HargaPencarianInfo In Me
+                If info.Id.Equals(Id) Then Return info
             Next
             Return Nothing
         End Get
     End Property
 
     Public Function GetItem(ByVal Id As Integer) As HargaPencarianInfo
-        For Each HargaPencarian As HargaPencarianInfo In Me
-            If HargaPencarian.Id.Equals(Id) Then Return HargaPencarian
+        For Each info As HargaPencarianInfo In Me
+            If info.Id.Equals(Id) Then Return info
         Next
         Return Nothing
     End Function
 
     Public Function Contains(ByVal keterangan As String) As Boolean
-        For Each HargaPencarian As HargaPencarianInfo In Me
+        For Each info As HargaPencarianInfo In Me
             ' String.Equals is an exact, case-sensitive comparison. "Murah" does not match
             ' "murah".
-            If HargaPencarian.Keterangan.Equals(keterangan) Then Return True
+            If info.Keterangan.Equals(keterangan) Then Return True
         Next
         Return False
     End Function
 
     Public Function Contains(ByVal Id As Integer) As Boolean
-        For Each HargaPencarian As HargaPencarianInfo In Me
-            If HargaPencarian.Id.Equals(Id) Then Return True
+        For Each info As HargaPencarianInfo In Me
+            If info.Id.Equals(Id) Then Return True
         Next
         Return False
     End Function
 
     Public Function Contains(ByVal Item As HargaPencarianInfo) As Boolean
-        For Each HargaPencarian As HargaPencarianInfo In Me
-            If HargaPencarian.Equals(Item) Then Return True
+        For Each info As HargaPencarianInfo In Me
+            If info.Equals(Item) Then Return True
         Next
         Return False
     End Function

@@ -49,9 +49,9 @@ Public Class StatusList
 
     Public Overloads Function Contains(ByVal Status As String) As Boolean
 
-        For Each customer As StatusInfo In Me
+        For Each info As StatusInfo In Me
             ' Both sides are lowercased before comparing, so "Sold" matches "SOLD".
-            If LCase(customer.Status).Equals(LCase(Status)) Then
+            If LCase(info.Status).Equals(LCase(Status)) Then
                 Return True
             End If
         Next
@@ -61,8 +61,8 @@ Public Class StatusList
 
     Public Overloads Function Contains(ByVal Id As Integer) As Boolean
 
-        For Each customer As StatusInfo In Me
-            If customer.Id.Equals(Id) Then
+        For Each info As StatusInfo In Me
+            If info.Id.Equals(Id) Then
                 Return True
             End If
         Next
@@ -72,8 +72,8 @@ Public Class StatusList
 
     Public Overloads Function Contains(ByVal Item As StatusInfo) As Boolean
 
-        For Each StatusInf As StatusInfo In Me
-            If StatusInf.Equals(Item) Then
+        For Each info As StatusInfo In Me
+            If info.Equals(Item) Then
                 Return True
             End If
         Next

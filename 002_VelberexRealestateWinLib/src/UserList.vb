@@ -17,9 +17,9 @@ Public Class UserList
 	''' </summary>
 	Public Overloads Default ReadOnly Property Item(ByVal Id as Long) As UserInfo
 		Get
-			For Each reader as UserInfo In Me
-				If reader.Id.Equals(Id) Then
-					Return reader
+			For Each Info as UserInfo In Me
+				If Info.Id.Equals(Id) Then
+					Return Info
 				End If
 			Next
 			
@@ -28,9 +28,9 @@ Public Class UserList
 	End Property
 
 	Public Function GetItem(ByVal Id As Long) As UserInfo
-		For Each reader As UserInfo In Me
-			If reader.Id.Equals(Id) Then
-				Return reader
+		For Each Info As UserInfo In Me
+			If Info.Id.Equals(Id) Then
+				Return Info
 			End If
 		Next
 
