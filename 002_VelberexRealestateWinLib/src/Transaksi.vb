@@ -139,8 +139,8 @@ Public Class Transaksi
     End Function
 
     <Serializable()> _
-    Private class ExistsCommand
-        Inherits commandBase
+    Private Class ExistsCommand
+        Inherits CommandBase
         Dim mId As Int64 = -1
         Dim mExists As Boolean = False
         Public ReadOnly Property Exists() As Boolean
@@ -148,7 +148,7 @@ Public Class Transaksi
                 Return mExists
             End Get
         End Property
-        Public sub New(ByVal Id As Int64)
+        Public Sub New(ByVal Id As Int64)
             mId = Id
         End Sub
             Protected Overrides Sub DataPortal_Execute()
@@ -163,20 +163,20 @@ Public Class Transaksi
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim result As Long = Convert.toint32(.ExecuteScalar)
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
                             mExists = (result > 0)
                         End With
                     End Using
                 End Using
-                else
+                Else
                     Using cnn As New SqlConnection(Database.connRealEstate6)
                         cnn.Open()
-                        Using cmd As SQLCommand = cnn.CreateCommand
+                        Using cmd As SqlCommand = cnn.CreateCommand
                             With cmd
                                 .CommandType = CommandType.Text
                                 .CommandText = sql
                                 .Parameters.AddWithValue("@Id", mId)
-                                Dim result As Long = Convert.toint32(.ExecuteScalar)
+                                Dim result As Long = Convert.ToInt32(.ExecuteScalar)
                                 mExists = (result > 0)
                             End With
                         End Using
@@ -273,7 +273,7 @@ Public Class Transaksi
             End Using
         End Using
 
-        else
+        Else
             Using cnn As New SqlConnection(Database.connRealEstate6())
                 cnn.Open()
                 Using cmd As SqlCommand = cnn.CreateCommand()
@@ -323,7 +323,7 @@ If Not Database.getMode = DatabaseMode.sqlserver Then
 
             End Using
         End Using
-else
+Else
         Using cnn As New SqlConnection(Database.connRealEstate6)
             cnn.Open()
             Using cmd As SqlCommand = cnn.CreateCommand
@@ -361,11 +361,11 @@ If Not Database.getMode = DatabaseMode.sqlserver Then
                 End Using
             End If
             End Using
-        else
+        Else
             Using cnn As New SqlConnection(Database.connRealEstate6)
                 cnn.Open()
                 If Me.IsDirty Then
-                    Using cmd As SQLCommand = cnn.CreateCommand
+                    Using cmd As SqlCommand = cnn.CreateCommand
                         With cmd
                             .CommandType = CommandType.Text
                             .CommandText = sql
@@ -405,10 +405,10 @@ If Not Database.getMode = DatabaseMode.sqlserver Then
                 End With
             End Using
         End Using
-        else
-            Using cnn As New sqlConnection(Database.connRealEstate6)
+        Else
+            Using cnn As New SqlConnection(Database.connRealEstate6)
                 cnn.Open()
-                Using cmd As SQLCommand = cnn.CreateCommand
+                Using cmd As SqlCommand = cnn.CreateCommand
                     With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
@@ -447,7 +447,7 @@ If Not Database.getMode = DatabaseMode.sqlserver Then
                 End With
             End Using
         End Using
-else
+Else
         Using cnn As New SqlConnection(Database.connRealEstate6())
             cnn.Open()
             Using cmd As SqlCommand = cnn.CreateCommand()
@@ -479,7 +479,7 @@ End If
             With cmd
                 .CommandType = CommandType.Text
                 .CommandText = Sql
-                .Parameters.AddWithValue("@Id", Id)
+                .Parameters.AddWithValue("@Id", id)
                 ' No matching property makes ExecuteScalar return Nothing, which converts to 0 and
                 ' gives False.
                 Dim ret As Long = Convert.ToInt64(.ExecuteScalar)
@@ -487,14 +487,14 @@ End If
             End With
         End Using
     End Using
-        else
-            Using cnn As New sqlConnection(Database.connRealEstate6())
+        Else
+            Using cnn As New SqlConnection(Database.connRealEstate6())
                 cnn.Open()
-                Using cmd As SQLCommand = cnn.CreateCommand
+                Using cmd As SqlCommand = cnn.CreateCommand
                     With cmd
                         .CommandType = CommandType.Text
                         .CommandText = Sql
-                        .Parameters.AddWithValue("@Id", Id)
+                        .Parameters.AddWithValue("@Id", id)
                         Dim ret As Long = Convert.ToInt64(.ExecuteScalar)
                         Return (ret > 0)
                     End With

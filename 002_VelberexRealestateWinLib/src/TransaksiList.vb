@@ -164,10 +164,10 @@ If Not Database.getMode = DatabaseMode.sqlserver Then
                 End With
             End Using
         End Using
-        else
-            Using cnn As New sqlConnection(Database.connRealEstate6())
+        Else
+            Using cnn As New SqlConnection(Database.connRealEstate6())
                 cnn.Open()
-                Using cmd As SQLCommand = cnn.CreateCommand()
+                Using cmd As SqlCommand = cnn.CreateCommand()
                     With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
