@@ -466,7 +466,7 @@ Imports System.Data.SqlClient
     <Serializable()> Public Class CriteriaInfo
         Private mKeterangan As String = String.Empty
         Private mHargaMin As Long = -1
-        Private mHargamax As Long = -1
+        Private mHargaMax As Long = -1
 
         Public Property Keterangan() As String
             Get
@@ -488,10 +488,10 @@ Imports System.Data.SqlClient
 
         Public Property HargaMax() As Long
             Get
-                Return mHargamax
+                Return mHargaMax
             End Get
             Set(ByVal Value As Long)
-                mHargamax = Value
+                mHargaMax = Value
             End Set
         End Property
 

@@ -159,7 +159,7 @@ Public Class UserList
 	Private Sub DataPortal_Fetch(ByVal Criteria As Criteria)
 		' List-changed events are switched off while rows are added, so bound controls get no
 		' event for each row. They are switched back on at the end.
-		Raiselistchangedevents = False
+		RaiseListChangedEvents = False
 		
 		' The join sits in the WHERE clause, so a user whose idkelompokuser has no matching row in
 		' MST_TBL_Kelompok_User is left out of the list.
@@ -220,7 +220,7 @@ Public Class UserList
             End Using
         End If
 
-        Raiselistchangedevents = True
+        RaiseListChangedEvents = True
     End Sub
 
 #End Region

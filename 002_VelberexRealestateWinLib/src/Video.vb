@@ -55,7 +55,7 @@ Public Class Video
 		<System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)> _
 		Get
 			CanReadProperty(True)
-			Return mpath
+			Return mPath
 		End Get
 		<System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)> _
 		Set(ByVal Value As String)

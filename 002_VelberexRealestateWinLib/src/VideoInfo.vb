@@ -23,7 +23,7 @@ Public Class VideoInfo
 			Return mId
 		End Get
 		Friend Set(value as Integer )
-			 mID = value
+			 mId = value
 		End Set
 	End Property
 
@@ -71,14 +71,14 @@ Public Class VideoInfo
 	''' </summary>
 	''' <returns></returns>
 	Protected Overrides Function GetIdValue() As Object
-		Return mID
+		Return mId
 	End Function
 
 	''' <summary>
 	''' Returns the Id, so a list bound without a display member shows the number.
 	''' </summary>
 	Public Overrides Function ToString() As String
-		Return mID.ToString()
+		Return mId.ToString()
 	End Function
 #End Region
 
@@ -94,7 +94,7 @@ Public Class VideoInfo
 	''' </summary>
 	Friend Sub New(ByVal dr As SafeDataReader)
     	With dr
-			mID = .Item("Id")
+			mId = .Item("Id")
             mNama = .GetString("Nama")
             mPath = .GetString("Path")
             mIdProperti = .Item("IdProperti")
