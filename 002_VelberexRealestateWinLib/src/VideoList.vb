@@ -6,8 +6,8 @@ Imports Csla.Data
 Imports System.Data.SqlClient
 
 <Serializable()> _
-Public Class videoList
-    Inherits Csla.ReadOnlyListBase(Of videoList, VideoInfo)
+Public Class VideoList
+    Inherits Csla.ReadOnlyListBase(Of VideoList, VideoInfo)
 
 #Region " Business Methods "
 
@@ -111,21 +111,21 @@ Public Class videoList
     ''' <summary>
     ''' This makes no database call and gives an empty list.
     ''' </summary>
-    Public Shared Function EmptyList() As videoList
+    Public Shared Function EmptyList() As VideoList
 
-        Return New videoList
-
-    End Function
-
-    Public Shared Function GetVideoList() As videoList
-
-        Return DataPortal.Fetch(Of videoList)(New Criteria)
+        Return New VideoList
 
     End Function
 
-    Public Shared Function GetVideoList(ByVal CriteriaInfo As CriteriaInfo) As videoList
+    Public Shared Function GetVideoList() As VideoList
 
-        Return DataPortal.Fetch(Of videoList)(New Criteria(CriteriaInfo))
+        Return DataPortal.Fetch(Of VideoList)(New Criteria)
+
+    End Function
+
+    Public Shared Function GetVideoList(ByVal CriteriaInfo As CriteriaInfo) As VideoList
+
+        Return DataPortal.Fetch(Of VideoList)(New Criteria(CriteriaInfo))
 
     End Function
 

@@ -3,7 +3,7 @@ Imports System.IO
 Imports Velberex.Realestate.Win.Lib
 
 Public Class video
-    Private objVideoList As videoList
+    Private objVideoList As VideoList
     Private objVideo As Velberex.Realestate.Win.Lib.Video
     Private objCancel As New ComponentModel.CancelEventArgs
     Private objUser As [Lib].User = [Lib].User.NewUser
@@ -78,11 +78,11 @@ Public Class video
 
     Private Sub TampilkanVideo()
         Try
-            Dim objcriteria As videoList.CriteriaInfo = videoList.CriteriaInfo.NewCriteriaInfo
+            Dim objcriteria As VideoList.CriteriaInfo = VideoList.CriteriaInfo.NewCriteriaInfo
 
             objcriteria.IdProperti = CStr(mID)
 
-            objVideoList = videoList.GetVideoList(objcriteria)
+            objVideoList = VideoList.GetVideoList(objcriteria)
             ' The old position may lie past the end of the new list.
             bsVideo.Position = 0
             bsVideo.DataSource = objVideoList

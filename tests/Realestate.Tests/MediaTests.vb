@@ -85,7 +85,7 @@ Public Class MediaTests
             Function(id) Video.GetVideo(id), Sub(id) Video.DeleteVideo(id))
         Assert.Equal(Application.StartupPath & "/video/" & item.Path, Ui.Control(screen, "wmpVideo").URL)
         ' The other video is among all videos, is fetched by its values, and moves to another listing.
-        Assert.Contains(videoList.GetVideoList(), Function(v As VideoInfo) v.Id = another.Id)
+        Assert.Contains(VideoList.GetVideoList(), Function(v As VideoInfo) v.Id = another.Id)
         Dim c = Video.CriteriaInfo.NewCriteriaInfo
         c.Nama = another.Nama : c.Path = another.Path : c.IdProperti = another.IdProperti
         Dim moved = Video.GetVideo(c)
