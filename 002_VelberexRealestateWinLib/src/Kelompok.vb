@@ -4,7 +4,6 @@ Imports Csla.Data
 Imports Csla.Validation
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports Velberex.Realestate.Win.Lib.Entity
 
 
 ''' <summary>

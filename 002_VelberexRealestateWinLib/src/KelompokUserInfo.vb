@@ -3,7 +3,6 @@ Imports Csla
 Imports Csla.Data
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports Velberex.Realestate.Win.Lib.Entity
 
 
 ''' <summary>

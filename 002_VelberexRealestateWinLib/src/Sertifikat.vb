@@ -1,4 +1,3 @@
-Imports Velberex.Realestate.Win.Lib.ValidationRules
 Imports Csla
 Imports Csla.Data
 Imports System.Data
