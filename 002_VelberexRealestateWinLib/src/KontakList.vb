@@ -19,7 +19,7 @@ Public Class KontakList
     ''' </summary>
     Public Default ReadOnly Property Item(ByVal Index As Integer) As KontakInfo
         Get
-            Return MyBase.Items(Convert.ToInt32(Index))
+            Return MyBase.Items(Index)
         End Get
     End Property
 
