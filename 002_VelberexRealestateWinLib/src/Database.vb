@@ -49,7 +49,6 @@ Public Class Database
     ''' </summary>
     Public Sub CheckDatabase()
         Try
-            Dim DB As New Database
             Dim cmd As String
             Dim part As String = String.Empty
             Dim ITEM As String = String.Empty
