@@ -51,7 +51,7 @@ Public Class Database
         Try
             Dim cmd As String
             Dim part As String = String.Empty
-            Dim ITEM As String = String.Empty
+            Dim item As String = String.Empty
             Dim mode As String = String.Empty
             Dim data As String = String.Empty
             Dim delimiter As String = " "
@@ -59,15 +59,15 @@ Public Class Database
             cmd = Command()
             Dim DelimStr As String() = cmd.Split(delimiter.ToCharArray)
             For Each part In DelimStr
-                ITEM = part.ToLower
-                If ITEM.Contains("mode") Then
+                item = part.ToLower
+                If item.Contains("mode") Then
                     ' Drops the first five characters, so "mode=2" yields "2". A token shorter
                     ' than five characters throws here, and the catch exits the application.
-                    mode = ITEM.Substring(5, ITEM.Length - 5)
+                    mode = item.Substring(5, item.Length - 5)
                 End If
 
-                If ITEM.Contains("data") Then
-                    data = ITEM.Substring(5, ITEM.Length - 5)
+                If item.Contains("data") Then
+                    data = item.Substring(5, item.Length - 5)
                 End If
             Next
 
