@@ -550,10 +550,10 @@ Public Class User
                     End Using
                 End Using
             Else
-                Using olconn As OleDbConnection = New OleDbConnection(Database.connRealEstate6)
-                    olconn.Open()
-                    Using olcomm As OleDbCommand = olconn.CreateCommand
-                        With olcomm
+                Using oleconn As OleDbConnection = New OleDbConnection(Database.connRealEstate6)
+                    oleconn.Open()
+                    Using olecomm As OleDbCommand = oleconn.CreateCommand
+                        With olecomm
                             .CommandType = CommandType.Text
                             If mPengguna <> String.Empty And mKatakunci <> String.Empty Then
                                 .CommandText = sqlstr1
