@@ -244,10 +244,10 @@ Imports Csla.Data
         ' Both providers run the same SQL with the same parameter order and field mapping. Keep
         ' the two branches in step.
         If Database.getMode = DatabaseMode.sqlserver Then
-            Using sqlconnection As New SqlConnection(Database.connRealEstate6)
-                sqlconnection.Open()
-                Using sqlcommand As SqlCommand = sqlconnection.CreateCommand
-                    With sqlcommand
+            Using cn As New SqlConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As SqlCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
 
@@ -276,10 +276,10 @@ Imports Csla.Data
         Else
             ' OLE DB binds parameters by position, not by name, so the add order must follow the
             ' order of the markers in the SQL.
-            Using oledbconnection As New OleDbConnection(Database.connRealEstate6)
-                oledbconnection.Open()
-                Using oledbcommand As OleDbCommand = oledbconnection.CreateCommand
-                    With oledbcommand
+            Using cn As New OleDbConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As OleDbCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
 
@@ -320,10 +320,10 @@ Imports Csla.Data
         ' connection and returns before the insert connection opens.
         Me.GetDenahID()
         If Database.getMode = DatabaseMode.sqlserver Then
-            Using sqlconnection As New SqlConnection(Database.connRealEstate6)
-                sqlconnection.Open()
-                Using sqlcommand As SqlCommand = sqlconnection.CreateCommand
-                    With sqlcommand
+            Using cn As New SqlConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As SqlCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
 
@@ -339,10 +339,10 @@ Imports Csla.Data
                 End Using
             End Using
         Else
-            Using oledbconnection As New OleDbConnection(Database.connRealEstate6)
-                oledbconnection.Open()
-                Using oledbcommand As OleDbCommand = oledbconnection.CreateCommand
-                    With oledbcommand
+            Using cn As New OleDbConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As OleDbCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
 
@@ -366,13 +366,13 @@ Imports Csla.Data
            "Update MST_TBL_Denah SET Nama=@Nama,Path=@Path,IdProperti=@IdProperti WHERE Id=@id"
 
         If Database.getMode = DatabaseMode.sqlserver Then
-            Using sqlconnection As New SqlConnection(Database.connRealEstate6)
-                sqlconnection.Open()
+            Using cn As New SqlConnection(Database.connRealEstate6)
+                cn.Open()
                 ' When nothing changed, no statement is sent, although the connection is still
                 ' opened and closed.
                 If MyBase.IsDirty Then
-                    Using sqlcommand As SqlCommand = sqlconnection.CreateCommand
-                        With sqlcommand
+                    Using cm As SqlCommand = cn.CreateCommand
+                        With cm
                             .CommandType = System.Data.CommandType.Text
                             .CommandText = sql
 
@@ -387,11 +387,11 @@ Imports Csla.Data
                 End If
             End Using
         Else
-            Using oledbconnection As New OleDbConnection(Database.connRealEstate6)
-                oledbconnection.Open()
+            Using cn As New OleDbConnection(Database.connRealEstate6)
+                cn.Open()
                 If MyBase.IsDirty Then
-                    Using oledbcommand As OleDbCommand = oledbconnection.CreateCommand
-                        With oledbcommand
+                    Using cm As OleDbCommand = cn.CreateCommand
+                        With cm
                             .CommandType = System.Data.CommandType.Text
                             .CommandText = sql
 
@@ -426,10 +426,10 @@ Imports Csla.Data
             "DELETE FROM MST_TBL_Denah WHERE id=@Id"
 
         If Database.getMode = DatabaseMode.sqlserver Then
-            Using sqlconnection As New SqlConnection(Database.connRealEstate6)
-                sqlconnection.Open()
-                Using sqlcommand As SqlCommand = sqlconnection.CreateCommand
-                    With sqlcommand
+            Using cn As New SqlConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As SqlCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
                         If Criteria.CriteriaInfo Is Nothing Then
@@ -444,10 +444,10 @@ Imports Csla.Data
                 End Using
             End Using
         Else
-            Using oledbconnection As New OleDbConnection(Database.connRealEstate6)
-                oledbconnection.Open()
-                Using oledbcommand As OleDbCommand = oledbconnection.CreateCommand
-                    With oledbcommand
+            Using cn As New OleDbConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As OleDbCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
                         If Criteria.CriteriaInfo Is Nothing Then
@@ -594,10 +594,10 @@ Imports Csla.Data
         Dim sql As String = "SELECT max(Id) FROM MST_TBL_Denah"
 
         If Database.getMode = DatabaseMode.sqlserver Then
-            Using sqlconnection As New SqlConnection(Database.connRealEstate6)
-                sqlconnection.Open()
-                Using sqlcommand As SqlCommand = sqlconnection.CreateCommand
-                    With sqlcommand
+            Using cn As New SqlConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As SqlCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
 
@@ -611,10 +611,10 @@ Imports Csla.Data
                 End Using
             End Using
         Else
-            Using oledbconnection As New OleDbConnection(Database.connRealEstate6)
-                oledbconnection.Open()
-                Using oledbcommand As OleDbCommand = oledbconnection.CreateCommand
-                    With oledbcommand
+            Using cn As New OleDbConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As OleDbCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
 

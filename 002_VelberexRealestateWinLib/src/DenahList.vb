@@ -132,10 +132,10 @@ Imports Csla.Data
         Dim sql As String = "SELECT * FROM MST_TBL_Denah Where IdProperti=@idProperti ORDER BY Nama ASC"
         If Criteria.CriteriaInfo Is Nothing Then sql = "SELECT * FROM MST_TBL_Denah ORDER BY Nama ASC"
         If Database.getMode = DatabaseMode.sqlserver Then
-            Using sqlconnection As New SqlConnection(Database.connRealEstate6)
-                sqlconnection.Open()
-                Using sqlcommand As SqlCommand = sqlconnection.CreateCommand
-                    With sqlcommand
+            Using cn As New SqlConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As SqlCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
                         If Not (Criteria.CriteriaInfo Is Nothing) Then
@@ -158,10 +158,10 @@ Imports Csla.Data
                 End Using
             End Using
         Else
-            Using oledbconnection As New OleDbConnection(Database.connRealEstate6)
-                oledbconnection.Open()
-                Using oledbcommand As OleDbCommand = oledbconnection.CreateCommand
-                    With oledbcommand
+            Using cn As New OleDbConnection(Database.connRealEstate6)
+                cn.Open()
+                Using cm As OleDbCommand = cn.CreateCommand
+                    With cm
                         .CommandType = System.Data.CommandType.Text
                         .CommandText = sql
                         If Not (Criteria.CriteriaInfo Is Nothing) Then
