@@ -656,7 +656,7 @@ Public Class Kontak
     <Transactional(TransactionalTypes.Manual)> _
     Protected Overrides Sub DataPortal_Update()
 
-		Const Sql As String = _
+		Const sql As String = _
     		"UPDATE MST_TBL_Kontak " & _
     		"SET Nama=@Nama,Alamat=@Alamat,Kota=@Kota,KodePos=@KodePos,Telepon=@Telepon,Handphone=@Handphone,Email=@Email,Deskripsi=@Deskripsi,IdKelompok=@IdKelompok " & _
     		"Where Id=@Id"
@@ -770,7 +770,7 @@ Public Class Kontak
 		 
         ' The same statement serves DeleteSelf and the shared DeleteKontak. Both pass only an Id
         ' through Criteria.
-        Const Sql As String = "DELETE FROM MST_TBL_Kontak WHERE Id=@Id"
+        Const sql As String = "DELETE FROM MST_TBL_Kontak WHERE Id=@Id"
 		
 		If Database.getMode = DatabaseMode.sqlserver Then
 			Using cn As New SqlConnection(Database.connRealEstate6)
@@ -852,7 +852,7 @@ Public Class Kontak
 
         Protected Overloads Overrides Sub DataPortal_Execute()
 				 
-			Const Sql As String = "SELECT Id FROM MST_TBL_Kontak" & _
+			Const sql As String = "SELECT Id FROM MST_TBL_Kontak" & _
 	" WHERE Id = @Id"
 			If Database.getMode = DatabaseMode.sqlserver Then
 
@@ -861,7 +861,7 @@ Public Class Kontak
 					Using cm As SqlCommand = cn.CreateCommand
 						With cm
 							.CommandType = CommandType.Text
-							.CommandText = Sql
+							.CommandText = sql
 
 							.Parameters.AddWithValue("@Id", mId)
 
@@ -883,7 +883,7 @@ Public Class Kontak
 					Using cm As OleDbCommand = cn.CreateCommand
 						With cm
 							.CommandType = CommandType.Text
-							.CommandText = Sql
+							.CommandText = sql
 
 							.Parameters.AddWithValue("@Id", mId)
 
@@ -957,7 +957,7 @@ Public Class Kontak
     ''' </summary>
     Public Shared Function UseOnProperty(ByVal id As Integer) As Boolean
 
-		Const Sql As String = "SELECT IdKontak FROM MST_TBL_Properti WHERE IdKontak = @Id"
+		Const sql As String = "SELECT IdKontak FROM MST_TBL_Properti WHERE IdKontak = @Id"
 		If Database.getMode = DatabaseMode.sqlserver Then
 
 			Using cn As New SqlConnection(Database.connRealEstate6)

@@ -47,7 +47,7 @@ Public Class Tipe
             ' Only a real change marks the object dirty, so assigning the same text leaves Update
             ' with nothing to send.
             If Not mTipe.Equals(value) Then
-                mTipe = Value
+                mTipe = value
                 PropertyHasChanged()
             End If
 
