@@ -307,8 +307,3 @@ Public Class VideoList
 #End Region
 
 End Class
-
-Public Enum DatabaseMode As Integer
-    access = 1
-    sqlserver = 2
-End Enum
