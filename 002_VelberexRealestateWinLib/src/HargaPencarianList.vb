@@ -120,10 +120,10 @@ Public Class HargaPencarianList
                             ' ReadOnlyListBase rejects Add while IsReadOnly is True, so it is
                             ' lowered only for the load loop and raised again afterwards.
                             IsReadOnly = False
-                            Dim HargaPencarianInfo As HargaPencarianInfo
+                            Dim info As HargaPencarianInfo
                             While dr.Read
-                                HargaPencarianInfo = New HargaPencarianInfo(dr)
-                                Me.Add(HargaPencarianInfo)
+                                info = New HargaPencarianInfo(dr)
+                                Me.Add(info)
                             End While
                             IsReadOnly = True
                         End Using
@@ -148,10 +148,10 @@ Public Class HargaPencarianList
 
                         Using dr As New SafeDataReader(.ExecuteReader)
                             IsReadOnly = False
-                            Dim HargaPencarianInfo As HargaPencarianInfo
+                            Dim info As HargaPencarianInfo
                             While dr.Read
-                                HargaPencarianInfo = New HargaPencarianInfo(dr)
-                                Me.Add(HargaPencarianInfo)
+                                info = New HargaPencarianInfo(dr)
+                                Me.Add(info)
                             End While
                             IsReadOnly = True
                         End Using

@@ -680,9 +680,9 @@ Public Class ListrikList
     ''' </summary>
     Default Public Overloads ReadOnly Property Item(ByVal Id As Integer) As ListrikInfo
         Get
-            For Each ListrikInfo As ListrikInfo In Me
-                If ListrikInfo.Id.Equals(CLng(Id)) Then
-                    Return ListrikInfo
+            For Each info As ListrikInfo In Me
+                If info.Id.Equals(CLng(Id)) Then
+                    Return info
                 End If
             Next
             Return Nothing
@@ -690,9 +690,9 @@ Public Class ListrikList
     End Property
 
     Public Overloads Function GetItem(ByVal Id As Integer) As ListrikInfo
-        For Each ListrikInfo As ListrikInfo In Me
-            If ListrikInfo.Id.Equals(CLng(Id)) Then
-                Return ListrikInfo
+        For Each info As ListrikInfo In Me
+            If info.Id.Equals(CLng(Id)) Then
+                Return info
             End If
         Next
         Return Nothing
@@ -700,10 +700,10 @@ Public Class ListrikList
 
 
     Public Overloads Function Contains(ByVal Listrik As String) As Boolean
-        For Each ListrikInfo As ListrikInfo In Me
+        For Each info As ListrikInfo In Me
             ' Both sides are lowercased, so the match ignores case. For example, "PLN" and
             ' "pln" are treated as the same entry.
-            If LCase(ListrikInfo.Listrik).Equals(LCase(Listrik)) Then
+            If LCase(info.Listrik).Equals(LCase(Listrik)) Then
                 Return True
             End If
         Next
@@ -711,8 +711,8 @@ Public Class ListrikList
     End Function
 
     Public Overloads Function Contains(ByVal Id As Integer) As Boolean
-        For Each ListrikInfo As ListrikInfo In Me
-            If ListrikInfo.Id.Equals(CLng(Id)) Then
+        For Each info As ListrikInfo In Me
+            If info.Id.Equals(CLng(Id)) Then
                 Return True
             End If
         Next
@@ -724,8 +724,8 @@ Public Class ListrikList
     ''' Id, even if it is a different instance.
     ''' </summary>
     Public Overloads Function Contains(ByVal Item As ListrikInfo) As Boolean
-        For Each ListrikInfo As ListrikInfo In Me
-            If ListrikInfo.Equals(Item) Then
+        For Each info As ListrikInfo In Me
+            If info.Equals(Item) Then
                 Return True
             End If
         Next
@@ -818,8 +818,8 @@ Public Class ListrikList
                             ' reader closes.
                             IsReadOnly = False
                             Do While dr.Read()
-                                Dim ListrikInfo As New ListrikInfo(dr)
-                                Me.Add(ListrikInfo)
+                                Dim info As New ListrikInfo(dr)
+                                Me.Add(info)
                             Loop
                             IsReadOnly = True
                         End Using
@@ -840,8 +840,8 @@ Public Class ListrikList
                         Using dr As New SafeDataReader(.ExecuteReader)
                             IsReadOnly = False
                             Do While dr.Read()
-                                Dim ListrikInfo As New ListrikInfo(dr)
-                                Me.Add(ListrikInfo)
+                                Dim info As New ListrikInfo(dr)
+                                Me.Add(info)
                             Loop
                             IsReadOnly = True
                         End Using

@@ -719,9 +719,9 @@ Public Class SertifikatList
     ''' </summary>
     Default Public ReadOnly Property Item(ByVal Id As Integer) As SertifikatInfo
         Get
-            For Each SertifikatInfo As SertifikatInfo In Me
-                If SertifikatInfo.Id.Equals(Id) Then
-                    Return SertifikatInfo
+            For Each info As SertifikatInfo In Me
+                If info.Id.Equals(Id) Then
+                    Return info
                 End If
             Next
             Return Nothing
@@ -730,9 +730,9 @@ Public Class SertifikatList
 
     Public Function GetItem(ByVal Id As Integer) As SertifikatInfo
 
-        For Each SertifikatInfo As SertifikatInfo In Me
-            If SertifikatInfo.Id.Equals(Id) Then
-                Return SertifikatInfo
+        For Each info As SertifikatInfo In Me
+            If info.Id.Equals(Id) Then
+                Return info
             End If
         Next
 
@@ -745,8 +745,8 @@ Public Class SertifikatList
     ''' </summary>
     Public Function Contains(ByVal Sertifikat As String) As Boolean
         Dim res As Boolean
-        For Each SertifikatInfo As SertifikatInfo In Me
-            If LCase(SertifikatInfo.Sertifikat).Equals(LCase(Sertifikat)) Then
+        For Each info As SertifikatInfo In Me
+            If LCase(info.Sertifikat).Equals(LCase(Sertifikat)) Then
                 res = True
                 Exit For
             End If
@@ -758,8 +758,8 @@ Public Class SertifikatList
 
     Public Function Contains(ByVal Id As Integer) As Boolean
         Dim res As Boolean
-        For Each SertifikatInfo As SertifikatInfo In Me
-            If SertifikatInfo.Id.Equals(Id) Then
+        For Each info As SertifikatInfo In Me
+            If info.Id.Equals(Id) Then
 
                 res = True
                 Exit For
