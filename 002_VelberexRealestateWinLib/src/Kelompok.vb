@@ -340,9 +340,9 @@ Public Class Kelompok
     ''' for a stored Id above zero.
     ''' </summary>
     Public Shared Function Exists(ByVal Id As Long) As Boolean
-        Dim c As ExistsCommand
-        c = DataPortal.Execute(Of ExistsCommand)(New ExistsCommand(Id))
-        Return c.Exists
+        Dim result As ExistsCommand
+        result = DataPortal.Execute(Of ExistsCommand)(New ExistsCommand(Id))
+        Return result.Exists
     End Function
 
 

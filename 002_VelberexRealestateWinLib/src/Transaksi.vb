@@ -134,8 +134,8 @@ Public Class Transaksi
     ''' Goes through the data portal, so the query runs wherever the portal executes commands.
     ''' </summary>
     Public Shared Function Exists(ByVal Id As Int64) As Boolean
-        Dim ExistsCommand As ExistsCommand = DataPortal.Execute(Of ExistsCommand)(New ExistsCommand(Id))
-        Return ExistsCommand.Exists
+        Dim result As ExistsCommand = DataPortal.Execute(Of ExistsCommand)(New ExistsCommand(Id))
+        Return result.Exists
     End Function
 
     <Serializable()> _
