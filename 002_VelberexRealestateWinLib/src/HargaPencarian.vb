@@ -466,7 +466,7 @@ Imports System.Data.SqlClient
     <Serializable()> Public Class CriteriaInfo
         Private mKeterangan As String = String.Empty
         Private mHargaMin As Long = -1
-        Private mHargamax As Long = -1
+        Private mHargaMax As Long = -1
 
         Public Property Keterangan() As String
             Get
@@ -488,10 +488,10 @@ Imports System.Data.SqlClient
 
         Public Property HargaMax() As Long
             Get
-                Return mHargamax
+                Return mHargaMax
             End Get
             Set(ByVal Value As Long)
-                mHargamax = Value
+                mHargaMax = Value
             End Set
         End Property
 
@@ -546,8 +546,8 @@ Imports System.Data.SqlClient
                             ' Nothing when no row matches. Convert.ToInt32(Nothing) is 0. For
                             ' example, finding Id 7 gives 7 > 0 = True, and no row gives 0 > 0
                             ' = False.
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = (count > 0)
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using
@@ -559,8 +559,8 @@ Imports System.Data.SqlClient
                             .CommandType = CommandType.Text
                             .CommandText = cmdText
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = (count > 0)
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = (result > 0)
                         End With
                     End Using
                 End Using

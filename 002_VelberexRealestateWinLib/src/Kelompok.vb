@@ -4,7 +4,6 @@ Imports Csla.Data
 Imports Csla.Validation
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports Velberex.Realestate.Win.Lib.Entity
 
 
 ''' <summary>
@@ -180,10 +179,10 @@ Public Class Kelompok
             End Using
 
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         If Not Criteria.CriteriaInfo Is Nothing Then
@@ -230,10 +229,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         .Parameters.AddWithValue("@Id", mId)
@@ -268,11 +267,11 @@ Public Class Kelompok
                 End If
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
                 If MyBase.IsDirty Then
-                    Using cmmd As OleDbCommand = cnnn.CreateCommand
-                        With cmmd
+                    Using cmd As OleDbCommand = cnn.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.AddWithValue("@Kelompok", mKelompok)
@@ -316,10 +315,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         If Not Criteria.CriteriaInfo Is Nothing Then
@@ -341,9 +340,9 @@ Public Class Kelompok
     ''' for a stored Id above zero.
     ''' </summary>
     Public Shared Function Exists(ByVal Id As Long) As Boolean
-        Dim c As ExistsCommand
-        c = DataPortal.Execute(Of ExistsCommand)(New ExistsCommand(Id))
-        Return c.Exists
+        Dim result As ExistsCommand
+        result = DataPortal.Execute(Of ExistsCommand)(New ExistsCommand(Id))
+        Return result.Exists
     End Function
 
 
@@ -438,10 +437,10 @@ Public Class Kelompok
                     End Using
                 End Using
             Else
-                Using cnnn As New OleDbConnection(connRealEstate6)
-                    cnnn.Open()
-                    Using cmmd As OleDbCommand = cnnn.CreateCommand
-                        With cmmd
+                Using cnn As New OleDbConnection(connRealEstate6)
+                    cnn.Open()
+                    Using cmd As OleDbCommand = cnn.CreateCommand
+                        With cmd
                             .CommandType = CommandType.Text
                             .CommandText = sql
                             .Parameters.AddWithValue("@Id", mId)
@@ -481,10 +480,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         Using dr As New Csla.Data.SafeDataReader(.ExecuteReader)
@@ -523,10 +522,10 @@ Public Class Kelompok
                 End Using
             End Using
         Else
-            Using cnnn As New OleDbConnection(connRealEstate6)
-                cnnn.Open()
-                Using cmmd As OleDbCommand = cnnn.CreateCommand
-                    With cmmd
+            Using cnn As New OleDbConnection(connRealEstate6)
+                cnn.Open()
+                Using cmd As OleDbCommand = cnn.CreateCommand
+                    With cmd
                         .CommandType = CommandType.Text
                         .CommandText = sql
                         .Parameters.AddWithValue("@Id", id)

@@ -1,4 +1,3 @@
-Imports Velberex.Realestate.Win.Lib.ValidationRules
 Imports Csla
 Imports Csla.Data
 Imports System.Data
@@ -472,8 +471,8 @@ Public Class Sertifikat
                             ' ExecuteScalar returns the Id column of the first row, not a row
                             ' count. When no row matches it returns Nothing, which converts to
                             ' 0. Example: Id 5 present gives 5 > 0, True.
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = count > 0
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = result > 0
                         End With
                     End Using
                 End Using
@@ -486,8 +485,8 @@ Public Class Sertifikat
                             .CommandType = CommandType.Text
                             .CommandText = cmdText
                             .Parameters.AddWithValue("@Id", mId)
-                            Dim count As Long = Convert.ToInt32(.ExecuteScalar)
-                            mExists = count > 0
+                            Dim result As Long = Convert.ToInt32(.ExecuteScalar)
+                            mExists = result > 0
                         End With
                     End Using
                 End Using
@@ -566,8 +565,8 @@ Public Class Sertifikat
                         .Parameters.AddWithValue("@Id", id)
                         ' The scalar is the matching IdSertifikat value. When no property uses
                         ' the id it is Nothing, which gives 0 and False.
-                        Dim count As Long = Convert.ToInt64(.ExecuteScalar)
-                        Return count > 0
+                        Dim result As Long = Convert.ToInt64(.ExecuteScalar)
+                        Return result > 0
                     End With
                 End Using
             End Using
@@ -579,8 +578,8 @@ Public Class Sertifikat
                         .CommandType = CommandType.Text
                         .CommandText = cmdText
                         .Parameters.AddWithValue("@Id", id)
-                        Dim count As Long = Convert.ToInt64(.ExecuteScalar)
-                        Return count > 0
+                        Dim result As Long = Convert.ToInt64(.ExecuteScalar)
+                        Return result > 0
                     End With
                 End Using
             End Using
@@ -720,9 +719,9 @@ Public Class SertifikatList
     ''' </summary>
     Default Public ReadOnly Property Item(ByVal Id As Integer) As SertifikatInfo
         Get
-            For Each SertifikatInfo As SertifikatInfo In Me
-                If SertifikatInfo.Id.Equals(Id) Then
-                    Return SertifikatInfo
+            For Each info As SertifikatInfo In Me
+                If info.Id.Equals(Id) Then
+                    Return info
                 End If
             Next
             Return Nothing
@@ -731,9 +730,9 @@ Public Class SertifikatList
 
     Public Function GetItem(ByVal Id As Integer) As SertifikatInfo
 
-        For Each SertifikatInfo As SertifikatInfo In Me
-            If SertifikatInfo.Id.Equals(Id) Then
-                Return SertifikatInfo
+        For Each info As SertifikatInfo In Me
+            If info.Id.Equals(Id) Then
+                Return info
             End If
         Next
 
@@ -746,8 +745,8 @@ Public Class SertifikatList
     ''' </summary>
     Public Function Contains(ByVal Sertifikat As String) As Boolean
         Dim res As Boolean
-        For Each SertifikatInfo As SertifikatInfo In Me
-            If LCase(SertifikatInfo.Sertifikat).Equals(LCase(Sertifikat)) Then
+        For Each info As SertifikatInfo In Me
+            If LCase(info.Sertifikat).Equals(LCase(Sertifikat)) Then
                 res = True
                 Exit For
             End If
@@ -759,8 +758,8 @@ Public Class SertifikatList
 
     Public Function Contains(ByVal Id As Integer) As Boolean
         Dim res As Boolean
-        For Each SertifikatInfo As SertifikatInfo In Me
-            If SertifikatInfo.Id.Equals(Id) Then
+        For Each info As SertifikatInfo In Me
+            If info.Id.Equals(Id) Then
 
                 res = True
                 Exit For

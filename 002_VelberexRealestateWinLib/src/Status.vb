@@ -194,9 +194,9 @@ Public Class Status
             ' Fields are read by column name, so the table must have Id and Status columns. Only
             ' the first row returned is used.
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT * FROM MST_TBL_Status WHERE ID=@Id"
 
@@ -217,9 +217,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New System.Data.OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As System.Data.OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New System.Data.OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As System.Data.OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT * FROM MST_TBL_Status WHERE ID=@Id"
 
@@ -253,9 +253,9 @@ Public Class Status
         Call GetStatusID()
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "INSERT INTO MST_TBL_Status " & _
         "(Id,Status) values " & _
@@ -267,9 +267,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "INSERT INTO MST_TBL_Status " & _
         "(Id,Status) values " & _
@@ -288,12 +288,12 @@ Public Class Status
     Protected Overrides Sub DataPortal_Update()
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
                     ' When nothing changed, no statement is sent, though the connection is still
                     ' opened.
                     If MyBase.IsDirty Then
-                        Using command As SqlCommand = Status.CreateCommand
+                        Using command As SqlCommand = connection.CreateCommand
                             command.CommandType = CommandType.Text
                             command.CommandText = "UPDATE MST_TBL_Status " & _
             "SET Status=@Status " & _
@@ -305,10 +305,10 @@ Public Class Status
                     End If
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
                     If MyBase.IsDirty Then
-                        Using command As OleDb.OleDbCommand = Status.CreateCommand
+                        Using command As OleDb.OleDbCommand = connection.CreateCommand
                             command.CommandType = CommandType.Text
                             command.CommandText = "UPDATE MST_TBL_Status " & _
             "SET Status=@Status " & _
@@ -334,9 +334,9 @@ Public Class Status
     Private Overloads Sub DataPortal_Delete(ByVal Criteria As Criteria)
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "DELETE FROM MST_TBL_Status " & _
   "Where Id =@id"
@@ -349,9 +349,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "DELETE FROM MST_TBL_Status " & _
       "Where Id =@id"
@@ -391,29 +391,29 @@ Public Class Status
         Protected Overrides Sub DataPortal_Execute()
             Select Case Database.getMode
                 Case DatabaseMode.sqlserver
-                    Using Status As New SqlConnection(Database.connRealEstate6)
-                        Status.Open()
-                        Using cmm As SqlCommand = Status.CreateCommand
-                            cmm.CommandType = CommandType.Text
-                            cmm.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
-                            cmm.Parameters.AddWithValue("@Id", mId)
+                    Using connection As New SqlConnection(Database.connRealEstate6)
+                        connection.Open()
+                        Using command As SqlCommand = connection.CreateCommand
+                            command.CommandType = CommandType.Text
+                            command.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
+                            command.Parameters.AddWithValue("@Id", mId)
                             ' With no matching row, ExecuteScalar returns Nothing, which converts
                             ' to 0. Exists is therefore True only when the Id is found and is
                             ' greater than 0.
-                            Dim Reader As Long = Convert.ToInt32(cmm.ExecuteScalar)
-                            mExists = (Reader > 0)
+                            Dim result As Long = Convert.ToInt32(command.ExecuteScalar)
+                            mExists = (result > 0)
 
                         End Using
                     End Using
                 Case Else
-                    Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                        Status.Open()
-                        Using cmm As OleDb.OleDbCommand = Status.CreateCommand
-                            cmm.CommandType = CommandType.Text
-                            cmm.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
-                            cmm.Parameters.AddWithValue("@Id", mId)
-                            Dim Reader As Long = Convert.ToInt32(cmm.ExecuteScalar)
-                            mExists = (Reader > 0)
+                    Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                        connection.Open()
+                        Using command As OleDb.OleDbCommand = connection.CreateCommand
+                            command.CommandType = CommandType.Text
+                            command.CommandText = "SELECT Id FROM MST_TBL_Status WHERE Id = @Id"
+                            command.Parameters.AddWithValue("@Id", mId)
+                            Dim result As Long = Convert.ToInt32(command.ExecuteScalar)
+                            mExists = (result > 0)
                         End Using
                     End Using
             End Select
@@ -438,9 +438,9 @@ Public Class Status
     Private Sub GetStatusID()
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As SqlCommand = Status.CreateCommand
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT max(Id) FROM MST_TBL_Status"
                         Using dr As New SafeDataReader(command.ExecuteReader)
@@ -452,9 +452,9 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using command As OleDb.OleDbCommand = Status.CreateCommand
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
                         command.CommandType = CommandType.Text
                         command.CommandText = "SELECT max(Id) FROM MST_TBL_Status"
                         Using dr As New SafeDataReader(command.ExecuteReader)
@@ -475,18 +475,18 @@ Public Class Status
     Public Shared Function UseOnProperty(ByVal id As Integer) As Boolean
         Select Case Database.getMode
             Case DatabaseMode.sqlserver
-                Using Status As New SqlConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using cmm As SqlCommand = Status.CreateCommand
-                        cmm.CommandType = CommandType.Text
-                        cmm.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
+                Using connection As New SqlConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As SqlCommand = connection.CreateCommand
+                        command.CommandType = CommandType.Text
+                        command.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
                         "WHERE IdStatus = @Id"
-                        cmm.Parameters.AddWithValue("@Id", id)
+                        command.Parameters.AddWithValue("@Id", id)
                         Dim rec As Long
                         ' The scalar is the first matching IdStatus, which equals id, or Nothing
                         ' when no property uses it, which converts to 0. The result is True only
                         ' for an id above 0 that some property uses.
-                        rec = Convert.ToInt64(cmm.ExecuteScalar())
+                        rec = Convert.ToInt64(command.ExecuteScalar())
                         If rec > 0 Then
                             Return True
                         Else
@@ -495,15 +495,15 @@ Public Class Status
                     End Using
                 End Using
             Case Else
-                Using Status As New OleDb.OleDbConnection(Database.connRealEstate6)
-                    Status.Open()
-                    Using cmm As OleDb.OleDbCommand = Status.CreateCommand
-                        cmm.CommandType = CommandType.Text
-                        cmm.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
+                Using connection As New OleDb.OleDbConnection(Database.connRealEstate6)
+                    connection.Open()
+                    Using command As OleDb.OleDbCommand = connection.CreateCommand
+                        command.CommandType = CommandType.Text
+                        command.CommandText = "SELECT IdStatus FROM MST_TBL_Properti " & _
                         "WHERE IdStatus = @Id"
-                        cmm.Parameters.AddWithValue("@Id", id)
+                        command.Parameters.AddWithValue("@Id", id)
                         Dim rec As Long
-                        rec = Convert.ToInt64(cmm.ExecuteScalar())
+                        rec = Convert.ToInt64(command.ExecuteScalar())
                         If rec > 0 Then
                             Return True
                         Else
