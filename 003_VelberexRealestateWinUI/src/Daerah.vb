@@ -127,9 +127,8 @@ Public Class Daerah
             ' A region still used by a property is never deleted; the user only gets the errDelete
             ' message.
             If Not [Lib].Daerah.UseOnProperty(objDaerah.Id) Then
-                Dim result As New MsgBoxResult                 ' a variable
-                result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDaerah)
-                If result = MsgBoxResult.Yes Then              ' If Yes was pressed
+                Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDaerah)
+                If result = MsgBoxResult.Yes Then
                     ' Delete Data
                     [Lib].Daerah.DeleteDaerah(objDaerah.Id)
 

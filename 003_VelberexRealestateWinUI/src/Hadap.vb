@@ -118,9 +118,8 @@ Public Class Hadap
             If objCancel.Cancel = False Then
                 ' An entry used by a property is refused before the user is asked to confirm.
                 If [Lib].Hadap.UseOnProperty(objHadap.Id) = False Then
-                    Dim f As MsgBoxResult = New MsgBoxResult()
-                    f = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strHadap)
-                    If f = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strHadap)
+                    If result = MsgBoxResult.Yes Then
                         [Lib].Hadap.DeleteHadap(objHadap.Id)
                         ResetKomponen()
                         DapatEdit(False)

@@ -138,10 +138,9 @@ Public Class HargaPencarian
 
     Private Sub Hapus()
         Try
-            Dim Result As New MsgBoxResult
-            Result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strHargaPencarian)
+            Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strHargaPencarian)
             ' Only a Yes answer deletes; No leaves the record and inputs as they are.
-            If Result = MsgBoxResult.Yes Then
+            If result = MsgBoxResult.Yes Then
                 Velberex.Realestate.Win.Lib.HargaPencarian.DeleteHargaPencarian(Id)
                 ResetKomponen()
                 DapatEdit(False)

@@ -139,10 +139,8 @@ Public Class Kelompok
                 ' A group still used by a property is not deleted. The user gets a message
                 ' instead.
                 If Not Global.Velberex.Realestate.Win.Lib.Kelompok.UseOnProperty(Me.objKelompok.Id) Then
-                    Dim tanya As MsgBoxResult
-                    tanya = Nothing
-                    tanya = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKelompok)
-                    If tanya = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKelompok)
+                    If result = MsgBoxResult.Yes Then
                         Global.Velberex.Realestate.Win.Lib.Kelompok.DeleteKelompok(Me.objKelompok.Id)
                         Call ResetKomponen()
                         Call DapatEdit(False)

@@ -100,7 +100,7 @@ Public Class Listrik
         End Try
     End Sub
     Private Sub Hapus()
-        Dim objResult As MsgBoxResult
+        Dim result As MsgBoxResult
         Try
             ' A save refused by validation leaves the flag set; it does not stop a delete.
             objcancel.Cancel = False
@@ -108,9 +108,8 @@ Public Class Listrik
                 ' An option still used by a property is refused before the user is asked to
                 ' confirm.
                 If Not [Lib].Listrik.UseOnProperty(objListrik.Id) Then
-                    objResult = Nothing
-                    objResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strListrik)
-                    If objResult = MsgBoxResult.Yes Then
+                    result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strListrik)
+                    If result = MsgBoxResult.Yes Then
                         [Lib].Listrik.DeleteListrik(objListrik.Id)
                         ResetKomponen()
                         DapatEdit(False)

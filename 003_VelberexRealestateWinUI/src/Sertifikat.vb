@@ -127,9 +127,8 @@ Public Class Sertifikat
                 ' Only a type that no property uses may be deleted; otherwise the user gets
                 ' errDelete and nothing changes.
                 If Velberex.Realestate.Win.Lib.Sertifikat.UseOnProperty(objSertifikat.Id) = False Then
-                    Dim obj As New MsgBoxResult
-                    obj = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strSertifikat)
-                    If obj = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strSertifikat)
+                    If result = MsgBoxResult.Yes Then
                         Velberex.Realestate.Win.Lib.Sertifikat.DeleteSertifikat(objSertifikat.Id)
                         Call ResetKomponen()
                         Call DapatEdit(False)

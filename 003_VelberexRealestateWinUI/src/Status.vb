@@ -117,9 +117,8 @@ Public Class Status
                 ' A status still used by a property is never deleted, and the user gets errDelete
                 ' instead.
                 If [Lib].Status.UseOnProperty(objStatus.Id) = False Then
-                    Dim msg As New MsgBoxResult
-                    msg = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strStatus)
-                    If msg = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strStatus)
+                    If result = MsgBoxResult.Yes Then
                         [Lib].Status.DeleteStatus(objStatus.Id)
                         Call ResetKomponen()
                         Call DapatEdit(False)

@@ -178,9 +178,8 @@ Public Class Tipe
                 If Velberex.Realestate.Win.Lib.Tipe.UseOnProperty(objTipe.Id) = False Then
 
                     ''Buat objec MsgBoxResult
-                    Dim response As MsgBoxResult = New MsgBoxResult
-                    response = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTipe)
-                    If response = Windows.Forms.DialogResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTipe)
+                    If result = Windows.Forms.DialogResult.Yes Then
                         ''Hapus data
                         Velberex.Realestate.Win.Lib.Tipe.DeleteTipe(objTipe.Id)
                         ''Kembalikan kondisi awal

@@ -145,9 +145,8 @@ Public Class Transaksi
                 ' A type used on a property is not deleted. The message is shown and edit mode
                 ' stays on.
                 If Not [Lib].Transaksi.UseOnProperty(CInt(objTransaksi.Id)) Then
-                    Dim answer As New MsgBoxResult
-                    answer = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTransaksi)
-                    If answer = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTransaksi)
+                    If result = MsgBoxResult.Yes Then
 
                         [Lib].Transaksi.DeleteTransaksi(objTransaksi.Id)
                         ResetKomponen()
