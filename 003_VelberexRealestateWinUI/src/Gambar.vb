@@ -178,11 +178,9 @@ Public Class Gambar
 
     Private Sub HapusGambar()
         Try
-            Dim objResultGambarHapus As New MsgBoxResult
+            Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strGambar)
 
-            objResultGambarHapus = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strGambar)
-
-            If objResultGambarHapus = MsgBoxResult.Yes Then
+            If result = MsgBoxResult.Yes Then
                 [Lib].Gambar.DeleteGambar(grdGambar.SelectedRows(0).Cells("id").Value)
 
                 TampilkanGambar()

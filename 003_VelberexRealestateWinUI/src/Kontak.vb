@@ -224,9 +224,8 @@ Public Class Kontak
             ' A contact used by any property is never deleted. The user only gets a message in
             ' that case.
             If [Lib].Kontak.UseOnProperty(objKontak.Id) = False Then
-                Dim objAnswer As MsgBoxResult
-                objAnswer = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKontak)
-                If objAnswer = MsgBoxResult.Yes Then
+                Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKontak)
+                If result = MsgBoxResult.Yes Then
                     [Lib].Kontak.DeleteKontak(objKontak.Id)
                     ResetKomponen()
                     TampilkanData()

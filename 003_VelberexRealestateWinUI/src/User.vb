@@ -85,9 +85,8 @@ Public Class [User]
             ' A save refused by validation leaves the flag set; it does not stop a delete.
             objCancel.Cancel = False
             If objCancel.Cancel = False Then
-                Dim Reply As New MsgBoxResult
-                Reply = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strUser)
-                If Reply = MsgBoxResult.Yes Then
+                Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strUser)
+                If result = MsgBoxResult.Yes Then
                     Velberex.Realestate.Win.Lib.User.DeleteUser(Id)
                     ResetKomponen()
                     DisplayUser()

@@ -198,8 +198,7 @@ Public Class denah
 
     Private Sub HapusDenah()
         Try
-            Dim result As New MsgBoxResult
-            result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDenah)
+            Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDenah)
             If result = MsgBoxResult.Yes Then
                 ' A selected row is needed. Without one, SelectedRows(0) throws and the message is
                 ' shown.

@@ -157,8 +157,7 @@ Public Class video
 
     Private Sub HapusVideo()
         Try
-            Dim result As New MsgBoxResult
-            result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strVideo)
+            Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strVideo)
             If result = MsgBoxResult.Yes Then
                 ' This reads the hidden id column of the first selected row. With no selection
                 ' SelectedRows(0) throws and the Catch shows the message.
