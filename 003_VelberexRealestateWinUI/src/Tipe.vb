@@ -179,7 +179,7 @@ Public Class Tipe
 
                     ''Buat objec MsgBoxResult
                     Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTipe)
-                    If result = Windows.Forms.DialogResult.Yes Then
+                    If result = MsgBoxResult.Yes Then
                         ''Hapus data
                         Velberex.Realestate.Win.Lib.Tipe.DeleteTipe(objTipe.Id)
                         ''Kembalikan kondisi awal
