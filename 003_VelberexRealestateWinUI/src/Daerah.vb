@@ -161,7 +161,7 @@ Public Class Daerah
         Cursor = Cursors.WaitCursor
         Try
 
-            Dim objDaerahEditable As [Lib].Daerah
+            Dim objDaerahClone As [Lib].Daerah
             ' Update Data
             objDaerah.Daerah = txtDaerah.Text
 
@@ -172,8 +172,8 @@ Public Class Daerah
                 If Not objCancel.Cancel Then
                     ' Save returns a new object, so the clone is saved and objDaerah is replaced
                     ' only when Save succeeds.
-                    objDaerahEditable = objDaerah.Clone
-                    objDaerah = objDaerahEditable.Save
+                    objDaerahClone = objDaerah.Clone
+                    objDaerah = objDaerahClone.Save
 
                     ' Baru Tampilkan Data
                     ResetKomponen()

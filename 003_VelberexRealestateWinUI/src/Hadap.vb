@@ -154,8 +154,8 @@ Public Class Hadap
                 If objCancel.Cancel = False Then
                     ' Saving a clone leaves objHadap untouched if Save throws. On success the
                     ' returned object replaces it.
-                    Dim objSave As [Lib].Hadap = objHadap.Clone
-                    objHadap = objSave.Save
+                    Dim objHadapClone As [Lib].Hadap = objHadap.Clone
+                    objHadap = objHadapClone.Save
                     ResetKomponen()
                     DapatEdit(False)
                     TampilkanData()

@@ -176,8 +176,8 @@ Public Class Kelompok
                 If Me.objCancel.Cancel = False Then
                     ' Save a clone and keep the result only on success. If Save throws,
                     ' objKelompok still holds the edited object.
-                    Dim temp As Global.Velberex.Realestate.Win.Lib.Kelompok = Me.objKelompok.Clone
-                    Me.objKelompok = temp.Save
+                    Dim objKelompokClone As Global.Velberex.Realestate.Win.Lib.Kelompok = Me.objKelompok.Clone
+                    Me.objKelompok = objKelompokClone.Save
                     Call ResetKomponen()
                     Call DapatEdit(False)
                     Call TampilkanData()

@@ -122,8 +122,8 @@ Public Class Kontak
             End With
             ' The save runs on a clone and its result replaces objKontak, so a failed save leaves
             ' objKontak as it was before the call.
-            Dim objSave As [Lib].Kontak = objKontak.Clone
-            objKontak = objSave.Save(True)
+            Dim objKontakClone As [Lib].Kontak = objKontak.Clone
+            objKontak = objKontakClone.Save(True)
             ResetKomponen()
             TampilkanData()
             DapatEdit(False)

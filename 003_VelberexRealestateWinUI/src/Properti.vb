@@ -303,8 +303,8 @@ Public Class Properti
                 ' The clone is saved so that a failed save leaves objProperti and its pending
                 ' edits untouched. The field is replaced only by the object that Save returns.
                 ' Save(True) asks CSLA to force an update of the existing record.
-                Dim ob As [Lib].Properti = .Clone
-                objProperti = ob.Save(True)
+                Dim objPropertiClone As [Lib].Properti = .Clone
+                objProperti = objPropertiClone.Save(True)
                 AddImage()
                 MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strProperti)
             End With

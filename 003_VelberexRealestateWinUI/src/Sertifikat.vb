@@ -169,11 +169,11 @@ Public Class Sertifikat
                         objSertifikat = Velberex.Realestate.Win.Lib.Sertifikat.GetSertifikat(.Id)
                         Exit Sub
                     Else
-                        Dim newobjSertifikat As Velberex.Realestate.Win.Lib.Sertifikat
+                        Dim objSertifikatClone As Velberex.Realestate.Win.Lib.Sertifikat
                         ' Save runs on a clone, as CSLA expects, so a failed save leaves
                         ' objSertifikat unchanged; the object Save returns replaces it.
-                        newobjSertifikat = .Clone
-                        objSertifikat = newobjSertifikat.Save
+                        objSertifikatClone = .Clone
+                        objSertifikat = objSertifikatClone.Save
                         Call ResetKomponen()
                         Call DapatEdit(False)
                         Call TampilkanData()

@@ -232,10 +232,10 @@ Public Class Tipe
                 If objCancel.Cancel = False Then
 
                     ''Update data
-                    Dim objTipeTemp As Velberex.Realestate.Win.Lib.Tipe = objTipe.Clone()
+                    Dim objTipeClone As Velberex.Realestate.Win.Lib.Tipe = objTipe.Clone()
                     ' Save is called on a clone and its result is assigned back, so objTipe stays
                     ' unchanged if Save throws.
-                    objTipe = objTipeTemp.Save()
+                    objTipe = objTipeClone.Save()
 
                     ' ResetKomponen already calls DapatEdit(False), so the call below repeats it.
                     Me.ResetKomponen()

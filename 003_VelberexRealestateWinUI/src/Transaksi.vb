@@ -186,9 +186,9 @@ Public Class Transaksi
                 If Not objCancel.Cancel Then
                     ' Saving a clone keeps objTransaksi with its edits if Save throws. On success
                     ' the returned object replaces it.
-                    Dim temp As [Lib].Transaksi = objTransaksi.Clone
+                    Dim objTransaksiClone As [Lib].Transaksi = objTransaksi.Clone
 
-                    objTransaksi = temp.Save()
+                    objTransaksi = objTransaksiClone.Save()
 
                     ResetKomponen()
                     DapatEdit(False)

@@ -184,8 +184,8 @@ Public Class denah
 
             ' Saving a clone leaves objDenah holding the edited values if Save throws. On success
             ' objDenah becomes the object Save returns. Save(True) forces an update.
-            Dim clone As Velberex.Realestate.Win.Lib.Denah = objDenah.Clone
-            objDenah = clone.Save(True)
+            Dim objDenahClone As Velberex.Realestate.Win.Lib.Denah = objDenah.Clone
+            objDenah = objDenahClone.Save(True)
 
             AddDenah()
 

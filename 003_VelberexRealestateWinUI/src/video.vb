@@ -144,8 +144,8 @@ Public Class video
             End With
 
             ' If Save throws, objVideo is not reassigned and still holds the unsaved edits.
-            Dim result As Velberex.Realestate.Win.Lib.Video = objVideo.Clone
-            objVideo = result.Save(True)
+            Dim objVideoClone As Velberex.Realestate.Win.Lib.Video = objVideo.Clone
+            objVideo = objVideoClone.Save(True)
 
             AddVideo()
             TampilkanVideo()
