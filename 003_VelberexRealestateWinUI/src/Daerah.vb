@@ -97,11 +97,11 @@ Public Class Daerah
             Validasi()
             If objCancel.Cancel Then Exit Sub
 
-            ' This local shadows the field, so adding never touches the record picked for editing.
-            Dim objDaerah As Object
-            objDaerah = [Lib].Daerah.NewDaerah()
-            objDaerah.Daerah = txtDaerah.Text
-            objDaerah.Save()
+            ' A local, not the field, so adding never touches the record picked for editing.
+            Dim objNewDaerah As Object
+            objNewDaerah = [Lib].Daerah.NewDaerah()
+            objNewDaerah.Daerah = txtDaerah.Text
+            objNewDaerah.Save()
 
             ResetKomponen()
             TampilkanData()

@@ -90,10 +90,10 @@ Public Class Hadap
         Try
             Validasi()
             If objCancel.Cancel = False Then
-                ' This local shadows the field, so the entry picked by double-click stays loaded.
-                Dim objHadap As Object
-                objHadap = [Lib].Hadap.NewHadap
-                With objHadap
+                ' A local, not the field, so the entry picked by double-click stays loaded.
+                Dim objNewHadap As Object
+                objNewHadap = [Lib].Hadap.NewHadap
+                With objNewHadap
                     .Hadap = txtHadap.Text
                     .Save()
                     ResetKomponen()

@@ -108,9 +108,9 @@ Public Class Kelompok
         Try
             Validasi()
             If Me.objCancel.Cancel = False Then
-                Dim objKelompok1 As Object
-                objKelompok1 = Global.Velberex.Realestate.Win.Lib.Kelompok.NewKelompok
-                With objKelompok1
+                Dim objNewKelompok As Object
+                objNewKelompok = Global.Velberex.Realestate.Win.Lib.Kelompok.NewKelompok
+                With objNewKelompok
                     .Kelompok = Me.txtKelompok.Text
                     .Save()
                     Call ResetKomponen()

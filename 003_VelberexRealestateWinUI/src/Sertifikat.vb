@@ -89,19 +89,19 @@ Public Class Sertifikat
         Me.Cursor = Cursors.WaitCursor
         ' Typed Object, so Sertifikat and Save are bound at run time; a renamed member fails only
         ' when this runs.
-        Dim item As Object
+        Dim objNewSertifikat As Object
         Try
             Call Validasi()
             If objCancel.Cancel Then
                 Exit Sub
             Else
-                item = Velberex.Realestate.Win.Lib.Sertifikat.NewSertifikat
-                With item
+                objNewSertifikat = Velberex.Realestate.Win.Lib.Sertifikat.NewSertifikat
+                With objNewSertifikat
                     .Sertifikat = Me.txtSertifikat.Text
                     .Save()
                 End With
                 Call ResetKomponen()
-                item = Nothing
+                objNewSertifikat = Nothing
                 Call TampilkanData()
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strSertifikat)
             End If

@@ -91,8 +91,8 @@ Public Class Status
             ' Add is skipped when Validasi finds empty or duplicate text, and the error stays
             ' shown beside txtStatus.
             If Not objCancel.Cancel = True Then
-                Dim objStatusCollection = [Lib].Status.NewStatus
-                With objStatusCollection
+                Dim objNewStatus = [Lib].Status.NewStatus
+                With objNewStatus
                     .Status = txtStatus.Text
                     .Save()
                     Call ResetKomponen()

@@ -125,8 +125,8 @@ Public Class Tipe
     '' Method untuk menambah data
     '' ================================
     Private Sub Tambah()
-        ' This local hides the field, so adding never replaces the row loaded for editing.
-        Dim objTipe As Object
+        ' A local, not the field, so adding never replaces the row loaded for editing.
+        Dim objNewTipe As Object
         ''Set cursor to WaitCursor
         Me.Cursor = Cursors.WaitCursor
         Try
@@ -136,10 +136,10 @@ Public Class Tipe
             If objCancel.Cancel = False Then
 
                 ''Buat instance object Tipe
-                objTipe = Velberex.Realestate.Win.Lib.Tipe.NewTipe()
+                objNewTipe = Velberex.Realestate.Win.Lib.Tipe.NewTipe()
                 ''Set object berdasarkan komponen pada form
-                With objTipe
-                    ' objTipe is declared As Object here, so Tipe and Save are resolved at run
+                With objNewTipe
+                    ' objNewTipe is declared As Object, so Tipe and Save are resolved at run
                     ' time.
                     .Tipe = Me.txtTipe.Text
                     ''Simpan ke backend

@@ -115,8 +115,8 @@ Public Class Transaksi
             Validasi()
 
             If Not objCancel.Cancel Then
-                Dim objBaru As Object = [Lib].Transaksi.NewTransaksi()
-                With objBaru
+                Dim objNewTransaksi As Object = [Lib].Transaksi.NewTransaksi()
+                With objNewTransaksi
                     .Transaksi = txtTransaksi.Text
                     .Save()
                     ResetKomponen()
