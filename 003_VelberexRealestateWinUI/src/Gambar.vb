@@ -103,8 +103,8 @@ Public Class Gambar
             bsGambar.DataSource = objGambarList
             grdGambar.DataSource = bsGambar
 
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanGambar")
         End Try
     End Sub
 
@@ -148,8 +148,8 @@ Public Class Gambar
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strGambar)
             End With
 
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error Method in TambahGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error Method in TambahGambar")
         End Try
     End Sub
 
@@ -171,8 +171,8 @@ Public Class Gambar
             TampilkanGambar()
 
             MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strGambar)
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanGambar")
         End Try
     End Sub
 
@@ -187,8 +187,8 @@ Public Class Gambar
 
                 MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.msgboxDelete)
             End If
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method HapusGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method HapusGambar")
         End Try
     End Sub
 
@@ -278,8 +278,8 @@ Public Class Gambar
                     DapatEditGambar(True)
                 End With
             End If
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method iggrdGambar_DoubleClickRow")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method iggrdGambar_DoubleClickRow")
         End Try
     End Sub
 
@@ -322,8 +322,8 @@ Public Class Gambar
                     picGambar.Image = System.Drawing.Image.FromFile(opDlgGambar.FileName)
                 End If
             End If
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method igbtnGambarExtended_Click")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method igbtnGambarExtended_Click")
         End Try
     End Sub
 

@@ -74,10 +74,10 @@ Public Class Status
             bsStatus.Position = 0
             bsStatus.DataSource = objStatusList
             grdStatus.DataSource = bsStatus
-        Catch csex As Csla.DataPortalException
+        Catch ex As Csla.DataPortalException
             ' BusinessException is the exception raised behind the data portal. Its ToString
             ' includes the stack trace.
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Finally
@@ -100,8 +100,8 @@ Public Class Status
                 Call TampilkanData()
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strStatus)
             End If
-        Catch csex As Csla.DataPortalException
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Tambah")
+        Catch ex As Csla.DataPortalException
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Finally
@@ -132,8 +132,8 @@ Public Class Status
                     MsgBox(My.Resources.errDelete, MsgBoxStyle.Information, My.Resources.strStatus)
                 End If
             End If
-        Catch csex As Csla.DataPortalException
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Hapus")
+        Catch ex As Csla.DataPortalException
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Finally
@@ -167,8 +167,8 @@ Public Class Status
                 Call ResetKomponen()
                 Call DapatEdit(False)
             End If
-        Catch csex As Csla.DataPortalException
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Simpan")
+        Catch ex As Csla.DataPortalException
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Finally

@@ -96,10 +96,10 @@ Public Class Transaksi
             bsTransaksi.DataSource = objTransaksiList
             grdTransaksi.DataSource = bsTransaksi
 
-        Catch daEx As DataPortalException
+        Catch ex As DataPortalException
             ' BusinessException holds the exception raised inside the data portal, and ToString
             ' includes its stack trace.
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Finally
@@ -125,8 +125,8 @@ Public Class Transaksi
                 TampilkanData()
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strTransaksi)
             End If
-        Catch daEx As DataPortalException
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Tambah")
+        Catch ex As DataPortalException
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Finally
@@ -162,8 +162,8 @@ Public Class Transaksi
                     MsgBox(My.Resources.errDelete, MsgBoxStyle.Information, My.Resources.strTransaksi)
                 End If
             End If
-        Catch daEx As DataPortalException
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Hapus")
+        Catch ex As DataPortalException
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Finally
@@ -204,8 +204,8 @@ Public Class Transaksi
                 ResetKomponen()
                 DapatEdit(False)
             End If
-        Catch daEx As DataPortalException
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Simpan")
+        Catch ex As DataPortalException
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Finally

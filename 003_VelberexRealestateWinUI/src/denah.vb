@@ -126,8 +126,8 @@ Public Class denah
             bsDenah.Position = 0
             bsDenah.DataSource = objDenahList
             grdDenah.DataSource = bsDenah
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanDenah")
         End Try
     End Sub
 
@@ -170,8 +170,8 @@ Public Class denah
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strDenah)
             End With
 
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error Method in TambahDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error Method in TambahDenah")
         End Try
     End Sub
 
@@ -191,8 +191,8 @@ Public Class denah
 
             TampilkanDenah()
             MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strDenah)
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanDenah")
         End Try
     End Sub
 
@@ -207,8 +207,8 @@ Public Class denah
                 TampilkanDenah()
                 MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.strDenah)
             End If
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method HapusDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method HapusDenah")
         End Try
     End Sub
 
