@@ -7,7 +7,7 @@ Public Class HargaPencarian
     Dim Id As Long
     Dim objHargaPencarianList As HargaPencarianList
     Dim objHargaPencarian As Velberex.Realestate.Win.Lib.HargaPencarian
-    Dim objcancel As New System.ComponentModel.CancelEventArgs
+    Dim objCancel As New System.ComponentModel.CancelEventArgs
 
     Private Sub tipTampilkanData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTampilkanData.Click
         TampilkanData()
@@ -15,7 +15,7 @@ Public Class HargaPencarian
 
     Private Sub tipTambah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTambah.Click
         Validasi()
-        If objcancel.Cancel = False Then
+        If objCancel.Cancel = False Then
             Tambah()
             ResetKomponen()
             TampilkanData()
@@ -24,7 +24,7 @@ Public Class HargaPencarian
 
     Private Sub tipSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
         Validasi()
-        If objcancel.Cancel = False Then
+        If objCancel.Cancel = False Then
             Simpan()
             ResetKomponen()
             TampilkanData()
@@ -34,8 +34,8 @@ Public Class HargaPencarian
 
     Private Sub tipHapus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipHapus.Click
         ' A save refused by validation leaves the flag set; it does not stop a delete.
-        objcancel.Cancel = False
-        If objcancel.Cancel = False Then
+        objCancel.Cancel = False
+        If objCancel.Cancel = False Then
             Hapus()
             ResetKomponen()
             TampilkanData()
@@ -59,7 +59,7 @@ Public Class HargaPencarian
         txtHargaMaximal.Text = 0
 
         ' Also clears the flag set by a failed check, so the next action starts unblocked.
-        objcancel.Cancel = False
+        objCancel.Cancel = False
 
 
         DapatEdit(False)
@@ -169,21 +169,21 @@ Public Class HargaPencarian
     Private Sub Validasi()
         ' Clear the shared flag first; each check below may only set it, so one failing field
         ' keeps the whole form blocked.
-        objcancel.Cancel = False
+        objCancel.Cancel = False
 
         ' All three checks run without stopping early, so every bad field gets its own error
         ' marker at once.
-        validasiHargaPencarian()
-        validasiHargaMin()
-        validasiHargaMax()
+        ValidasiHargaPencarian()
+        ValidasiHargaMin()
+        ValidasiHargaMax()
 
     End Sub
 
-    Private Sub validasiHargaPencarian()
+    Private Sub ValidasiHargaPencarian()
         Try
             If txtKeterangan.Text = String.Empty Then
                 errHargaPencarian.SetError(txtKeterangan, My.Resources.errKosong)
-                objcancel.Cancel = True
+                objCancel.Cancel = True
             Else
                 errHargaPencarian.SetError(txtKeterangan, "")
             End If
@@ -192,11 +192,11 @@ Public Class HargaPencarian
         End Try
     End Sub
 
-    Private Sub validasiHargaMin()
+    Private Sub ValidasiHargaMin()
         Try
             If txtHargaMinimal.Text = String.Empty Then
                 errHargaPencarian.SetError(txtHargaMinimal, My.Resources.errKosong)
-                objcancel.Cancel = True
+                objCancel.Cancel = True
             Else
                 errHargaPencarian.SetError(txtHargaMinimal, "")
             End If
@@ -205,17 +205,17 @@ Public Class HargaPencarian
         End Try
     End Sub
 
-    Private Sub validasiHargaMax()
+    Private Sub ValidasiHargaMax()
         Try
             If txtHargaMaximal.Text = String.Empty Then
                 errHargaPencarian.SetError(txtHargaMaximal, My.Resources.errKosong)
-                objcancel.Cancel = True
+                objCancel.Cancel = True
             ElseIf txtHargaMinimal.Text = "0" And txtHargaMaximal.Text = "0" Then
                 errHargaPencarian.SetError(txtHargaMaximal, My.Resources.errJanganNol)
-                objcancel.Cancel = True
+                objCancel.Cancel = True
             ElseIf txtHargaMaximal.Text = "0" Then
                 errHargaPencarian.SetError(txtHargaMaximal, My.Resources.errLebihbesar0)
-                objcancel.Cancel = True
+                objCancel.Cancel = True
             Else
                 errHargaPencarian.SetError(txtHargaMaximal, "")
             End If
@@ -277,7 +277,7 @@ Public Class HargaPencarian
          sender As Object, ByVal e As System.EventArgs) _
          Handles txtHargaMinimal.LostFocus
         If txtHargaMinimal.Text = String.Empty Then
-            ' Restores the "0" that validasiHargaMax looks for, so an untouched field reads as
+            ' Restores the "0" that ValidasiHargaMax looks for, so an untouched field reads as
             ' zero rather than empty.
             txtHargaMinimal.Text = 0
         End If

@@ -6,7 +6,7 @@ Public Class Listrik
     ''' Shared by validation and the delete step: Validasi sets Cancel when the name is refused, and
     ''' ResetKomponen and Hapus clear it.
     ''' </summary>
-    Dim objcancel As New System.ComponentModel.CancelEventArgs()
+    Dim objCancel As New System.ComponentModel.CancelEventArgs()
 
     Private Sub tipTampilkanData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTampilkanData.Click
         TampilkanData()
@@ -28,12 +28,12 @@ Public Class Listrik
     End Sub
     ''' <summary>
     ''' Clears the input and the cancel flag and returns to add mode. The error icon set by
-    ''' validasiListrik is left as it is.
+    ''' ValidasiListrik is left as it is.
     ''' </summary>
     Private Sub ResetKomponen()
         txtListrik.Text = ""
 
-        objcancel.Cancel = False
+        objCancel.Cancel = False
         DapatEdit(False)
     End Sub
     ''' <summary>
@@ -56,7 +56,7 @@ Public Class Listrik
             ' Validation runs before a new object is created, so a refused name never reaches
             ' Save.
             Validasi()
-            If objcancel.Cancel = False Then
+            If objCancel.Cancel = False Then
                 objListrik = [Lib].Listrik.NewListrik
                 With objListrik
                     .Listrik = txtListrik.Text
@@ -78,7 +78,7 @@ Public Class Listrik
             objListrik.Listrik = txtListrik.Text
             If objListrik.IsDirty Then
                 Validasi()
-                If objcancel.Cancel = False Then
+                If objCancel.Cancel = False Then
                     ' Save is called on a clone, so a failed save leaves objListrik unchanged. The
                     ' returned object replaces it.
                     objListrik = objListrik.Clone.Save()
@@ -103,8 +103,8 @@ Public Class Listrik
         Dim result As MsgBoxResult
         Try
             ' A save refused by validation leaves the flag set; it does not stop a delete.
-            objcancel.Cancel = False
-            If objcancel.Cancel = False Then
+            objCancel.Cancel = False
+            If objCancel.Cancel = False Then
                 ' An option still used by a property is refused before the user is asked to
                 ' confirm.
                 If Not [Lib].Listrik.UseOnProperty(objListrik.Id) Then
@@ -143,24 +143,24 @@ Public Class Listrik
         End If
     End Sub
     Private Sub Validasi()
-        validasiListrik()
+        ValidasiListrik()
     End Sub
-    Private Sub validasiListrik()
+    Private Sub ValidasiListrik()
         Try
             If txtListrik.Text = String.Empty Then
                 errListrik.SetError(txtListrik, My.Resources.errKosong)
-                objcancel.Cancel = True
+                objCancel.Cancel = True
             ElseIf objListrikList.Contains(txtListrik.Text) Then
                 errListrik.SetError(txtListrik, My.Resources.errUnik)
-                objcancel.Cancel = True
+                objCancel.Cancel = True
             Else
                 errListrik.SetError(txtListrik, "")
-                objcancel.Cancel = False
+                objCancel.Cancel = False
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation Or MsgBoxStyle.OkOnly, "Error in Method validasiListrik")
             ' A name that could not be checked is not saved.
-            objcancel.Cancel = True
+            objCancel.Cancel = True
         End Try
     End Sub
     Private Sub grdListrik_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdListrik.DoubleClick

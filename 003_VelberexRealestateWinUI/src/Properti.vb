@@ -15,7 +15,7 @@ Public Class Properti
 
     Private objProperti As [Lib].Properti
     ''' <summary>
-    ''' Pass/fail flag shared by one validation run. validasi clears it, and any check that fails
+    ''' Pass/fail flag shared by one validation run. Validasi clears it, and any check that fails
     ''' sets it. No single check ever clears it again.
     ''' </summary>
     Private objCancel As New ComponentModel.CancelEventArgs
@@ -337,7 +337,7 @@ Public Class Properti
     ''' Every check runs, with no early exit, so all empty or non-numeric fields get their error
     ''' marker in one pass.
     ''' </summary>
-    Private Sub validasi()
+    Private Sub Validasi()
         objCancel.Cancel = False
         ValidasiLokasi()
         ValidasiDaerah()

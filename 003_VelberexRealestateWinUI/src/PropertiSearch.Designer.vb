@@ -27,7 +27,7 @@ Partial Class PropertiSearch
         Me.Properti_Fill_Panel = New System.Windows.Forms.Panel()
         Me.cboKontak = New System.Windows.Forms.ComboBox()
         Me.cboStatus = New System.Windows.Forms.ComboBox()
-        Me.cbohadap = New System.Windows.Forms.ComboBox()
+        Me.cboHadap = New System.Windows.Forms.ComboBox()
         Me.cboListrik = New System.Windows.Forms.ComboBox()
         Me.txtTelepon = New System.Windows.Forms.TextBox()
         Me.txtKamarMandi = New System.Windows.Forms.TextBox()
@@ -104,7 +104,7 @@ Partial Class PropertiSearch
         '
         Me.Properti_Fill_Panel.Controls.Add(Me.cboKontak)
         Me.Properti_Fill_Panel.Controls.Add(Me.cboStatus)
-        Me.Properti_Fill_Panel.Controls.Add(Me.cbohadap)
+        Me.Properti_Fill_Panel.Controls.Add(Me.cboHadap)
         Me.Properti_Fill_Panel.Controls.Add(Me.cboListrik)
         Me.Properti_Fill_Panel.Controls.Add(Me.txtTelepon)
         Me.Properti_Fill_Panel.Controls.Add(Me.txtKamarMandi)
@@ -161,15 +161,15 @@ Partial Class PropertiSearch
         Me.cboStatus.Size = New System.Drawing.Size(101, 21)
         Me.cboStatus.TabIndex = 108
         '
-        'cbohadap
+        'cboHadap
         '
-        Me.cbohadap.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
-        Me.cbohadap.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
-        Me.cbohadap.FormattingEnabled = True
-        Me.cbohadap.Location = New System.Drawing.Point(505, 72)
-        Me.cbohadap.Name = "cbohadap"
-        Me.cbohadap.Size = New System.Drawing.Size(200, 21)
-        Me.cbohadap.TabIndex = 107
+        Me.cboHadap.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.cboHadap.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.cboHadap.FormattingEnabled = True
+        Me.cboHadap.Location = New System.Drawing.Point(505, 72)
+        Me.cboHadap.Name = "cboHadap"
+        Me.cboHadap.Size = New System.Drawing.Size(200, 21)
+        Me.cboHadap.TabIndex = 107
         '
         'cboListrik
         '
@@ -559,7 +559,7 @@ Partial Class PropertiSearch
     Friend WithEvents tipTutup As System.Windows.Forms.ToolStripButton
     Friend WithEvents cboKontak As System.Windows.Forms.ComboBox
     Friend WithEvents cboStatus As System.Windows.Forms.ComboBox
-    Friend WithEvents cbohadap As System.Windows.Forms.ComboBox
+    Friend WithEvents cboHadap As System.Windows.Forms.ComboBox
     Friend WithEvents cboListrik As System.Windows.Forms.ComboBox
     Friend WithEvents txtTelepon As System.Windows.Forms.TextBox
     Friend WithEvents txtKamarMandi As System.Windows.Forms.TextBox

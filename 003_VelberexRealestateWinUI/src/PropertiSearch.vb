@@ -75,7 +75,7 @@ Public Class PropertiSearch
     Private Sub DisplayHadap()
         objHadapList = HadapList.GetHadapList()
         bsHadap.DataSource = objHadapList
-        With Me.cbohadap
+        With Me.cboHadap
             .DataSource = bsHadap
             .DisplayMember = "Hadap"
             .ValueMember = "id"
@@ -182,8 +182,8 @@ Public Class PropertiSearch
             .txtKamarTidur.Text = ""
             .cboListrik.Text = ""
             .cboListrik.SelectedIndex = -1 : .cboListrik.SelectedIndex = -1
-            .cbohadap.Text = ""
-            .cbohadap.SelectedIndex = -1 : .cbohadap.SelectedIndex = -1
+            .cboHadap.Text = ""
+            .cboHadap.SelectedIndex = -1 : .cboHadap.SelectedIndex = -1
             .cboStatus.Text = ""
             .cboStatus.SelectedIndex = -1 : .cboStatus.SelectedIndex = -1
             .cboKontak.Text = ""
@@ -240,8 +240,8 @@ Public Class PropertiSearch
                 If Me.cboListrik.Text <> String.Empty Then
                     .IdListrik = Me.cboListrik.SelectedValue
                 End If
-                If Me.cbohadap.Text <> String.Empty Then
-                    .IdHadap = Me.cbohadap.SelectedValue
+                If Me.cboHadap.Text <> String.Empty Then
+                    .IdHadap = Me.cboHadap.SelectedValue
                 End If
                 If Me.cboStatus.Text <> String.Empty Then
                     .IdStatus = Me.cboStatus.SelectedValue

@@ -1,4 +1,4 @@
-Imports Velberex.RealEstate.Win.Lib
+Imports Velberex.Realestate.Win.Lib
 Imports Csla
 Public Class Sertifikat
     Dim objSertifikatList As SertifikatList

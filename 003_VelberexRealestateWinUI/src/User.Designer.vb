@@ -35,7 +35,7 @@ Partial Class [User]
         Me.lblPassword = New System.Windows.Forms.Label
         Me.lblUsername = New System.Windows.Forms.Label
         Me.lblNama = New System.Windows.Forms.Label
-        Me.BsKelompokUser = New System.Windows.Forms.BindingSource(Me.components)
+        Me.bsKelompokUser = New System.Windows.Forms.BindingSource(Me.components)
         Me.bsUser = New System.Windows.Forms.BindingSource(Me.components)
         Me.errUser = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.tipUser = New System.Windows.Forms.ToolStrip
@@ -49,7 +49,7 @@ Partial Class [User]
         Me.tipTutup = New System.Windows.Forms.ToolStripButton
         Me.User_Fill_Panel.SuspendLayout()
         CType(Me.grdKelompokUser, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.BsKelompokUser, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.bsKelompokUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.bsUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.errUser, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tipUser.SuspendLayout()
@@ -269,7 +269,7 @@ Partial Class [User]
         Me.User_Fill_Panel.ResumeLayout(False)
         Me.User_Fill_Panel.PerformLayout()
         CType(Me.grdKelompokUser, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.BsKelompokUser, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.bsKelompokUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.errUser, System.ComponentModel.ISupportInitialize).EndInit()
         Me.tipUser.ResumeLayout(False)
@@ -283,7 +283,7 @@ Partial Class [User]
     Friend WithEvents lblPassword As System.Windows.Forms.Label
     Friend WithEvents lblUsername As System.Windows.Forms.Label
     Friend WithEvents lblNama As System.Windows.Forms.Label
-    Friend WithEvents BsKelompokUser As System.Windows.Forms.BindingSource
+    Friend WithEvents bsKelompokUser As System.Windows.Forms.BindingSource
     Friend WithEvents lblPassword2 As System.Windows.Forms.Label
     Friend WithEvents bsUser As System.Windows.Forms.BindingSource
     Friend WithEvents errUser As System.Windows.Forms.ErrorProvider

@@ -3,7 +3,7 @@ Imports Velberex.Realestate.Win.Lib
 Imports Csla
 Public Class [User]
     Private objKelompokUserList As KelompokUserList
-    Private objuserList As UserList
+    Private objUserList As UserList
     Private objCancel As New CancelEventArgs
     Private Id As Long
     Private objUser As Velberex.Realestate.Win.Lib.User
@@ -13,10 +13,10 @@ Public Class [User]
     Private Sub DisplayKelompokUser()
         Try
             objKelompokUserList = KelompokUserList.GetKelompokUserList
-            BsKelompokUser.DataSource = objKelompokUserList
+            bsKelompokUser.DataSource = objKelompokUserList
             cboKelompokUser.ValueMember = "id"
             cboKelompokUser.DisplayMember = "KelompokUser"
-            cboKelompokUser.DataSource = BsKelompokUser
+            cboKelompokUser.DataSource = bsKelompokUser
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method DisplayKelompokUser")
         End Try
@@ -25,10 +25,10 @@ Public Class [User]
     Private Sub DisplayUser()
         Try
             ResetKomponen()
-            objuserList = UserList.GetUserList
+            objUserList = UserList.GetUserList
             ' The old position may lie past the end of the new list.
             bsUser.Position = 0
-            bsUser.DataSource = objuserList
+            bsUser.DataSource = objUserList
             Me.grdKelompokUser.DataSource = bsUser
             With grdKelompokUser
                 .Columns("Nama").HeaderText = My.Resources.strNama

@@ -58,7 +58,7 @@ Public Class PropertiTests
         Dim band = HargaPencarian.NewHargaPencarian()
         band.Keterangan = "B" & tag : band.HargaMin = p.Harga - 1 : band.HargaMax = p.Harga + 1 : band.Save()
         Dim s = Search(tag)
-        For Each name In {"cboDaerah", "cboTipe", "cboTransaksi", "cboSertifikat", "cbohadap", "cboStatus", "cboKontak", "cboListrik", "cboHargaPencarian"}
+        For Each name In {"cboDaerah", "cboTipe", "cboTransaksi", "cboSertifikat", "cboHadap", "cboStatus", "cboKontak", "cboListrik", "cboHargaPencarian"}
             Assert.NotEmpty(Ui.Control(s, name).Items)
         Next
         ' The list's first region, on the loaded screen and again after Reset, narrows to p alone.
