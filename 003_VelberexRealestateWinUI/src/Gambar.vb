@@ -18,7 +18,7 @@ Public Class Gambar
     Private mID As Long
 
     Private Sub tipTambah_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTambah.Click
-        validasiGambarExtended()
+        ValidasiGambar()
 
         ' Saving stops when either the name or the file is empty. Both fields are checked so both
         ' error marks show at once.
@@ -32,7 +32,7 @@ Public Class Gambar
     End Sub
 
     Private Sub tipSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
-        validasiGambarExtended()
+        ValidasiGambar()
 
         If objCancel.Cancel Then
             Exit Sub
@@ -141,7 +141,7 @@ Public Class Gambar
                 .IdProperti = mID
                 .Save()
 
-                AddImageExtended()
+                AddImage()
 
                 TampilkanGambar()
 
@@ -166,7 +166,7 @@ Public Class Gambar
 
             objGambar = objGambarClone.Save(True)
 
-            AddImageExtended()
+            AddImage()
 
             TampilkanGambar()
 
@@ -192,7 +192,7 @@ Public Class Gambar
         End Try
     End Sub
 
-    Private Sub AddImageExtended()
+    Private Sub AddImage()
         If System.IO.Directory.Exists(Application.StartupPath & "\img\") = False Then
             System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\img\")
         End If
@@ -263,7 +263,7 @@ Public Class Gambar
                         If System.IO.File.Exists(Application.StartupPath & "\img\" & .Path) Then
                             picGambar.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/" & .Path)
                             txtPath.Text = .Path
-                            ' Setting FileName to the img copy makes AddImageExtended treat a
+                            ' Setting FileName to the img copy makes AddImage treat a
                             ' later save as "file unchanged".
                             opDlgGambar.FileName = Application.StartupPath & "/img/" & .Path
                             tipTampilkanGambar.Enabled = True
@@ -283,15 +283,15 @@ Public Class Gambar
         End Try
     End Sub
 
-    Private Sub validasiGambarExtended()
+    Private Sub ValidasiGambar()
         ' The flag is cleared first because each check below only ever sets it to True.
         objCancel.Cancel = False
 
-        validasiNamaGambarExtended()
-        validasiPathGambarExtended()
+        ValidasiNamaGambar()
+        ValidasiPathGambar()
     End Sub
 
-    Private Sub validasiNamaGambarExtended()
+    Private Sub ValidasiNamaGambar()
         If txtNama.Text = "" Then
             errGambar.SetError(txtNama, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -300,7 +300,7 @@ Public Class Gambar
         End If
     End Sub
 
-    Private Sub validasiPathGambarExtended()
+    Private Sub ValidasiPathGambar()
         If txtPath.Text = "" Then
             errGambar.SetError(btnGambar, My.Resources.errKosong)
             objCancel.Cancel = True

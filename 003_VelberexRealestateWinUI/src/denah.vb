@@ -14,7 +14,7 @@ Public Class denah
     Private mID As Long
 
     Private Sub tipTambah_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTambah.Click
-        validasiDenahExtended()
+        ValidasiDenah()
         If Not objCancel.Cancel Then
             TambahDenah()
             ResetKomponenDenah()
@@ -23,7 +23,7 @@ Public Class denah
     End Sub
 
     Private Sub tipSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
-        validasiDenahExtended()
+        ValidasiDenah()
         If Not objCancel.Cancel Then
             SimpanDenah()
             ResetKomponenDenah()
@@ -266,15 +266,15 @@ Public Class denah
         End Try
     End Sub
 
-    Private Sub validasiDenahExtended()
+    Private Sub ValidasiDenah()
         ' The flag is cleared first so both checks run and mark every empty field at once.
         objCancel.Cancel = False
 
-        validasiNamaDenahExtended()
-        validasiPathDenahExtended()
+        ValidasiNamaDenah()
+        ValidasiPathDenah()
     End Sub
 
-    Private Sub validasiNamaDenahExtended()
+    Private Sub ValidasiNamaDenah()
         If txtDenah.Text = "" Then
             errDenah.SetError(txtDenah, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -283,7 +283,7 @@ Public Class denah
         End If
     End Sub
 
-    Private Sub validasiPathDenahExtended()
+    Private Sub ValidasiPathDenah()
         If txtPathDenah.Text = "" Then
             ' The error icon sits on the button because the path comes from the dialog.
             errDenah.SetError(btnDenah, My.Resources.errKosong)

@@ -12,7 +12,7 @@ Public Class video
 #Region "Event"
 
     Private Sub tipTambah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTambah.Click
-        validasiVideoExtended()
+        ValidasiVideo()
         If Not objCancel.Cancel = True Then
             TambahVideo()
             ResetKomponenVideo()
@@ -21,7 +21,7 @@ Public Class video
     End Sub
 
     Private Sub tipSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
-        validasiVideoExtended()
+        ValidasiVideo()
         If Not objCancel.Cancel = True Then
             SimpanVideo()
             ResetKomponenVideo()
@@ -221,16 +221,16 @@ Public Class video
         End Try
     End Sub
 
-    Private Sub validasiVideoExtended()
+    Private Sub ValidasiVideo()
         ' objCancel is shared across calls, so it is cleared before the validators set it again.
         objCancel.Cancel = False
 
-        validasiNamaVideoExtended()
+        ValidasiNamaVideo()
 
-        validasiPathVideoExtended()
+        ValidasiPathVideo()
     End Sub
 
-    Private Sub validasiNamaVideoExtended()
+    Private Sub ValidasiNamaVideo()
         If txtNama.Text = "" Then
             errVideo.SetError(txtNama, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -239,7 +239,7 @@ Public Class video
         End If
     End Sub
 
-    Private Sub validasiPathVideoExtended()
+    Private Sub ValidasiPathVideo()
         If txtPath.Text = "" Then
             errVideo.SetError(btnVideo, My.Resources.errKosong)
             objCancel.Cancel = True

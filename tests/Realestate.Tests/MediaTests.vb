@@ -65,7 +65,7 @@ Public Class MediaTests
     Public Sub PhotosAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Gambar.NewGambar()), another = Gambar.NewGambar()
         Dim screen = Exercise(New Scr.Gambar(item.IdProperti, 1L), item, another, "img",
-            {"opDlgGambar", "AddImageExtended", "TampilkanGambar", "grdGambar", "txtNama", "grdGambar_DoubleClick", "txtPath"},
+            {"opDlgGambar", "AddImage", "TampilkanGambar", "grdGambar", "txtNama", "grdGambar_DoubleClick", "txtPath"},
             Function(id) Gambar.GetGambar(id), Sub(id) Gambar.DeleteGambar(id))
         Assert.NotNull(Ui.Control(screen, "picGambar").Image)
         Dim c = Gambar.CriteriaInfo.NewCriteriaInfo : c.Nama = another.Nama : c.Path = another.Path : c.IdProperti = another.IdProperti
