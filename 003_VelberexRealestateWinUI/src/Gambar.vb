@@ -26,7 +26,7 @@ Public Class Gambar
             Exit Sub
         Else
             TambahGambar()
-            Reset()
+            ResetKomponenGambar()
             TampilkanGambar()
         End If
     End Sub
@@ -38,7 +38,7 @@ Public Class Gambar
             Exit Sub
         Else
             SimpanGambar()
-            Reset()
+            ResetKomponenGambar()
             TampilkanGambar()
             DapatEditGambar(False)
         End If
@@ -46,13 +46,13 @@ Public Class Gambar
 
     Private Sub tipHapus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipHapus.Click
         HapusGambar()
-        Reset()
+        ResetKomponenGambar()
         DapatEditGambar(False)
         TampilkanGambar()
     End Sub
 
     Private Sub tipReset_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipReset.Click
-        Reset()
+        ResetKomponenGambar()
         DapatEditGambar(False)
     End Sub
 
@@ -78,7 +78,7 @@ Public Class Gambar
         frmtampilgambar.ShowDialog()
     End Sub
 
-    Private Sub Reset()
+    Private Sub ResetKomponenGambar()
         txtNama.Text = ""
         txtPath.Text = ""
         picGambar.Image = Nothing
