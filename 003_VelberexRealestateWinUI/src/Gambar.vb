@@ -92,11 +92,11 @@ Public Class Gambar
 
     Private Sub TampilkanGambar()
         Try
-            Dim objGambarListCriteria = GambarList.CriteriaInfo.NewCriteriaInfo
+            Dim objCriteria = GambarList.CriteriaInfo.NewCriteriaInfo
 
-            objGambarListCriteria.IdProperti = mID
+            objCriteria.IdProperti = mID
 
-            objGambarList = GambarList.GetGambarList(objGambarListCriteria)
+            objGambarList = GambarList.GetGambarList(objCriteria)
 
             ' The old position may lie past the end of the new list.
             bsGambar.Position = 0
@@ -217,7 +217,7 @@ Public Class Gambar
 
 
     Public Sub New(ByVal id As Long, ByVal idUser As Long)
-        Dim objGambarNewcriteria As GambarList.CriteriaInfo
+        Dim objCriteria As GambarList.CriteriaInfo
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -225,10 +225,10 @@ Public Class Gambar
         ' Add any initialization after the InitializeComponent() call.
         mID = id
 
-        objGambarNewcriteria = GambarList.CriteriaInfo.NewCriteriaInfo()
-        objGambarNewcriteria.IdProperti = mID
+        objCriteria = GambarList.CriteriaInfo.NewCriteriaInfo()
+        objCriteria.IdProperti = mID
 
-        objGambarList = GambarList.GetGambarList(objGambarNewcriteria)
+        objGambarList = GambarList.GetGambarList(objCriteria)
 
         objUser = [Lib].User.GetUser(idUser)
 

@@ -119,9 +119,9 @@ Public Class denah
 
     Private Sub TampilkanDenah()
         Try
-            Dim filter As DenahList.CriteriaInfo = DenahList.CriteriaInfo.NewCriteriaInfo
-            filter.IdProperti = CStr(mID)
-            objDenahList = DenahList.GetDenahList(filter)
+            Dim objCriteria As DenahList.CriteriaInfo = DenahList.CriteriaInfo.NewCriteriaInfo
+            objCriteria.IdProperti = CStr(mID)
+            objDenahList = DenahList.GetDenahList(objCriteria)
             ' The old position may lie past the end of the new list.
             bsDenah.Position = 0
             bsDenah.DataSource = objDenahList

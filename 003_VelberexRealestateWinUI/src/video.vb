@@ -78,11 +78,11 @@ Public Class video
 
     Private Sub TampilkanVideo()
         Try
-            Dim objcriteria As videoList.CriteriaInfo = videoList.CriteriaInfo.NewCriteriaInfo
+            Dim objCriteria As videoList.CriteriaInfo = videoList.CriteriaInfo.NewCriteriaInfo
 
-            objcriteria.IdProperti = CStr(mID)
+            objCriteria.IdProperti = CStr(mID)
 
-            objVideoList = videoList.GetVideoList(objcriteria)
+            objVideoList = videoList.GetVideoList(objCriteria)
             ' The old position may lie past the end of the new list.
             bsVideo.Position = 0
             bsVideo.DataSource = objVideoList
