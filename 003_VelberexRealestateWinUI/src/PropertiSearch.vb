@@ -60,7 +60,7 @@ Public Class PropertiSearch
         End With
     End Sub
 
-    Private Sub DislaySertifikat()
+    Private Sub DisplaySertifikat()
         objSertifikatList = SertifikatList.GetSertifikatList()
         bsSertifikat.DataSource = objSertifikatList
         With Me.cboSertifikat
@@ -366,8 +366,8 @@ Public Class PropertiSearch
     End Sub
 
     Private Sub tipExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipExcel.Click
-        Dim oExcell As Excel.Application
-        Dim oWorkBooks As Excel.Workbook
+        Dim oExcel As Excel.Application
+        Dim oWorkBook As Excel.Workbook
         Dim oWorkSheet As Excel.Worksheet
         Dim oCell As Excel.Range
         Dim col As Integer   '//nomer kolom data
@@ -375,9 +375,9 @@ Public Class PropertiSearch
         Dim i As Integer
 
         Try
-            oExcell = New Excel.ApplicationClass
-            oWorkBooks = oExcell.Workbooks.Add
-            oWorkSheet = DirectCast(oWorkBooks.Worksheets.Item(1), Excel.Worksheet)
+            oExcel = New Excel.ApplicationClass
+            oWorkBook = oExcel.Workbooks.Add
+            oWorkSheet = DirectCast(oWorkBook.Worksheets.Item(1), Excel.Worksheet)
             With oWorkSheet
                 ' The first sheet of a new workbook is renamed; the product title goes into A1 at
                 ' size 17.
@@ -426,7 +426,7 @@ Public Class PropertiSearch
             oWorkSheet.Columns().AutoFit()
             ' The workbook is handed to the user open and unsaved; nothing here closes Excel or
             ' releases the COM objects.
-            oExcell.Visible = True
+            oExcel.Visible = True
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -439,11 +439,11 @@ Public Class PropertiSearch
     ''' Lookups are loaded here rather than in the constructor. The resource strings replace the
     ''' designer texts of labels and buttons; paired fields share one label joined with "/ ".
     ''' </summary>
-    Private Sub Properti_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub PropertiSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         DisplayDaerah()
         DisplayTipe()
         DisplayTransaksi()
-        DislaySertifikat()
+        DisplaySertifikat()
         DisplayHadap()
         DisplayStatus()
         DisplayKontak()
@@ -504,12 +504,12 @@ Public Class PropertiSearch
 
 #Region "Harga"
 
-    Private Sub cboHargaPencarian_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboHargaPencarian.SelectionChangeCommitted
+    Private Sub cboHargaPencarian_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboHargaPencarian.SelectionChangeCommitted
         Me.txtHarga.Text = String.Empty
         Me.txtHargaAntara.Text = String.Empty
     End Sub
 
-    Private Sub txtHarga_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
+    Private Sub txtHarga_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
         If Me.txtHarga.Text <> String.Empty Then
             ' Cleared twice, as in ResetKomponen.
             Me.cboHargaPencarian.Text = ""
@@ -517,7 +517,7 @@ Public Class PropertiSearch
         End If
     End Sub
 
-    Private Sub txtHargaAntara_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHargaAntara.TextChanged
+    Private Sub txtHargaAntara_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHargaAntara.TextChanged
         If Me.txtHargaAntara.Text <> String.Empty Then
             Me.cboHargaPencarian.Text = ""
             Me.cboHargaPencarian.SelectedIndex = -1 : Me.cboHargaPencarian.SelectedIndex = -1
