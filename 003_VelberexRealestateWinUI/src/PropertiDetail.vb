@@ -8,7 +8,7 @@ Public Class PropertiDetail
     'Property implementation
     Public Property ID() As String
         Get
-            ID = CType(mID, String)
+            ID = mID
         End Get
         Set(ByVal value As String)
             mID = value
@@ -17,7 +17,7 @@ Public Class PropertiDetail
 
     Public Property IDUser() As String
         Get
-            IDUser = CType(mIDUser, String)
+            IDUser = mIDUser
         End Get
         Set(ByVal value As String)
             mIDUser = value
