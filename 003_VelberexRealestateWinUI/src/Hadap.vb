@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports Velberex.Realestate.Win.Lib
-Imports Csla.DataPortalException
 
 Public Class Hadap
     Dim objHadapList As HadapList

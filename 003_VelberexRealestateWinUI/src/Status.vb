@@ -149,7 +149,6 @@ Public Class Status
             If objStatus.IsDirty Then
                 Call Validasi()
                 If Not objCancel.Cancel Then
-                    Call Validasi()
                     ' Saving a clone leaves objStatus unchanged if Save throws. On success the
                     ' returned object replaces it.
                     Dim objStatusClone = objStatus.Clone
