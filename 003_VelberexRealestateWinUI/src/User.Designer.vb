@@ -24,7 +24,7 @@ Partial Class [User]
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Me.User_Fill_Panel = New System.Windows.Forms.Panel
-        Me.grdKelompokUser = New System.Windows.Forms.DataGridView
+        Me.grdUser = New System.Windows.Forms.DataGridView
         Me.cboKelompokUser = New System.Windows.Forms.ComboBox
         Me.txtPassword2 = New System.Windows.Forms.TextBox
         Me.txtPassword = New System.Windows.Forms.TextBox
@@ -48,7 +48,7 @@ Partial Class [User]
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.tipTutup = New System.Windows.Forms.ToolStripButton
         Me.User_Fill_Panel.SuspendLayout()
-        CType(Me.grdKelompokUser, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grdUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.bsKelompokUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.bsUser, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.errUser, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -58,7 +58,7 @@ Partial Class [User]
         'User_Fill_Panel
         '
         Me.User_Fill_Panel.BackColor = System.Drawing.Color.AliceBlue
-        Me.User_Fill_Panel.Controls.Add(Me.grdKelompokUser)
+        Me.User_Fill_Panel.Controls.Add(Me.grdUser)
         Me.User_Fill_Panel.Controls.Add(Me.cboKelompokUser)
         Me.User_Fill_Panel.Controls.Add(Me.txtPassword2)
         Me.User_Fill_Panel.Controls.Add(Me.txtPassword)
@@ -76,23 +76,23 @@ Partial Class [User]
         Me.User_Fill_Panel.Size = New System.Drawing.Size(657, 514)
         Me.User_Fill_Panel.TabIndex = 0
         '
-        'grdKelompokUser
+        'grdUser
         '
-        Me.grdKelompokUser.AllowUserToAddRows = False
-        Me.grdKelompokUser.AllowUserToDeleteRows = False
-        Me.grdKelompokUser.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.grdUser.AllowUserToAddRows = False
+        Me.grdUser.AllowUserToDeleteRows = False
+        Me.grdUser.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
-        Me.grdKelompokUser.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.grdKelompokUser.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
-        Me.grdKelompokUser.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.grdKelompokUser.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdKelompokUser.Location = New System.Drawing.Point(31, 175)
-        Me.grdKelompokUser.Name = "grdKelompokUser"
-        Me.grdKelompokUser.ReadOnly = True
-        Me.grdKelompokUser.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.grdKelompokUser.Size = New System.Drawing.Size(593, 311)
-        Me.grdKelompokUser.TabIndex = 16
+        Me.grdUser.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.grdUser.AutoSizeRowsMode = System.Windows.Forms.DataGridViewAutoSizeRowsMode.AllCells
+        Me.grdUser.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.grdUser.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grdUser.Location = New System.Drawing.Point(31, 175)
+        Me.grdUser.Name = "grdUser"
+        Me.grdUser.ReadOnly = True
+        Me.grdUser.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.grdUser.Size = New System.Drawing.Size(593, 311)
+        Me.grdUser.TabIndex = 16
         '
         'cboKelompokUser
         '
@@ -268,7 +268,7 @@ Partial Class [User]
         Me.Size = New System.Drawing.Size(657, 539)
         Me.User_Fill_Panel.ResumeLayout(False)
         Me.User_Fill_Panel.PerformLayout()
-        CType(Me.grdKelompokUser, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grdUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsKelompokUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.bsUser, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.errUser, System.ComponentModel.ISupportInitialize).EndInit()
@@ -292,7 +292,7 @@ Partial Class [User]
     Friend WithEvents txtPassword2 As System.Windows.Forms.TextBox
     Friend WithEvents txtPassword As System.Windows.Forms.TextBox
     Friend WithEvents cboKelompokUser As System.Windows.Forms.ComboBox
-    Friend WithEvents grdKelompokUser As System.Windows.Forms.DataGridView
+    Friend WithEvents grdUser As System.Windows.Forms.DataGridView
     Friend WithEvents tipUser As System.Windows.Forms.ToolStrip
     Friend WithEvents tipTampilkanData As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator

@@ -29,15 +29,15 @@ Public Class [User]
             ' The old position may lie past the end of the new list.
             bsUser.Position = 0
             bsUser.DataSource = objUserList
-            Me.grdKelompokUser.DataSource = bsUser
-            With grdKelompokUser
+            Me.grdUser.DataSource = bsUser
+            With grdUser
                 .Columns("Nama").HeaderText = My.Resources.strNama
                 .Columns("Pengguna").HeaderText = My.Resources.strUsername
                 .Columns("KelompokUser").HeaderText = My.Resources.strKelompok
                 .Columns("Katakunci").Visible = False
                 .Columns("Id").Visible = False
             End With
-            With grdKelompokUser
+            With grdUser
                 .Columns("Nama").DisplayIndex = 0
                 .Columns("Pengguna").DisplayIndex = 1
                 .Columns("KelompokUser").DisplayIndex = 2
@@ -279,11 +279,11 @@ Public Class [User]
 
 #Region "Grid Events"
 
-    Private Sub grdKelompokUser_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdKelompokUser.DoubleClick
-        If grdKelompokUser.Rows.Count > 0 Then
+    Private Sub grdUser_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdUser.DoubleClick
+        If grdUser.Rows.Count > 0 Then
             ResetKomponen()
             DapatEdit(True)
-            Id = CLng(grdKelompokUser.SelectedRows(0).Cells("id").Value)
+            Id = CLng(grdUser.SelectedRows(0).Cells("id").Value)
             objUser = Velberex.Realestate.Win.Lib.User.GetUser(Id)
             With objUser
                 txtNama.Text = .Nama

@@ -20,7 +20,7 @@ Public Class UserTests
         Dim host As New Form
         host.Controls.Add(screen)
         host.Show()
-        Dim grid As DataGridView = Ui.Control(screen, "grdKelompokUser")
+        Dim grid As DataGridView = Ui.Control(screen, "grdUser")
         Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("Pengguna").Value = added.Pengguna)
         Assert.Equal("Operator", row.Cells("KelompokUser").Value)
         Dim groups = KelompokUserList.CriteriaInfo.NewCriteriaInfo : groups.KelompokUser = "Operator"
