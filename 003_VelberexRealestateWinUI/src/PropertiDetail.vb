@@ -119,7 +119,7 @@ Public Class PropertiDetail
         Try
             If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
             pnlContent.Controls.Clear()
-            Dim pVideo As New video(CType(mID, Long), CType(mIDUser, Long))
+            Dim pVideo As New Video(CType(mID, Long), CType(mIDUser, Long))
             With pnlContent.Controls
                 .Add(pVideo)
             End With
@@ -138,7 +138,7 @@ Public Class PropertiDetail
         Try
             If pnlContent.Controls.Count > 0 Then pnlContent.Controls(0).Dispose()
             pnlContent.Controls.Clear()
-            Dim pDenah As New denah(CType(mID, Long), CType(mIDUser, Long))
+            Dim pDenah As New Denah(CType(mID, Long), CType(mIDUser, Long))
             With pnlContent.Controls
                 .Add(pDenah)
             End With

@@ -80,7 +80,7 @@ Public Class MediaTests
     <Fact>
     Public Sub VideosAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Video.NewVideo()), another = Video.NewVideo()
-        Dim screen = Exercise(New Scr.video(item.IdProperti, 1L), item, another, "video",
+        Dim screen = Exercise(New Scr.Video(item.IdProperti, 1L), item, another, "video",
             {"opDlgVideo", "AddVideo", "TampilkanVideo", "grdVideo", "txtNama", "grdVideo_DoubleClick", "txtPath"},
             Function(id) Video.GetVideo(id), Sub(id) Video.DeleteVideo(id))
         Assert.Equal(Application.StartupPath & "/video/" & item.Path, Ui.Control(screen, "wmpVideo").URL)
@@ -98,7 +98,7 @@ Public Class MediaTests
     <Fact>
     Public Sub FloorPlansAreAddedListedOpenedEditedAndDeleted()
         Dim item = NewItem(Denah.NewDenah()), another = Denah.NewDenah()
-        Dim screen = Exercise(New Scr.denah(item.IdProperti, 1L), item, another, "denah",
+        Dim screen = Exercise(New Scr.Denah(item.IdProperti, 1L), item, another, "denah",
             {"opDlgDenah", "AddDenah", "TampilkanDenah", "grdDenah", "txtDenah", "grdDenah_DoubleClick", "txtPathDenah"},
             Function(id) Denah.GetDenah(id), Sub(id) Denah.DeleteDenah(id))
         Assert.NotNull(Ui.Control(screen, "picDenah").Image)
@@ -129,7 +129,7 @@ Public Class MediaTests
     <Fact>
     Public Sub EmptyNameOrFileBlocksTheAdd()
         Dim id = PropertiTests.NewListing(PropertiTests.NewTag()).Id
-        For Each screen As Control In {New Scr.Gambar(id, 1L), New Scr.video(id, 1L), New Scr.denah(id, 1L)}
+        For Each screen As Control In {New Scr.Gambar(id, 1L), New Scr.Video(id, 1L), New Scr.Denah(id, 1L)}
             Ui.Invoke(screen, "tipTambah_Click", Nothing, EventArgs.Empty)
             Assert.True(CType(Ui.Field(screen, "objCancel"), System.ComponentModel.CancelEventArgs).Cancel)
         Next

@@ -2,7 +2,7 @@ Imports System.IO
 
 Imports Velberex.Realestate.Win.Lib
 
-Public Class video
+Public Class Video
     Private objVideoList As videoList
     Private objVideo As Velberex.Realestate.Win.Lib.Video
     Private objCancel As New ComponentModel.CancelEventArgs
@@ -193,7 +193,7 @@ Public Class video
     Private Sub grdVideo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdVideo.DoubleClick
         Try
             If grdVideo.Rows.Count > 0 Then
-                ' The id comes from a column hidden in video_Load but still present in the grid.
+                ' The id comes from a column hidden in Video_Load but still present in the grid.
                 objVideo = Velberex.Realestate.Win.Lib.Video.GetVideo(grdVideo.SelectedRows(0).Cells("id").Value)
 
                 With objVideo
@@ -270,7 +270,7 @@ Public Class video
 
 #End Region
 
-    Private Sub video_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Video_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         With tipVideo
             .Items("tipTambah").Text = My.Resources.btnTambah
             .Items("tipSimpan").Text = My.Resources.btnSimpan

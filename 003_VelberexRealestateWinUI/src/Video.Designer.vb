@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class video
+Partial Class Video
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.
@@ -20,7 +20,7 @@ Partial Class video
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(video))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Video))
         Me.video_Fill_Panel = New System.Windows.Forms.Panel()
         Me.video_Fill_Panel_Fill_Panel = New System.Windows.Forms.Panel()
         Me.grdVideo = New System.Windows.Forms.DataGridView()
@@ -197,14 +197,14 @@ Partial Class video
         Me.tipReset.Size = New System.Drawing.Size(55, 22)
         Me.tipReset.Text = "Reset"
         '
-        'video
+        'Video
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.AliceBlue
         Me.Controls.Add(Me.tipVideo)
         Me.Controls.Add(Me.video_Fill_Panel)
-        Me.Name = "video"
+        Me.Name = "Video"
         Me.Size = New System.Drawing.Size(632, 534)
         Me.video_Fill_Panel.ResumeLayout(False)
         Me.video_Fill_Panel_Fill_Panel.ResumeLayout(False)

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class denah
+Partial Class Denah
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.
@@ -207,13 +207,13 @@ Partial Class denah
         Me.tipTampilkanGambar.Size = New System.Drawing.Size(114, 22)
         Me.tipTampilkanGambar.Text = "Tampilkan Gambar"
         '
-        'denah
+        'Denah
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.AliceBlue
         Me.Controls.Add(Me.denah_Fill_Panel)
-        Me.Name = "denah"
+        Me.Name = "Denah"
         Me.Size = New System.Drawing.Size(678, 587)
         Me.denah_Fill_Panel.ResumeLayout(False)
         Me.denah_Fill_Panel_Fill_Panel.ResumeLayout(False)

@@ -4,7 +4,7 @@ Imports Csla
 Imports System.ComponentModel
 
 
-Public Class denah
+Public Class Denah
 
     Private objDenahList As DenahList
     Private objDenah As Velberex.Realestate.Win.Lib.Denah
@@ -69,7 +69,7 @@ Public Class denah
             objContainer.ShowDialog()
         End Sub
 
-    Private Sub denah_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Denah_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
             With tipDenah
                 .Items("tipTambah").Text = My.Resources.btnTambah
                 .Items("tipSimpan").Text = My.Resources.btnSimpan
