@@ -388,36 +388,36 @@ Public Class PropertiSearch
                 oCell.Font.Size = 17
 
                 '//cetak header grid
-                col = 1
-                row = 0
+                row = 1
+                col = 0
                 ' Headers go to sheet row 3, leaving row 2 blank under the title in row 1 and row
-                ' 4 blank above the data. Here row counts sheet columns, one per visible grid
+                ' 4 blank above the data. Here col counts sheet columns, one per visible grid
                 ' column.
                 For i = 1 To Me.grdProperti.ColumnCount
                     If Me.grdProperti.Columns(i - 1).Visible = True Then
                         '//untuk mencetak field visible true saja
-                        row += 1
-                        oCell = .Cells(3, row)
+                        col += 1
+                        oCell = .Cells(3, col)
                         oCell.Value = Me.grdProperti.Columns(i - 1).HeaderText
                     End If
                 Next
 
                 '//cetak isi grid
-                col = 1   '//index kolom data
-                row = 0   '//index baris data
-                ' The loop variables are swapped in meaning: row counts sheet columns and col
-                ' counts grid rows. Only visible grid columns are exported, in the order of the
+                row = 1   '//index baris data
+                col = 0   '//index kolom data
+                ' Here col counts sheet columns and row counts grid rows. Only visible grid columns
+                ' are exported, in the order of the
                 ' Columns collection, not the DisplayIndex order set in TampilkanData. Data starts
                 ' at sheet row 5, so grid row 2 of the third visible column lands in cell (6, 3).
                 For i = 1 To Me.grdProperti.ColumnCount
                     If Me.grdProperti.Columns(i - 1).Visible = True Then
-                        row += 1
-                        For col = 1 To Me.grdProperti.RowCount
+                        col += 1
+                        For row = 1 To Me.grdProperti.RowCount
                             ' Sheet row is grid row plus 4, so the first grid row lands on sheet
                             ' row 5. Cells are written one by one through COM, so large result
                             ' sets are slow to export.
-                            oCell = .Cells(col + 4, row)
-                            oCell.Value = Me.grdProperti.Rows(col - 1).Cells(i - 1).Value
+                            oCell = .Cells(row + 4, col)
+                            oCell.Value = Me.grdProperti.Rows(row - 1).Cells(i - 1).Value
                         Next
                     End If
                 Next
