@@ -45,7 +45,7 @@ Public Class Denah
     End Sub
 
         Private Sub tipTampilkanGambar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTampilkanGambar.Click
-            Dim objContainer As FrmContainer = New FrmContainer
+            Dim frm As FrmContainer = New FrmContainer
             Dim pnl As Panel = New Panel
             Dim pic As PictureBox = New PictureBox
 
@@ -56,17 +56,17 @@ Public Class Denah
             ' The image is centred only if it is smaller than the form both ways. Otherwise it
             ' stays at 0,0 so the scrolling panel can reach every edge. Example: form height 600
             ' and image height 400 give Top 100.
-            If pic.Height < objContainer.Height And pic.Width < objContainer.Width Then
-                pic.Top = (objContainer.Height - pic.Height) / 2
-                pic.Left = (objContainer.Width - pic.Width) / 2
+            If pic.Height < frm.Height And pic.Width < frm.Width Then
+                pic.Top = (frm.Height - pic.Height) / 2
+                pic.Left = (frm.Width - pic.Width) / 2
             End If
 
             pnl.Controls.Add(pic)
             pnl.AutoScroll = True
 
-            objContainer.Controls.Add(pnl)
+            frm.Controls.Add(pnl)
             pnl.Dock = DockStyle.Fill
-            objContainer.ShowDialog()
+            frm.ShowDialog()
         End Sub
 
     Private Sub Denah_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -57,25 +57,25 @@ Public Class Gambar
     End Sub
 
     Private Sub tipTampilkanGambar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTampilkanGambar.Click
-        Dim frmtampilgambar As New FrmContainer()
-        Dim panelgambar As New Panel()
-        Dim pictampilgambar As New PictureBox()
+        Dim frm As New FrmContainer()
+        Dim pnl As New Panel()
+        Dim pic As New PictureBox()
 
-        pictampilgambar.Image = picGambar.Image
-        pictampilgambar.SizeMode = PictureBoxSizeMode.AutoSize
+        pic.Image = picGambar.Image
+        pic.SizeMode = PictureBoxSizeMode.AutoSize
 
         ' Place the image in the center of the form.
-        If (pictampilgambar.Height < frmtampilgambar.Height) And (pictampilgambar.Width < frmtampilgambar.Width) Then
-            pictampilgambar.Top = (frmtampilgambar.Height - pictampilgambar.Height) / 2
-            pictampilgambar.Left = (frmtampilgambar.Width - pictampilgambar.Width) / 2
+        If (pic.Height < frm.Height) And (pic.Width < frm.Width) Then
+            pic.Top = (frm.Height - pic.Height) / 2
+            pic.Left = (frm.Width - pic.Width) / 2
         End If
 
-        panelgambar.Controls.Add(pictampilgambar)
-        panelgambar.AutoScroll = True
-        frmtampilgambar.Controls.Add(panelgambar)
-        panelgambar.Dock = DockStyle.Fill
+        pnl.Controls.Add(pic)
+        pnl.AutoScroll = True
+        frm.Controls.Add(pnl)
+        pnl.Dock = DockStyle.Fill
 
-        frmtampilgambar.ShowDialog()
+        frm.ShowDialog()
     End Sub
 
     Private Sub ResetKomponenGambar()
