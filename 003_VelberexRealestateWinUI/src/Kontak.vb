@@ -43,7 +43,7 @@ Public Class Kontak
         ' Validasi sets objCancel before this check, so the check always reflects the current
         ' field values.
         If objCancel.Cancel = False Then
-            Tambahdata()
+            TambahData()
         End If
     End Sub
 
@@ -76,7 +76,7 @@ Public Class Kontak
     ''' A new Kontak is built every time, so Tambah never changes the contact loaded from the grid.
     ''' If the save fails, the fields are kept so the user can retry.
     ''' </summary>
-    Private Sub Tambahdata()
+    Private Sub TambahData()
         Me.Cursor = Cursors.WaitCursor
         Try
             objKontak = [Lib].Kontak.NewKontak
