@@ -97,11 +97,11 @@ Public Class Daerah
             Validasi()
             If objCancel.Cancel Then Exit Sub
 
-            ' This local shadows the field, so adding never touches the record picked for editing.
-            Dim objDaerah As Object
-            objDaerah = [Lib].Daerah.NewDaerah()
-            objDaerah.Daerah = txtDaerah.Text
-            objDaerah.Save()
+            ' A local, not the field, so adding never touches the record picked for editing.
+            Dim objNewDaerah As Object
+            objNewDaerah = [Lib].Daerah.NewDaerah()
+            objNewDaerah.Daerah = txtDaerah.Text
+            objNewDaerah.Save()
 
             ResetKomponen()
             TampilkanData()
@@ -127,9 +127,8 @@ Public Class Daerah
             ' A region still used by a property is never deleted; the user only gets the errDelete
             ' message.
             If Not [Lib].Daerah.UseOnProperty(objDaerah.Id) Then
-                Dim result As New MsgBoxResult                 ' a variable
-                result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDaerah)
-                If result = MsgBoxResult.Yes Then              ' If Yes was pressed
+                Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDaerah)
+                If result = MsgBoxResult.Yes Then
                     ' Delete Data
                     [Lib].Daerah.DeleteDaerah(objDaerah.Id)
 
@@ -162,7 +161,7 @@ Public Class Daerah
         Cursor = Cursors.WaitCursor
         Try
 
-            Dim objDaerahEditable As [Lib].Daerah
+            Dim objDaerahClone As [Lib].Daerah
             ' Update Data
             objDaerah.Daerah = txtDaerah.Text
 
@@ -173,8 +172,8 @@ Public Class Daerah
                 If Not objCancel.Cancel Then
                     ' Save returns a new object, so the clone is saved and objDaerah is replaced
                     ' only when Save succeeds.
-                    objDaerahEditable = objDaerah.Clone
-                    objDaerah = objDaerahEditable.Save
+                    objDaerahClone = objDaerah.Clone
+                    objDaerah = objDaerahClone.Save
 
                     ' Baru Tampilkan Data
                     ResetKomponen()

@@ -18,7 +18,7 @@ Public Class Gambar
     Private mID As Long
 
     Private Sub tipTambah_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTambah.Click
-        validasiGambarExtended()
+        ValidasiGambar()
 
         ' Saving stops when either the name or the file is empty. Both fields are checked so both
         ' error marks show at once.
@@ -26,19 +26,19 @@ Public Class Gambar
             Exit Sub
         Else
             TambahGambar()
-            Reset()
+            ResetKomponenGambar()
             TampilkanGambar()
         End If
     End Sub
 
     Private Sub tipSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
-        validasiGambarExtended()
+        ValidasiGambar()
 
         If objCancel.Cancel Then
             Exit Sub
         Else
             SimpanGambar()
-            Reset()
+            ResetKomponenGambar()
             TampilkanGambar()
             DapatEditGambar(False)
         End If
@@ -46,39 +46,39 @@ Public Class Gambar
 
     Private Sub tipHapus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipHapus.Click
         HapusGambar()
-        Reset()
+        ResetKomponenGambar()
         DapatEditGambar(False)
         TampilkanGambar()
     End Sub
 
     Private Sub tipReset_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipReset.Click
-        Reset()
+        ResetKomponenGambar()
         DapatEditGambar(False)
     End Sub
 
     Private Sub tipTampilkanGambar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTampilkanGambar.Click
-        Dim frmtampilgambar As New FrmContainer()
-        Dim panelgambar As New Panel()
-        Dim pictampilgambar As New PictureBox()
+        Dim frm As New FrmContainer()
+        Dim pnl As New Panel()
+        Dim pic As New PictureBox()
 
-        pictampilgambar.Image = picGambar.Image
-        pictampilgambar.SizeMode = PictureBoxSizeMode.AutoSize
+        pic.Image = picGambar.Image
+        pic.SizeMode = PictureBoxSizeMode.AutoSize
 
         ' Place the image in the center of the form.
-        If (pictampilgambar.Height < frmtampilgambar.Height) And (pictampilgambar.Width < frmtampilgambar.Width) Then
-            pictampilgambar.Top = (frmtampilgambar.Height - pictampilgambar.Height) / 2
-            pictampilgambar.Left = (frmtampilgambar.Width - pictampilgambar.Width) / 2
+        If (pic.Height < frm.Height) And (pic.Width < frm.Width) Then
+            pic.Top = (frm.Height - pic.Height) / 2
+            pic.Left = (frm.Width - pic.Width) / 2
         End If
 
-        panelgambar.Controls.Add(pictampilgambar)
-        panelgambar.AutoScroll = True
-        frmtampilgambar.Controls.Add(panelgambar)
-        panelgambar.Dock = DockStyle.Fill
+        pnl.Controls.Add(pic)
+        pnl.AutoScroll = True
+        frm.Controls.Add(pnl)
+        pnl.Dock = DockStyle.Fill
 
-        frmtampilgambar.ShowDialog()
+        frm.ShowDialog()
     End Sub
 
-    Private Sub Reset()
+    Private Sub ResetKomponenGambar()
         txtNama.Text = ""
         txtPath.Text = ""
         picGambar.Image = Nothing
@@ -92,19 +92,19 @@ Public Class Gambar
 
     Private Sub TampilkanGambar()
         Try
-            Dim objGambarListCriteria = GambarList.CriteriaInfo.NewCriteriaInfo
+            Dim objCriteria = GambarList.CriteriaInfo.NewCriteriaInfo
 
-            objGambarListCriteria.IdProperti = mID
+            objCriteria.IdProperti = mID
 
-            objGambarList = GambarList.GetGambarList(objGambarListCriteria)
+            objGambarList = GambarList.GetGambarList(objCriteria)
 
             ' The old position may lie past the end of the new list.
             bsGambar.Position = 0
             bsGambar.DataSource = objGambarList
             grdGambar.DataSource = bsGambar
 
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanGambar")
         End Try
     End Sub
 
@@ -141,15 +141,15 @@ Public Class Gambar
                 .IdProperti = mID
                 .Save()
 
-                AddImageExtended()
+                AddImage()
 
                 TampilkanGambar()
 
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strGambar)
             End With
 
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error Method in TambahGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error Method in TambahGambar")
         End Try
     End Sub
 
@@ -166,35 +166,33 @@ Public Class Gambar
 
             objGambar = objGambarClone.Save(True)
 
-            AddImageExtended()
+            AddImage()
 
             TampilkanGambar()
 
             MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strGambar)
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanGambar")
         End Try
     End Sub
 
     Private Sub HapusGambar()
         Try
-            Dim objResultGambarHapus As New MsgBoxResult
+            Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strGambar)
 
-            objResultGambarHapus = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strGambar)
-
-            If objResultGambarHapus = MsgBoxResult.Yes Then
+            If result = MsgBoxResult.Yes Then
                 [Lib].Gambar.DeleteGambar(grdGambar.SelectedRows(0).Cells("id").Value)
 
                 TampilkanGambar()
 
                 MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.msgboxDelete)
             End If
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method HapusGambar")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method HapusGambar")
         End Try
     End Sub
 
-    Private Sub AddImageExtended()
+    Private Sub AddImage()
         If System.IO.Directory.Exists(Application.StartupPath & "\img\") = False Then
             System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\img\")
         End If
@@ -219,7 +217,7 @@ Public Class Gambar
 
 
     Public Sub New(ByVal id As Long, ByVal idUser As Long)
-        Dim objGambarNewcriteria As GambarList.CriteriaInfo
+        Dim objCriteria As GambarList.CriteriaInfo
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -227,10 +225,10 @@ Public Class Gambar
         ' Add any initialization after the InitializeComponent() call.
         mID = id
 
-        objGambarNewcriteria = GambarList.CriteriaInfo.NewCriteriaInfo()
-        objGambarNewcriteria.IdProperti = mID
+        objCriteria = GambarList.CriteriaInfo.NewCriteriaInfo()
+        objCriteria.IdProperti = mID
 
-        objGambarList = GambarList.GetGambarList(objGambarNewcriteria)
+        objGambarList = GambarList.GetGambarList(objCriteria)
 
         objUser = [Lib].User.GetUser(idUser)
 
@@ -265,7 +263,7 @@ Public Class Gambar
                         If System.IO.File.Exists(Application.StartupPath & "\img\" & .Path) Then
                             picGambar.Image = System.Drawing.Image.FromFile(Application.StartupPath & "/img/" & .Path)
                             txtPath.Text = .Path
-                            ' Setting FileName to the img copy makes AddImageExtended treat a
+                            ' Setting FileName to the img copy makes AddImage treat a
                             ' later save as "file unchanged".
                             opDlgGambar.FileName = Application.StartupPath & "/img/" & .Path
                             tipTampilkanGambar.Enabled = True
@@ -280,20 +278,20 @@ Public Class Gambar
                     DapatEditGambar(True)
                 End With
             End If
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method iggrdGambar_DoubleClickRow")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method iggrdGambar_DoubleClickRow")
         End Try
     End Sub
 
-    Private Sub validasiGambarExtended()
+    Private Sub ValidasiGambar()
         ' The flag is cleared first because each check below only ever sets it to True.
         objCancel.Cancel = False
 
-        validasiNamaGambarExtended()
-        validasiPathGambarExtended()
+        ValidasiNamaGambar()
+        ValidasiPathGambar()
     End Sub
 
-    Private Sub validasiNamaGambarExtended()
+    Private Sub ValidasiNamaGambar()
         If txtNama.Text = "" Then
             errGambar.SetError(txtNama, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -302,7 +300,7 @@ Public Class Gambar
         End If
     End Sub
 
-    Private Sub validasiPathGambarExtended()
+    Private Sub ValidasiPathGambar()
         If txtPath.Text = "" Then
             errGambar.SetError(btnGambar, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -324,8 +322,8 @@ Public Class Gambar
                     picGambar.Image = System.Drawing.Image.FromFile(opDlgGambar.FileName)
                 End If
             End If
-        Catch Ex As Exception
-            MsgBox(Ex.Message, MsgBoxStyle.Exclamation, "Error in Method igbtnGambarExtended_Click")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method igbtnGambarExtended_Click")
         End Try
     End Sub
 

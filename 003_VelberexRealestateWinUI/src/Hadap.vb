@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports Velberex.Realestate.Win.Lib
-Imports Csla.DataPortalException
 
 Public Class Hadap
     Dim objHadapList As HadapList
@@ -90,10 +89,10 @@ Public Class Hadap
         Try
             Validasi()
             If objCancel.Cancel = False Then
-                ' This local shadows the field, so the entry picked by double-click stays loaded.
-                Dim objHadap As Object
-                objHadap = [Lib].Hadap.NewHadap
-                With objHadap
+                ' A local, not the field, so the entry picked by double-click stays loaded.
+                Dim objNewHadap As Object
+                objNewHadap = [Lib].Hadap.NewHadap
+                With objNewHadap
                     .Hadap = txtHadap.Text
                     .Save()
                     ResetKomponen()
@@ -118,9 +117,8 @@ Public Class Hadap
             If objCancel.Cancel = False Then
                 ' An entry used by a property is refused before the user is asked to confirm.
                 If [Lib].Hadap.UseOnProperty(objHadap.Id) = False Then
-                    Dim f As MsgBoxResult = New MsgBoxResult()
-                    f = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strHadap)
-                    If f = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strHadap)
+                    If result = MsgBoxResult.Yes Then
                         [Lib].Hadap.DeleteHadap(objHadap.Id)
                         ResetKomponen()
                         DapatEdit(False)
@@ -155,8 +153,8 @@ Public Class Hadap
                 If objCancel.Cancel = False Then
                     ' Saving a clone leaves objHadap untouched if Save throws. On success the
                     ' returned object replaces it.
-                    Dim objSave As [Lib].Hadap = objHadap.Clone
-                    objHadap = objSave.Save
+                    Dim objHadapClone As [Lib].Hadap = objHadap.Clone
+                    objHadap = objHadapClone.Save
                     ResetKomponen()
                     DapatEdit(False)
                     TampilkanData()

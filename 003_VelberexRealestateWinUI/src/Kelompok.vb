@@ -108,9 +108,9 @@ Public Class Kelompok
         Try
             Validasi()
             If Me.objCancel.Cancel = False Then
-                Dim objKelompok1 As Object
-                objKelompok1 = Global.Velberex.Realestate.Win.Lib.Kelompok.NewKelompok
-                With objKelompok1
+                Dim objNewKelompok As Object
+                objNewKelompok = Global.Velberex.Realestate.Win.Lib.Kelompok.NewKelompok
+                With objNewKelompok
                     .Kelompok = Me.txtKelompok.Text
                     .Save()
                     Call ResetKomponen()
@@ -139,10 +139,8 @@ Public Class Kelompok
                 ' A group still used by a property is not deleted. The user gets a message
                 ' instead.
                 If Not Global.Velberex.Realestate.Win.Lib.Kelompok.UseOnProperty(Me.objKelompok.Id) Then
-                    Dim tanya As MsgBoxResult
-                    tanya = Nothing
-                    tanya = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKelompok)
-                    If tanya = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKelompok)
+                    If result = MsgBoxResult.Yes Then
                         Global.Velberex.Realestate.Win.Lib.Kelompok.DeleteKelompok(Me.objKelompok.Id)
                         Call ResetKomponen()
                         Call DapatEdit(False)
@@ -178,8 +176,8 @@ Public Class Kelompok
                 If Me.objCancel.Cancel = False Then
                     ' Save a clone and keep the result only on success. If Save throws,
                     ' objKelompok still holds the edited object.
-                    Dim temp As Global.Velberex.Realestate.Win.Lib.Kelompok = Me.objKelompok.Clone
-                    Me.objKelompok = temp.Save
+                    Dim objKelompokClone As Global.Velberex.Realestate.Win.Lib.Kelompok = Me.objKelompok.Clone
+                    Me.objKelompok = objKelompokClone.Save
                     Call ResetKomponen()
                     Call DapatEdit(False)
                     Call TampilkanData()

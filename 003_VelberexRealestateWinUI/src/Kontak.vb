@@ -43,7 +43,7 @@ Public Class Kontak
         ' Validasi sets objCancel before this check, so the check always reflects the current
         ' field values.
         If objCancel.Cancel = False Then
-            Tambahdata()
+            TambahData()
         End If
     End Sub
 
@@ -76,7 +76,7 @@ Public Class Kontak
     ''' A new Kontak is built every time, so Tambah never changes the contact loaded from the grid.
     ''' If the save fails, the fields are kept so the user can retry.
     ''' </summary>
-    Private Sub Tambahdata()
+    Private Sub TambahData()
         Me.Cursor = Cursors.WaitCursor
         Try
             objKontak = [Lib].Kontak.NewKontak
@@ -122,8 +122,8 @@ Public Class Kontak
             End With
             ' The save runs on a clone and its result replaces objKontak, so a failed save leaves
             ' objKontak as it was before the call.
-            Dim objSave As [Lib].Kontak = objKontak.Clone
-            objKontak = objSave.Save(True)
+            Dim objKontakClone As [Lib].Kontak = objKontak.Clone
+            objKontak = objKontakClone.Save(True)
             ResetKomponen()
             TampilkanData()
             DapatEdit(False)
@@ -224,9 +224,8 @@ Public Class Kontak
             ' A contact used by any property is never deleted. The user only gets a message in
             ' that case.
             If [Lib].Kontak.UseOnProperty(objKontak.Id) = False Then
-                Dim objAnswer As MsgBoxResult
-                objAnswer = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKontak)
-                If objAnswer = MsgBoxResult.Yes Then
+                Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strKontak)
+                If result = MsgBoxResult.Yes Then
                     [Lib].Kontak.DeleteKontak(objKontak.Id)
                     ResetKomponen()
                     TampilkanData()

@@ -60,7 +60,7 @@ Public Class PropertiSearch
         End With
     End Sub
 
-    Private Sub DislaySertifikat()
+    Private Sub DisplaySertifikat()
         objSertifikatList = SertifikatList.GetSertifikatList()
         bsSertifikat.DataSource = objSertifikatList
         With Me.cboSertifikat
@@ -75,7 +75,7 @@ Public Class PropertiSearch
     Private Sub DisplayHadap()
         objHadapList = HadapList.GetHadapList()
         bsHadap.DataSource = objHadapList
-        With Me.cbohadap
+        With Me.cboHadap
             .DataSource = bsHadap
             .DisplayMember = "Hadap"
             .ValueMember = "id"
@@ -182,8 +182,8 @@ Public Class PropertiSearch
             .txtKamarTidur.Text = ""
             .cboListrik.Text = ""
             .cboListrik.SelectedIndex = -1 : .cboListrik.SelectedIndex = -1
-            .cbohadap.Text = ""
-            .cbohadap.SelectedIndex = -1 : .cbohadap.SelectedIndex = -1
+            .cboHadap.Text = ""
+            .cboHadap.SelectedIndex = -1 : .cboHadap.SelectedIndex = -1
             .cboStatus.Text = ""
             .cboStatus.SelectedIndex = -1 : .cboStatus.SelectedIndex = -1
             .cboKontak.Text = ""
@@ -240,8 +240,8 @@ Public Class PropertiSearch
                 If Me.cboListrik.Text <> String.Empty Then
                     .IdListrik = Me.cboListrik.SelectedValue
                 End If
-                If Me.cbohadap.Text <> String.Empty Then
-                    .IdHadap = Me.cbohadap.SelectedValue
+                If Me.cboHadap.Text <> String.Empty Then
+                    .IdHadap = Me.cboHadap.SelectedValue
                 End If
                 If Me.cboStatus.Text <> String.Empty Then
                     .IdStatus = Me.cboStatus.SelectedValue
@@ -366,8 +366,8 @@ Public Class PropertiSearch
     End Sub
 
     Private Sub tipExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipExcel.Click
-        Dim oExcell As Excel.Application
-        Dim oWorkBooks As Excel.Workbook
+        Dim oExcel As Excel.Application
+        Dim oWorkBook As Excel.Workbook
         Dim oWorkSheet As Excel.Worksheet
         Dim oCell As Excel.Range
         Dim col As Integer   '//nomer kolom data
@@ -375,9 +375,9 @@ Public Class PropertiSearch
         Dim i As Integer
 
         Try
-            oExcell = New Excel.ApplicationClass
-            oWorkBooks = oExcell.Workbooks.Add
-            oWorkSheet = DirectCast(oWorkBooks.Worksheets.Item(1), Excel.Worksheet)
+            oExcel = New Excel.ApplicationClass
+            oWorkBook = oExcel.Workbooks.Add
+            oWorkSheet = DirectCast(oWorkBook.Worksheets.Item(1), Excel.Worksheet)
             With oWorkSheet
                 ' The first sheet of a new workbook is renamed; the product title goes into A1 at
                 ' size 17.
@@ -388,36 +388,36 @@ Public Class PropertiSearch
                 oCell.Font.Size = 17
 
                 '//cetak header grid
-                col = 1
-                row = 0
+                row = 1
+                col = 0
                 ' Headers go to sheet row 3, leaving row 2 blank under the title in row 1 and row
-                ' 4 blank above the data. Here row counts sheet columns, one per visible grid
+                ' 4 blank above the data. Here col counts sheet columns, one per visible grid
                 ' column.
                 For i = 1 To Me.grdProperti.ColumnCount
                     If Me.grdProperti.Columns(i - 1).Visible = True Then
                         '//untuk mencetak field visible true saja
-                        row += 1
-                        oCell = .Cells(3, row)
+                        col += 1
+                        oCell = .Cells(3, col)
                         oCell.Value = Me.grdProperti.Columns(i - 1).HeaderText
                     End If
                 Next
 
                 '//cetak isi grid
-                col = 1   '//index kolom data
-                row = 0   '//index baris data
-                ' The loop variables are swapped in meaning: row counts sheet columns and col
-                ' counts grid rows. Only visible grid columns are exported, in the order of the
+                row = 1   '//index baris data
+                col = 0   '//index kolom data
+                ' Here col counts sheet columns and row counts grid rows. Only visible grid columns
+                ' are exported, in the order of the
                 ' Columns collection, not the DisplayIndex order set in TampilkanData. Data starts
                 ' at sheet row 5, so grid row 2 of the third visible column lands in cell (6, 3).
                 For i = 1 To Me.grdProperti.ColumnCount
                     If Me.grdProperti.Columns(i - 1).Visible = True Then
-                        row += 1
-                        For col = 1 To Me.grdProperti.RowCount
+                        col += 1
+                        For row = 1 To Me.grdProperti.RowCount
                             ' Sheet row is grid row plus 4, so the first grid row lands on sheet
                             ' row 5. Cells are written one by one through COM, so large result
                             ' sets are slow to export.
-                            oCell = .Cells(col + 4, row)
-                            oCell.Value = Me.grdProperti.Rows(col - 1).Cells(i - 1).Value
+                            oCell = .Cells(row + 4, col)
+                            oCell.Value = Me.grdProperti.Rows(row - 1).Cells(i - 1).Value
                         Next
                     End If
                 Next
@@ -426,7 +426,7 @@ Public Class PropertiSearch
             oWorkSheet.Columns().AutoFit()
             ' The workbook is handed to the user open and unsaved; nothing here closes Excel or
             ' releases the COM objects.
-            oExcell.Visible = True
+            oExcel.Visible = True
 
         Catch ex As Exception
             MsgBox(ex.Message)
@@ -439,11 +439,11 @@ Public Class PropertiSearch
     ''' Lookups are loaded here rather than in the constructor. The resource strings replace the
     ''' designer texts of labels and buttons; paired fields share one label joined with "/ ".
     ''' </summary>
-    Private Sub Properti_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub PropertiSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         DisplayDaerah()
         DisplayTipe()
         DisplayTransaksi()
-        DislaySertifikat()
+        DisplaySertifikat()
         DisplayHadap()
         DisplayStatus()
         DisplayKontak()
@@ -504,12 +504,12 @@ Public Class PropertiSearch
 
 #Region "Harga"
 
-    Private Sub cboHargaPencarian_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboHargaPencarian.SelectionChangeCommitted
+    Private Sub cboHargaPencarian_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboHargaPencarian.SelectionChangeCommitted
         Me.txtHarga.Text = String.Empty
         Me.txtHargaAntara.Text = String.Empty
     End Sub
 
-    Private Sub txtHarga_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
+    Private Sub txtHarga_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHarga.TextChanged
         If Me.txtHarga.Text <> String.Empty Then
             ' Cleared twice, as in ResetKomponen.
             Me.cboHargaPencarian.Text = ""
@@ -517,7 +517,7 @@ Public Class PropertiSearch
         End If
     End Sub
 
-    Private Sub txtHargaAntara_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHargaAntara.TextChanged
+    Private Sub txtHargaAntara_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHargaAntara.TextChanged
         If Me.txtHargaAntara.Text <> String.Empty Then
             Me.cboHargaPencarian.Text = ""
             Me.cboHargaPencarian.SelectedIndex = -1 : Me.cboHargaPencarian.SelectedIndex = -1

@@ -1,4 +1,4 @@
-Imports Velberex.RealEstate.Win.Lib
+Imports Velberex.Realestate.Win.Lib
 Imports Csla
 Public Class Sertifikat
     Dim objSertifikatList As SertifikatList
@@ -89,19 +89,19 @@ Public Class Sertifikat
         Me.Cursor = Cursors.WaitCursor
         ' Typed Object, so Sertifikat and Save are bound at run time; a renamed member fails only
         ' when this runs.
-        Dim item As Object
+        Dim objNewSertifikat As Object
         Try
             Call Validasi()
             If objCancel.Cancel Then
                 Exit Sub
             Else
-                item = Velberex.Realestate.Win.Lib.Sertifikat.NewSertifikat
-                With item
+                objNewSertifikat = Velberex.Realestate.Win.Lib.Sertifikat.NewSertifikat
+                With objNewSertifikat
                     .Sertifikat = Me.txtSertifikat.Text
                     .Save()
                 End With
                 Call ResetKomponen()
-                item = Nothing
+                objNewSertifikat = Nothing
                 Call TampilkanData()
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strSertifikat)
             End If
@@ -127,9 +127,8 @@ Public Class Sertifikat
                 ' Only a type that no property uses may be deleted; otherwise the user gets
                 ' errDelete and nothing changes.
                 If Velberex.Realestate.Win.Lib.Sertifikat.UseOnProperty(objSertifikat.Id) = False Then
-                    Dim obj As New MsgBoxResult
-                    obj = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strSertifikat)
-                    If obj = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strSertifikat)
+                    If result = MsgBoxResult.Yes Then
                         Velberex.Realestate.Win.Lib.Sertifikat.DeleteSertifikat(objSertifikat.Id)
                         Call ResetKomponen()
                         Call DapatEdit(False)
@@ -170,11 +169,11 @@ Public Class Sertifikat
                         objSertifikat = Velberex.Realestate.Win.Lib.Sertifikat.GetSertifikat(.Id)
                         Exit Sub
                     Else
-                        Dim newobjSertifikat As Velberex.Realestate.Win.Lib.Sertifikat
+                        Dim objSertifikatClone As Velberex.Realestate.Win.Lib.Sertifikat
                         ' Save runs on a clone, as CSLA expects, so a failed save leaves
                         ' objSertifikat unchanged; the object Save returns replaces it.
-                        newobjSertifikat = .Clone
-                        objSertifikat = newobjSertifikat.Save
+                        objSertifikatClone = .Clone
+                        objSertifikat = objSertifikatClone.Save
                         Call ResetKomponen()
                         Call DapatEdit(False)
                         Call TampilkanData()

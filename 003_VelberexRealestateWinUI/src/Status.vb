@@ -74,10 +74,10 @@ Public Class Status
             bsStatus.Position = 0
             bsStatus.DataSource = objStatusList
             grdStatus.DataSource = bsStatus
-        Catch csex As Csla.DataPortalException
+        Catch ex As Csla.DataPortalException
             ' BusinessException is the exception raised behind the data portal. Its ToString
             ' includes the stack trace.
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Finally
@@ -91,8 +91,8 @@ Public Class Status
             ' Add is skipped when Validasi finds empty or duplicate text, and the error stays
             ' shown beside txtStatus.
             If Not objCancel.Cancel = True Then
-                Dim objStatusCollection = [Lib].Status.NewStatus
-                With objStatusCollection
+                Dim objNewStatus = [Lib].Status.NewStatus
+                With objNewStatus
                     .Status = txtStatus.Text
                     .Save()
                     Call ResetKomponen()
@@ -100,8 +100,8 @@ Public Class Status
                 Call TampilkanData()
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strStatus)
             End If
-        Catch csex As Csla.DataPortalException
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Tambah")
+        Catch ex As Csla.DataPortalException
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Finally
@@ -117,9 +117,8 @@ Public Class Status
                 ' A status still used by a property is never deleted, and the user gets errDelete
                 ' instead.
                 If [Lib].Status.UseOnProperty(objStatus.Id) = False Then
-                    Dim msg As New MsgBoxResult
-                    msg = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strStatus)
-                    If msg = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strStatus)
+                    If result = MsgBoxResult.Yes Then
                         [Lib].Status.DeleteStatus(objStatus.Id)
                         Call ResetKomponen()
                         Call DapatEdit(False)
@@ -133,8 +132,8 @@ Public Class Status
                     MsgBox(My.Resources.errDelete, MsgBoxStyle.Information, My.Resources.strStatus)
                 End If
             End If
-        Catch csex As Csla.DataPortalException
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Hapus")
+        Catch ex As Csla.DataPortalException
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Finally
@@ -150,7 +149,6 @@ Public Class Status
             If objStatus.IsDirty Then
                 Call Validasi()
                 If Not objCancel.Cancel Then
-                    Call Validasi()
                     ' Saving a clone leaves objStatus unchanged if Save throws. On success the
                     ' returned object replaces it.
                     Dim objStatusClone = objStatus.Clone
@@ -168,8 +166,8 @@ Public Class Status
                 Call ResetKomponen()
                 Call DapatEdit(False)
             End If
-        Catch csex As Csla.DataPortalException
-            MsgBox(csex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Simpan")
+        Catch ex As Csla.DataPortalException
+            MsgBox(ex.BusinessException.ToString, MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Finally

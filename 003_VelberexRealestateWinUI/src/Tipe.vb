@@ -125,8 +125,8 @@ Public Class Tipe
     '' Method untuk menambah data
     '' ================================
     Private Sub Tambah()
-        ' This local hides the field, so adding never replaces the row loaded for editing.
-        Dim objTipe As Object
+        ' A local, not the field, so adding never replaces the row loaded for editing.
+        Dim objNewTipe As Object
         ''Set cursor to WaitCursor
         Me.Cursor = Cursors.WaitCursor
         Try
@@ -136,10 +136,10 @@ Public Class Tipe
             If objCancel.Cancel = False Then
 
                 ''Buat instance object Tipe
-                objTipe = Velberex.Realestate.Win.Lib.Tipe.NewTipe()
+                objNewTipe = Velberex.Realestate.Win.Lib.Tipe.NewTipe()
                 ''Set object berdasarkan komponen pada form
-                With objTipe
-                    ' objTipe is declared As Object here, so Tipe and Save are resolved at run
+                With objNewTipe
+                    ' objNewTipe is declared As Object, so Tipe and Save are resolved at run
                     ' time.
                     .Tipe = Me.txtTipe.Text
                     ''Simpan ke backend
@@ -178,9 +178,8 @@ Public Class Tipe
                 If Velberex.Realestate.Win.Lib.Tipe.UseOnProperty(objTipe.Id) = False Then
 
                     ''Buat objec MsgBoxResult
-                    Dim response As MsgBoxResult = New MsgBoxResult
-                    response = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTipe)
-                    If response = Windows.Forms.DialogResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTipe)
+                    If result = MsgBoxResult.Yes Then
                         ''Hapus data
                         Velberex.Realestate.Win.Lib.Tipe.DeleteTipe(objTipe.Id)
                         ''Kembalikan kondisi awal
@@ -233,10 +232,10 @@ Public Class Tipe
                 If objCancel.Cancel = False Then
 
                     ''Update data
-                    Dim objTipeTemp As Velberex.Realestate.Win.Lib.Tipe = objTipe.Clone()
+                    Dim objTipeClone As Velberex.Realestate.Win.Lib.Tipe = objTipe.Clone()
                     ' Save is called on a clone and its result is assigned back, so objTipe stays
                     ' unchanged if Save throws.
-                    objTipe = objTipeTemp.Save()
+                    objTipe = objTipeClone.Save()
 
                     ' ResetKomponen already calls DapatEdit(False), so the call below repeats it.
                     Me.ResetKomponen()

@@ -96,10 +96,10 @@ Public Class Transaksi
             bsTransaksi.DataSource = objTransaksiList
             grdTransaksi.DataSource = bsTransaksi
 
-        Catch daEx As DataPortalException
+        Catch ex As DataPortalException
             ' BusinessException holds the exception raised inside the data portal, and ToString
             ' includes its stack trace.
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanData")
         Finally
@@ -115,8 +115,8 @@ Public Class Transaksi
             Validasi()
 
             If Not objCancel.Cancel Then
-                Dim objBaru As Object = [Lib].Transaksi.NewTransaksi()
-                With objBaru
+                Dim objNewTransaksi As Object = [Lib].Transaksi.NewTransaksi()
+                With objNewTransaksi
                     .Transaksi = txtTransaksi.Text
                     .Save()
                     ResetKomponen()
@@ -125,8 +125,8 @@ Public Class Transaksi
                 TampilkanData()
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strTransaksi)
             End If
-        Catch daEx As DataPortalException
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Tambah")
+        Catch ex As DataPortalException
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Tambah")
         Finally
@@ -145,9 +145,8 @@ Public Class Transaksi
                 ' A type used on a property is not deleted. The message is shown and edit mode
                 ' stays on.
                 If Not [Lib].Transaksi.UseOnProperty(CInt(objTransaksi.Id)) Then
-                    Dim answer As New MsgBoxResult
-                    answer = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTransaksi)
-                    If answer = MsgBoxResult.Yes Then
+                    Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strTransaksi)
+                    If result = MsgBoxResult.Yes Then
 
                         [Lib].Transaksi.DeleteTransaksi(objTransaksi.Id)
                         ResetKomponen()
@@ -163,8 +162,8 @@ Public Class Transaksi
                     MsgBox(My.Resources.errDelete, MsgBoxStyle.Information, My.Resources.strTransaksi)
                 End If
             End If
-        Catch daEx As DataPortalException
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Hapus")
+        Catch ex As DataPortalException
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Hapus")
         Finally
@@ -187,9 +186,9 @@ Public Class Transaksi
                 If Not objCancel.Cancel Then
                     ' Saving a clone keeps objTransaksi with its edits if Save throws. On success
                     ' the returned object replaces it.
-                    Dim temp As [Lib].Transaksi = objTransaksi.Clone
+                    Dim objTransaksiClone As [Lib].Transaksi = objTransaksi.Clone
 
-                    objTransaksi = temp.Save()
+                    objTransaksi = objTransaksiClone.Save()
 
                     ResetKomponen()
                     DapatEdit(False)
@@ -205,8 +204,8 @@ Public Class Transaksi
                 ResetKomponen()
                 DapatEdit(False)
             End If
-        Catch daEx As DataPortalException
-            MsgBox(daEx.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Simpan")
+        Catch ex As DataPortalException
+            MsgBox(ex.BusinessException.ToString(), MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method Simpan")
         Finally

@@ -3,7 +3,7 @@ Imports Velberex.Realestate.Win.Lib
 Imports Csla
 Public Class [User]
     Private objKelompokUserList As KelompokUserList
-    Private objuserList As UserList
+    Private objUserList As UserList
     Private objCancel As New CancelEventArgs
     Private Id As Long
     Private objUser As Velberex.Realestate.Win.Lib.User
@@ -13,10 +13,10 @@ Public Class [User]
     Private Sub DisplayKelompokUser()
         Try
             objKelompokUserList = KelompokUserList.GetKelompokUserList
-            BsKelompokUser.DataSource = objKelompokUserList
+            bsKelompokUser.DataSource = objKelompokUserList
             cboKelompokUser.ValueMember = "id"
             cboKelompokUser.DisplayMember = "KelompokUser"
-            cboKelompokUser.DataSource = BsKelompokUser
+            cboKelompokUser.DataSource = bsKelompokUser
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method DisplayKelompokUser")
         End Try
@@ -25,19 +25,19 @@ Public Class [User]
     Private Sub DisplayUser()
         Try
             ResetKomponen()
-            objuserList = UserList.GetUserList
+            objUserList = UserList.GetUserList
             ' The old position may lie past the end of the new list.
             bsUser.Position = 0
-            bsUser.DataSource = objuserList
-            Me.grdKelompokUser.DataSource = bsUser
-            With grdKelompokUser
+            bsUser.DataSource = objUserList
+            Me.grdUser.DataSource = bsUser
+            With grdUser
                 .Columns("Nama").HeaderText = My.Resources.strNama
                 .Columns("Pengguna").HeaderText = My.Resources.strUsername
                 .Columns("KelompokUser").HeaderText = My.Resources.strKelompok
                 .Columns("Katakunci").Visible = False
                 .Columns("Id").Visible = False
             End With
-            With grdKelompokUser
+            With grdUser
                 .Columns("Nama").DisplayIndex = 0
                 .Columns("Pengguna").DisplayIndex = 1
                 .Columns("KelompokUser").DisplayIndex = 2
@@ -85,9 +85,8 @@ Public Class [User]
             ' A save refused by validation leaves the flag set; it does not stop a delete.
             objCancel.Cancel = False
             If objCancel.Cancel = False Then
-                Dim Reply As New MsgBoxResult
-                Reply = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strUser)
-                If Reply = MsgBoxResult.Yes Then
+                Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strUser)
+                If result = MsgBoxResult.Yes Then
                     Velberex.Realestate.Win.Lib.User.DeleteUser(Id)
                     ResetKomponen()
                     DisplayUser()
@@ -280,11 +279,11 @@ Public Class [User]
 
 #Region "Grid Events"
 
-    Private Sub grdKelompokUser_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdKelompokUser.DoubleClick
-        If grdKelompokUser.Rows.Count > 0 Then
+    Private Sub grdUser_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdUser.DoubleClick
+        If grdUser.Rows.Count > 0 Then
             ResetKomponen()
             DapatEdit(True)
-            Id = CLng(grdKelompokUser.SelectedRows(0).Cells("id").Value)
+            Id = CLng(grdUser.SelectedRows(0).Cells("id").Value)
             objUser = Velberex.Realestate.Win.Lib.User.GetUser(Id)
             With objUser
                 txtNama.Text = .Nama

@@ -4,7 +4,7 @@ Imports Csla
 Imports System.ComponentModel
 
 
-Public Class denah
+Public Class Denah
 
     Private objDenahList As DenahList
     Private objDenah As Velberex.Realestate.Win.Lib.Denah
@@ -14,7 +14,7 @@ Public Class denah
     Private mID As Long
 
     Private Sub tipTambah_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTambah.Click
-        validasiDenahExtended()
+        ValidasiDenah()
         If Not objCancel.Cancel Then
             TambahDenah()
             ResetKomponenDenah()
@@ -23,7 +23,7 @@ Public Class denah
     End Sub
 
     Private Sub tipSimpan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
-        validasiDenahExtended()
+        ValidasiDenah()
         If Not objCancel.Cancel Then
             SimpanDenah()
             ResetKomponenDenah()
@@ -45,7 +45,7 @@ Public Class denah
     End Sub
 
         Private Sub tipTampilkanGambar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tipTampilkanGambar.Click
-            Dim objContainer As FrmContainer = New FrmContainer
+            Dim frm As FrmContainer = New FrmContainer
             Dim pnl As Panel = New Panel
             Dim pic As PictureBox = New PictureBox
 
@@ -56,20 +56,20 @@ Public Class denah
             ' The image is centred only if it is smaller than the form both ways. Otherwise it
             ' stays at 0,0 so the scrolling panel can reach every edge. Example: form height 600
             ' and image height 400 give Top 100.
-            If pic.Height < objContainer.Height And pic.Width < objContainer.Width Then
-                pic.Top = (objContainer.Height - pic.Height) / 2
-                pic.Left = (objContainer.Width - pic.Width) / 2
+            If pic.Height < frm.Height And pic.Width < frm.Width Then
+                pic.Top = (frm.Height - pic.Height) / 2
+                pic.Left = (frm.Width - pic.Width) / 2
             End If
 
             pnl.Controls.Add(pic)
             pnl.AutoScroll = True
 
-            objContainer.Controls.Add(pnl)
+            frm.Controls.Add(pnl)
             pnl.Dock = DockStyle.Fill
-            objContainer.ShowDialog()
+            frm.ShowDialog()
         End Sub
 
-    Private Sub denah_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Denah_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
             With tipDenah
                 .Items("tipTambah").Text = My.Resources.btnTambah
                 .Items("tipSimpan").Text = My.Resources.btnSimpan
@@ -119,15 +119,15 @@ Public Class denah
 
     Private Sub TampilkanDenah()
         Try
-            Dim filter As DenahList.CriteriaInfo = DenahList.CriteriaInfo.NewCriteriaInfo
-            filter.IdProperti = CStr(mID)
-            objDenahList = DenahList.GetDenahList(filter)
+            Dim objCriteria As DenahList.CriteriaInfo = DenahList.CriteriaInfo.NewCriteriaInfo
+            objCriteria.IdProperti = CStr(mID)
+            objDenahList = DenahList.GetDenahList(objCriteria)
             ' The old position may lie past the end of the new list.
             bsDenah.Position = 0
             bsDenah.DataSource = objDenahList
             grdDenah.DataSource = bsDenah
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method TampilkanDenah")
         End Try
     End Sub
 
@@ -170,8 +170,8 @@ Public Class denah
                 MsgBox(My.Resources.msgboxAdd, MsgBoxStyle.Information, My.Resources.strDenah)
             End With
 
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error Method in TambahDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error Method in TambahDenah")
         End Try
     End Sub
 
@@ -184,22 +184,21 @@ Public Class denah
 
             ' Saving a clone leaves objDenah holding the edited values if Save throws. On success
             ' objDenah becomes the object Save returns. Save(True) forces an update.
-            Dim clone As Velberex.Realestate.Win.Lib.Denah = objDenah.Clone
-            objDenah = clone.Save(True)
+            Dim objDenahClone As Velberex.Realestate.Win.Lib.Denah = objDenah.Clone
+            objDenah = objDenahClone.Save(True)
 
             AddDenah()
 
             TampilkanDenah()
             MsgBox(My.Resources.msgboxUpdate, MsgBoxStyle.Information, My.Resources.strDenah)
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method SimpanDenah")
         End Try
     End Sub
 
     Private Sub HapusDenah()
         Try
-            Dim result As New MsgBoxResult
-            result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDenah)
+            Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strDenah)
             If result = MsgBoxResult.Yes Then
                 ' A selected row is needed. Without one, SelectedRows(0) throws and the message is
                 ' shown.
@@ -208,8 +207,8 @@ Public Class denah
                 TampilkanDenah()
                 MsgBox(My.Resources.msgboxDelete, MsgBoxStyle.Information, My.Resources.strDenah)
             End If
-        Catch exp As Exception
-            MsgBox(exp.Message, MsgBoxStyle.Exclamation, "Error in Method HapusDenah")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Error in Method HapusDenah")
         End Try
     End Sub
 
@@ -267,15 +266,15 @@ Public Class denah
         End Try
     End Sub
 
-    Private Sub validasiDenahExtended()
+    Private Sub ValidasiDenah()
         ' The flag is cleared first so both checks run and mark every empty field at once.
         objCancel.Cancel = False
 
-        validasiNamaDenahExtended()
-        validasiPathDenahExtended()
+        ValidasiNamaDenah()
+        ValidasiPathDenah()
     End Sub
 
-    Private Sub validasiNamaDenahExtended()
+    Private Sub ValidasiNamaDenah()
         If txtDenah.Text = "" Then
             errDenah.SetError(txtDenah, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -284,7 +283,7 @@ Public Class denah
         End If
     End Sub
 
-    Private Sub validasiPathDenahExtended()
+    Private Sub ValidasiPathDenah()
         If txtPathDenah.Text = "" Then
             ' The error icon sits on the button because the path comes from the dialog.
             errDenah.SetError(btnDenah, My.Resources.errKosong)

@@ -2,7 +2,7 @@ Imports System.IO
 
 Imports Velberex.Realestate.Win.Lib
 
-Public Class video
+Public Class Video
     Private objVideoList As VideoList
     Private objVideo As Velberex.Realestate.Win.Lib.Video
     Private objCancel As New ComponentModel.CancelEventArgs
@@ -12,7 +12,7 @@ Public Class video
 #Region "Event"
 
     Private Sub tipTambah_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipTambah.Click
-        validasiVideoExtended()
+        ValidasiVideo()
         If Not objCancel.Cancel = True Then
             TambahVideo()
             ResetKomponenVideo()
@@ -21,7 +21,7 @@ Public Class video
     End Sub
 
     Private Sub tipSimpan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tipSimpan.Click
-        validasiVideoExtended()
+        ValidasiVideo()
         If Not objCancel.Cancel = True Then
             SimpanVideo()
             ResetKomponenVideo()
@@ -78,11 +78,11 @@ Public Class video
 
     Private Sub TampilkanVideo()
         Try
-            Dim objcriteria As VideoList.CriteriaInfo = VideoList.CriteriaInfo.NewCriteriaInfo
+            Dim objCriteria As VideoList.CriteriaInfo = VideoList.CriteriaInfo.NewCriteriaInfo
 
-            objcriteria.IdProperti = CStr(mID)
+            objCriteria.IdProperti = CStr(mID)
 
-            objVideoList = VideoList.GetVideoList(objcriteria)
+            objVideoList = VideoList.GetVideoList(objCriteria)
             ' The old position may lie past the end of the new list.
             bsVideo.Position = 0
             bsVideo.DataSource = objVideoList
@@ -144,8 +144,8 @@ Public Class video
             End With
 
             ' If Save throws, objVideo is not reassigned and still holds the unsaved edits.
-            Dim result As Velberex.Realestate.Win.Lib.Video = objVideo.Clone
-            objVideo = result.Save(True)
+            Dim objVideoClone As Velberex.Realestate.Win.Lib.Video = objVideo.Clone
+            objVideo = objVideoClone.Save(True)
 
             AddVideo()
             TampilkanVideo()
@@ -157,8 +157,7 @@ Public Class video
 
     Private Sub HapusVideo()
         Try
-            Dim result As New MsgBoxResult
-            result = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strVideo)
+            Dim result As MsgBoxResult = MsgBox(My.Resources.questionDelete, MsgBoxStyle.YesNo, My.Resources.strVideo)
             If result = MsgBoxResult.Yes Then
                 ' This reads the hidden id column of the first selected row. With no selection
                 ' SelectedRows(0) throws and the Catch shows the message.
@@ -194,7 +193,7 @@ Public Class video
     Private Sub grdVideo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdVideo.DoubleClick
         Try
             If grdVideo.Rows.Count > 0 Then
-                ' The id comes from a column hidden in video_Load but still present in the grid.
+                ' The id comes from a column hidden in Video_Load but still present in the grid.
                 objVideo = Velberex.Realestate.Win.Lib.Video.GetVideo(grdVideo.SelectedRows(0).Cells("id").Value)
 
                 With objVideo
@@ -222,16 +221,16 @@ Public Class video
         End Try
     End Sub
 
-    Private Sub validasiVideoExtended()
+    Private Sub ValidasiVideo()
         ' objCancel is shared across calls, so it is cleared before the validators set it again.
         objCancel.Cancel = False
 
-        validasiNamaVideoExtended()
+        ValidasiNamaVideo()
 
-        validasiPathVideoExtended()
+        ValidasiPathVideo()
     End Sub
 
-    Private Sub validasiNamaVideoExtended()
+    Private Sub ValidasiNamaVideo()
         If txtNama.Text = "" Then
             errVideo.SetError(txtNama, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -240,7 +239,7 @@ Public Class video
         End If
     End Sub
 
-    Private Sub validasiPathVideoExtended()
+    Private Sub ValidasiPathVideo()
         If txtPath.Text = "" Then
             errVideo.SetError(btnVideo, My.Resources.errKosong)
             objCancel.Cancel = True
@@ -271,7 +270,7 @@ Public Class video
 
 #End Region
 
-    Private Sub video_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Video_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         With tipVideo
             .Items("tipTambah").Text = My.Resources.btnTambah
             .Items("tipSimpan").Text = My.Resources.btnSimpan
