@@ -406,8 +406,8 @@ Public Class PropertiSearch
                 row = 1   '//index baris data
                 col = 0   '//index kolom data
                 ' Here col counts sheet columns and row counts grid rows. Only visible grid columns
-                ' are exported, in the order of the
-                ' Columns collection, not the DisplayIndex order set in TampilkanData. Data starts
+                ' are exported, in the order of the Columns collection, not the DisplayIndex order
+                ' set in TampilkanData. Data starts
                 ' at sheet row 5, so grid row 2 of the third visible column lands in cell (6, 3).
                 For i = 1 To Me.grdProperti.ColumnCount
                     If Me.grdProperti.Columns(i - 1).Visible = True Then
